@@ -1,0 +1,28 @@
+Public Class frmChangeZip
+
+    Private IsoCode As String
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Me.Closing, AddressOf frmChangeZip_Closing
+        AddHandler btnOK.Click, AddressOf btnOK_Click
+    End Sub
+
+    Private Sub frmZip_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' A missing Tag closes the dialog before any field is filled.
+        If IsNothing(Me.Tag) Then
+            Me.Close()
+            Return
+        End If
+        ' Tag carries address, city, zip and ISO code at indexes 0 to 3.
+        Me.lblAddress.Text = Me.Tag(0)
+        Me.lblCity.Text = Me.Tag(1)
+        Me.txtZip.Text = Me.Tag(2)
+        Me.IsoCode = Me.Tag(3)
+        Me.Tag = Nothing
+    End Sub
+
+    Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,807 @@
+Imports BRIRODOR.WSC.PHPWebService
+Imports BRIRODOR.WSC
+Imports BRIRODOR.DalveTor
+Imports BRIRODOR.Update
+Imports BRIRODOR.ScanAndPrint
+Imports BRIRODOR.DataImport
+Imports BRIRODOR.Utility
+Imports BRIRODOR.Smtp
+Imports BRIRODOR.Tours
+
+Public Class frmMain
+
+    'Utolsó toottip azonosítója.
+    Dim LastTT As Integer
+    'Éppen kiírandó tooltip.
+    Dim ActTT As Integer
+    'Ez mondja meg, hogy a szöveg milyen átlátszó.
+    Dim MyTrans As Single
+
+    'Ez mondja meg egyelőre, hogy milyen színösszeállítást változtassunk ki.
+    Dim MatrixItems As Single()()
+    'Színváltoztató objektum.
+    Dim MyColMatrix As Drawing.Imaging.ColorMatrix
+    'Képprobáló objektum.
+    Dim ImageAttr As Drawing.Imaging.ImageAttributes
+    'Rect struktúra definiálása megjelenítő négyszög paraméterezéséhez.
+    Dim ToolTipRect As Rectangle
+    'RectF struktúra definiálása megjelenítő négyszög paraméterezéséhez.
+    Dim ToolTipRectF As RectangleF
+
+    Dim DTThread As System.Threading.Thread
+    Dim CCThread As System.Threading.Thread
+
+    ''' <summary>
+    ''' The status image is set from the "ok" or "x" resource whenever the online state changes.
+    ''' </summary>
+    Dim imgOnline As Image
+
+    ''' <summary>
+    ''' Upper bound for ActTT. The tooltip index wraps from this value back to 1.
+    ''' </summary>
+    Dim LastResItemNr As Integer
+
+    ''' <summary>
+    ''' Lock object for newFileToImport.
+    ''' </summary>
+    Dim oneFileImport As Object
+    ''' <summary>
+    ''' Latest list-for-print form, kept so that imports can refresh it.
+    ''' </summary>
+    Dim refListForPrint2 As FrmListForPrint2
+
+    Dim appUpdater As Updater
+    Dim showInfoIfNoUpdate As Boolean
+
+    Private Delegate Sub Me_Refresh_Delegated()
+    Private Sub Me_Refresh()
+
+        ' Tooltip threads can still be running after the form closes. Invoking on a disposed form
+        ' would throw.
+        If Me.IsDisposed Then
+            Exit Sub
+        End If
+
+        If Me.InvokeRequired Then
+            ' Invoke blocks until the repaint is done, so each fade step is painted before the
+            ' next value is set.
+            Me.Invoke(New Me_Refresh_Delegated(AddressOf Me_Refresh))
+            Exit Sub
+        End If
+
+        Me.Refresh()
+
+    End Sub
+
+    ''' <summary>
+    ''' Fades in the next tooltip on a worker thread. ActTT wraps back to 1 after LastResItemNr.
+    ''' MyTrans rises from 0 in 0.05 steps, about 20 repaints, each marshalled to the UI thread by
+    ''' Me_Refresh.
+    ''' </summary>
+    Private Sub PaintTooltip()
+        MyTrans = 0
+        ActTT += 1
+        If ActTT > LastResItemNr Then ActTT = 1
+        Dim df As Single = 0
+        While df <= 1
+            MyTrans = df
+            Me_Refresh()
+            Application.DoEvents()
+            df += 0.05
+        End While
+        ' Adding 0.05 repeatedly in Single does not land exactly on 1. Setting 1 here leaves the
+        ' tooltip fully opaque whatever the loop stopped at.
+        MyTrans = 1
+        Me_Refresh()
+        ' LastTT is updated only after the fade has finished.
+        LastTT = ActTT
+    End Sub
+
+    Private Sub frmMain_KeyUp(sender As Object, e As KeyEventArgs)
+        ' Ctrl+Alt+S makes the hidden maintenance menu visible.
+        If e.Alt AndAlso e.Control AndAlso e.KeyCode = Keys.S Then
+            mnuMaintenance.Visible = True
+        End If
+    End Sub
+
+    'Új adatokat importál
+    Private Sub newFileToImport(ByVal settingsName As String, ByVal fileName As String)
+
+        ' Imports run one at a time under this lock. The print list is refreshed only if that form
+        ' is open and visible, so it shows the new rows.
+        SyncLock oneFileImport
+            Dim ai As New AutoImport
+            ai.Start(fileName, settingsName)
+
+            If Not IsNothing(refListForPrint2) AndAlso refListForPrint2.Visible Then
+                refListForPrint2.UpdateList()
+            End If
+        End SyncLock
+    End Sub
+
+    Friend Sub ApplyLngResources()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
+        Me.SuspendLayout()
+        '
+        'dataItem
+        '
+        resources.ApplyResources(Me.dataItem, "dataItem")
+        '
+        'custData
+        '
+        resources.ApplyResources(Me.custData, "custData")
+        '
+        'importItem
+        '
+        resources.ApplyResources(Me.importItem, "importItem")
+        '
+        'exportItem
+        '
+        resources.ApplyResources(Me.exportItem, "exportItem")
+        '
+        'emtyDBItems
+        '
+        resources.ApplyResources(Me.emtyDBItems, "emtyDBItems")
+        '
+        'MenuItem5
+        '
+        resources.ApplyResources(Me.MenuItem5, "MenuItem5")
+        '
+        'mnuAplExport
+        '
+        resources.ApplyResources(Me.mnuAplExport, "mnuAplExport")
+        '
+        'mnuPrintCodList
+        '
+        resources.ApplyResources(Me.mnuPrintCodList, "mnuPrintCodList")
+        '
+        'MenuItem8
+        '
+        resources.ApplyResources(Me.MenuItem8, "MenuItem8")
+        '
+        'exitItem
+        '
+        resources.ApplyResources(Me.exitItem, "exitItem")
+        '
+        'settingsItem
+        '
+        resources.ApplyResources(Me.settingsItem, "settingsItem")
+        '
+        'setLangItem
+        '
+        resources.ApplyResources(Me.setLangItem, "setLangItem")
+        '
+        'pnumbersItem
+        '
+        resources.ApplyResources(Me.pnumbersItem, "pnumbersItem")
+        '
+        'mnuOtherSettings
+        '
+        resources.ApplyResources(Me.mnuOtherSettings, "mnuOtherSettings")
+        '
+        'MenuItem6
+        '
+        resources.ApplyResources(Me.MenuItem6, "MenuItem6")
+        '
+        'addDelPwdItem
+        '
+        resources.ApplyResources(Me.addDelPwdItem, "addDelPwdItem")
+        '
+        'MenuItem4
+        '
+        resources.ApplyResources(Me.MenuItem4, "MenuItem4")
+        '
+        'MenuItem1
+        '
+        resources.ApplyResources(Me.MenuItem1, "MenuItem1")
+        '
+        'createItem
+        '
+        resources.ApplyResources(Me.createItem, "createItem")
+        '
+        'mnuListForPrint
+        '
+        Dim isVisible As Boolean = Me.mnuListForPrint.Visible
+        ' ApplyResources also sets Visible if the resources hold it, which would undo hiding done
+        ' at run time. So the current visibility is saved and restored. The same holds for mnuTT
+        ' and mnuPickupReq.
+        resources.ApplyResources(Me.mnuListForPrint, "mnuListForPrint")
+        Me.mnuListForPrint.Visible = isVisible
+        '
+        'mnuLabelErase
+        '
+        resources.ApplyResources(Me.mnuLabelErase, "mnuLabelErase")
+        '
+        'createListItem
+        '
+        resources.ApplyResources(Me.createListItem, "createListItem")
+        '
+        'MenuItem3
+        '
+        resources.ApplyResources(Me.MenuItem3, "MenuItem3")
+        '
+        'mnuCtrlScan
+        '
+        resources.ApplyResources(Me.mnuCtrlScan, "mnuCtrlScan")
+        '
+        'MenuItem7
+        '
+        resources.ApplyResources(Me.MenuItem7, "MenuItem7")
+        '
+        'mnuParcelCount
+        '
+        resources.ApplyResources(Me.mnuParcelCount, "mnuParcelCount")
+        '
+        'mnuDataAccept
+        '
+        resources.ApplyResources(Me.mnuDataAccept, "mnuDataAccept")
+        '
+        'mnuEServices
+        '
+        resources.ApplyResources(Me.mnuEServices, "mnuEServices")
+        '
+        'mnuSendClientEmail
+        '
+        resources.ApplyResources(Me.mnuSendClientEmail, "mnuSendClientEmail")
+        '
+        'mnuSendClientSMS
+        '
+        resources.ApplyResources(Me.mnuSendClientSMS, "mnuSendClientSMS")
+        '
+        'mnuTT
+        '
+        isVisible = Me.mnuTT.Visible
+        resources.ApplyResources(Me.mnuTT, "mnuTT")
+        Me.mnuTT.Visible = isVisible
+        '
+        'mnuPickupReq
+        '
+        isVisible = Me.mnuPickupReq.Visible
+        resources.ApplyResources(Me.mnuPickupReq, "mnuPickupReq")
+        Me.mnuPickupReq.Visible = isVisible
+        '
+        'mnuHelpMenu
+        '
+        resources.ApplyResources(Me.mnuHelpMenu, "mnuHelpMenu")
+        '
+        'mnuHelp
+        '
+        resources.ApplyResources(Me.mnuHelp, "mnuHelp")
+        '
+        'mnuVerInfo
+        '
+        resources.ApplyResources(Me.mnuVerInfo, "mnuVerInfo")
+        '
+        'SBar
+        '
+        resources.ApplyResources(Me.SBar, "SBar")
+        '
+        'sbpInfo
+        '
+        resources.ApplyResources(Me.sbpInfo, "sbpInfo")
+        '
+        'sbpDate
+        '
+        resources.ApplyResources(Me.sbpDate, "sbpDate")
+        '
+        'sbpTime
+        '
+        resources.ApplyResources(Me.sbpTime, "sbpTime")
+        '
+        'mnuCommonTest
+        '
+        resources.ApplyResources(Me.mnuCommonTest, "mnuCommonTest")
+        '
+        'mnuMaintenance
+        '
+        resources.ApplyResources(Me.mnuMaintenance, "mnuMaintenance")
+        '
+        'mnuDeactivatePNRanges
+        '
+        resources.ApplyResources(Me.mnuDeactivatePNRanges, "mnuDeactivatePNRanges")
+        '
+        'frmMain
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+        ' The form is hidden and shown again after the new resources are applied, and a fresh
+        ' tooltip fade is started.
+        Me.Hide()
+
+        MyBase.Show()
+
+        Dim tooltipThread As New System.Threading.Thread(AddressOf PaintTooltip)
+        tooltipThread.Start()
+
+    End Sub
+
+    Private Delegate Sub pctOnline_ChangeTag_Delegated()
+    Private Sub pctOnline_ChangeTag()
+        If pctOnline.InvokeRequired Then
+            pctOnline.Invoke(New pctOnline_ChangeTag_Delegated(AddressOf pctOnline_ChangeTag))
+        Else
+            pctOnline.Tag = Test()
+        End If
+    End Sub
+
+    Private Delegate Sub Set_sbpInfo_Text_Delegate()
+    Private Sub Set_sbpInfo_Text()
+        If SBar.InvokeRequired Then
+            SBar.Invoke(New Set_sbpInfo_Text_Delegate(AddressOf Set_sbpInfo_Text))
+        Else
+            sbpInfo.Text = ""
+        End If
+    End Sub
+
+    Private Delegate Sub Set_pctWarning_Visible_Delegate()
+    Private Sub Set_pctWarning_Visible()
+        If pctWarning.InvokeRequired Then
+            pctWarning.Invoke(New Set_pctWarning_Visible_Delegate(AddressOf Set_pctWarning_Visible))
+        Else
+            pctWarning.Visible = DataSendingNeeded()
+        End If
+    End Sub
+
+    Private Delegate Sub Set_lnkDotNetInstall_Visible_Delegate()
+
+    ''' <summary>
+    ''' Runs the transfer first, so the warning icon reflects the state after sending. The helpers
+    ''' below marshal to the UI thread, so this can run off it.
+    ''' </summary>
+    Private Sub AutoDataTransfer()
+        StartDataTransfer(False, Nothing, Nothing, False)
+        Set_sbpInfo_Text()
+        Set_pctWarning_Visible()
+        Set_lnkDotNetInstall_Visible()
+    End Sub
+
+    'Adatok felvitele
+    Private Sub custData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles custData.Click
+        Dim dlg As New frmCustomerData
+        dlg.ShowDialog(Me)
+        ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
+        dlg.Dispose()
+    End Sub
+
+    'Kilépés
+    Private Sub exitItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exitItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub PS_ErrorMsg(sender As Object, e As GetPrintData.ErrorOccurredEventHandler_Argument)
+        If e.Type = GetPrintData.ErrorOccurredEventHandler_Argument.MessageType.Error Then
+            ' Errors are shown in red, other messages in the form's own colour. Refresh paints the
+            ' text at once, even while the scan is still being processed.
+            lblSPStatus.ForeColor = Color.Red
+        Else
+            lblSPStatus.ForeColor = ForeColor
+        End If
+        lblSPStatus.Text = e.Message
+        lblSPStatus.Refresh()
+    End Sub
+
+    Private Sub networkAvailabilityChanged(sender As Object, e As System.Net.NetworkInformation.NetworkAvailabilityEventArgs)
+        ' When the network is lost the state goes offline at once without a test. When it returns,
+        ' a full Test decides.
+        If Not e.IsAvailable Then
+            pctOnline.Tag = False
+        Else
+            pctOnline_ChangeTag()
+        End If
+    End Sub
+
+    'Nyelv megváltoztatásához.
+    Private Sub setLangItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles setLangItem.Click
+        Dim selLangDlg As New frmSelLang
+        selLangDlg.ShowDialog(Me)
+    End Sub
+
+    'Törlési jelszó engedélyezése, elutasítása.
+    Private Sub addDelPwdItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addDelPwdItem.Click
+        Dim delPwdDlg As New frmDeletePwd
+        delPwdDlg.ShowDialog(Me)
+    End Sub
+
+    'A cég címszámait kezelő dialógusablak megjelenítése.
+    Private Sub pnumbersItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnumbersItem.Click
+        Dim PNdlg As New frmParcelNum
+        ' The Tag tells the dialog that it was opened from the menu.
+        PNdlg.Tag = "FromMenu"
+        PNdlg.ShowDialog(Me)
+    End Sub
+
+    'Címkék létrehozása.
+    Private Sub createItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles createItem.Click
+        Dim createDialog As New frmCreate()
+        Me.AddOwnedForm(createDialog)
+        ' The dialog is non-modal and owned, so it stays above the main form and follows it
+        ' through Form1_Resize. The main form's controls are disabled while it is open.
+        EnableCtrls(Me, False)
+        createDialog.Show()
+    End Sub
+
+    Private Sub mnuUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    'Másodpercek frissítése.
+    Private Sub tmrMain_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrMain.Tick
+        sbpTime.Text = Format(Now, "HH:mm:ss")
+        sbpDate.Text = Format(Now, "Long Date")
+
+        If IsNothing(pctOnline.Tag) Then Exit Sub
+        ' Tag holds the online state and is converted to Boolean here. The designer starts it as
+        ' "0", which converts to False, so the form shows Offline until the first test.
+        Dim isOnline As Boolean = pctOnline.Tag
+
+        Dim onlineStr As String = IIf(isOnline, "Online", "Offline")
+        ' The image and colours are reloaded only when the state changes, not on every one-second
+        ' tick.
+        If lblOnline.Text <> onlineStr Then
+            SetResImg(pctOnline, LCase(onlineStr))
+            lblOnline.Text = onlineStr
+            lblOnline.ForeColor = IIf(isOnline, Color.LimeGreen, Color.FromArgb(255, 0, 0))
+            imgOnline = ResMan.GetObject(IIf(isOnline, "ok", "x"))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Owned forms are shown or hidden together with the main form as it is restored or minimized.
+    ''' </summary>
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.WindowState <> FormWindowState.Minimized Then
+            ManageOwnedForms(Me, True)
+        Else
+            ManageOwnedForms(Me, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Each toolbar button is a static picture with an animated picture stacked on it. MouseEnter
+    ''' on the static one brings the animated one to the front. Leave and MouseUp on the animated
+    ''' one put the static one back.
+    ''' </summary>
+    Private Sub Pictures_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pctHomeAni.MouseDown, pctDatabaseAni.MouseDown, pctSendDataAni.MouseDown, pctPrintAni.MouseDown, pctPrintListAni.MouseDown
+        sender.BorderStyle = BorderStyle.Fixed3D
+    End Sub
+
+    Private Sub Pictures_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pctHomeAni.MouseUp, pctDatabaseAni.MouseUp, pctSendDataAni.MouseUp, pctPrintAni.MouseUp, pctPrintListAni.MouseUp
+        sender.BorderStyle = BorderStyle.None
+        ' The static picture is restored before the action runs. The Home button closes the main
+        ' form.
+        If sender Is pctPrintAni Then
+            pctPrint.BringToFront()
+            createItem_Click(Nothing, Nothing)
+        ElseIf sender Is pctPrintListAni Then
+            pctPrintList.BringToFront()
+            createListItem_Click(Nothing, Nothing)
+        ElseIf sender Is pctDatabaseAni Then
+            pctDatabase.BringToFront()
+            custData_Click(Nothing, Nothing)
+        ElseIf sender Is pctHomeAni Then
+            pctHome.BringToFront()
+            exitItem_Click(Nothing, Nothing)
+        ElseIf sender Is pctSendDataAni Then
+            pctSendData.BringToFront()
+            mnuAplExport_Click(Nothing, Nothing)
+        End If
+    End Sub
+
+    Private Sub Pictures_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pctHomeAni.MouseLeave, pctDatabaseAni.MouseLeave, pctSendDataAni.MouseLeave, pctPrintAni.MouseLeave, pctPrintListAni.MouseLeave
+        sender.BorderStyle = BorderStyle.None
+        If sender Is pctPrintAni Then
+            pctPrint.BringToFront()
+        ElseIf sender Is pctPrintListAni Then
+            pctPrintList.BringToFront()
+        ElseIf sender Is pctDatabaseAni Then
+            pctDatabase.BringToFront()
+        ElseIf sender Is pctHomeAni Then
+            pctHome.BringToFront()
+        ElseIf sender Is pctSendDataAni Then
+            pctSendData.BringToFront()
+        End If
+    End Sub
+
+    Private Sub Pictures_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pctHome.MouseEnter, pctDatabase.MouseEnter, pctSendData.MouseEnter, pctPrint.MouseEnter, pctPrintList.MouseEnter
+        If sender Is pctPrint Then
+            pctPrintAni.BringToFront()
+        ElseIf sender Is pctPrintList Then
+            pctPrintListAni.BringToFront()
+        ElseIf sender Is pctDatabase Then
+            pctDatabaseAni.BringToFront()
+        ElseIf sender Is pctHome Then
+            pctHomeAni.BringToFront()
+        ElseIf sender Is pctSendData Then
+            pctSendDataAni.BringToFront()
+        End If
+    End Sub
+
+    Private Sub frmMain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        For Each subform As Form In Me.OwnedForms
+            ' A click on the main form restores minimized owned forms and brings them forward.
+            If subform.WindowState = FormWindowState.Minimized Then subform.WindowState = FormWindowState.Normal
+            subform.Activate()
+        Next
+    End Sub
+
+    'Verzió információ
+    Private Sub mnuVerInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVerInfo.Click
+        Dim newsDialog As New frmNews
+        newsDialog.ShowDialog(Me)
+    End Sub
+
+    'Segítség
+    Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
+        ShowHelp("")
+    End Sub
+
+    'Címkék kinyomtatása
+    Private Sub mnuListForPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuListForPrint.Click
+        ' A new form replaces the stored reference each time, so only the latest one is refreshed
+        ' after imports.
+        refListForPrint2 = New FrmListForPrint2()
+        AddOwnedForm(refListForPrint2)
+        EnableCtrls(Me, False)
+        refListForPrint2.Show()
+    End Sub
+
+    'Kliens emailekkel kapcsolatos beállítások
+    Private Sub mnuSendClientEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSendClientEmail.Click
+        Dim dlg As New frmSendClientEmail
+        dlg.ShowDialog(Me)
+    End Sub
+
+    'Kliens SMS küldés.
+    Private Sub mnuSendClientSMS_Click(sender As Object, e As EventArgs) Handles mnuSendClientSMS.Click
+        Dim dlg As New frmSendClientSMS
+        dlg.ShowDialog(Me)
+    End Sub
+
+    'Tracking and Tracing
+    Private Sub mnuTT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTT.Click
+        Dim descDlg As New frmTrackAndTrace()
+        Me.AddOwnedForm(descDlg)
+        EnableCtrls(Me, False)
+        descDlg.Show()
+    End Sub
+
+    'Címkelista kinyomtatása.
+    Private Sub mnuPrintCodList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintCodList.Click
+        Dim repDialog As New frmLabelList
+        With repDialog
+            ' The report definition path is passed to the dialog in its Tag.
+            .Tag = Application.StartupPath & "\Reports\Report0.xml"
+            .ShowDialog(Me)
+            .Dispose()
+        End With
+    End Sub
+
+    'Adatok generálása ctrl+c-ből.
+    Private Sub mnuCtrlScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCtrlScan.Click
+        Using dlg As New frmCtrlScan
+            dlg.ShowDialog(Me)
+        End Using
+    End Sub
+
+    'Tooltipek kirajzolását elindító eljárás.
+    Private Sub tmrTooltip_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrTooltip.Tick
+        Dim tooltipThread As New System.Threading.Thread(AddressOf PaintTooltip)
+        tooltipThread.Start()
+    End Sub
+
+    Private Sub pctTooltip_Click(sender As Object, e As EventArgs) Handles pctTooltip.Click
+        Dim tooltipThread As New System.Threading.Thread(AddressOf PaintTooltip)
+        tooltipThread.Start()
+    End Sub
+
+    'Frissítés a tempstat.xml fájlba. 5 percenként.
+    Private Sub tmrUpdateSt_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrUpdateSt.Tick
+        ' A Thread object can be started only once, and a second Start throws. So the timer is
+        ' stopped first. Restarting it needs a fresh UpdateStThread.
+        tmrUpdateSt.Stop()
+        UpdateStThread.Start()
+    End Sub
+
+    Private Sub pctOnline_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pctOnline.MouseEnter
+        pctOnline.Refresh()
+    End Sub
+
+    Private Sub mnuPickupReq_Click(sender As Object, e As EventArgs) Handles mnuPickupReq.Click
+        Dim f As New frmPickupReq
+        f.ShowDialog(Me)
+    End Sub
+
+    Private Sub pctOnline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pctOnline.Click
+        ShowHelp("#OfflineOnline")
+    End Sub
+
+    Private Sub lblOnline_Click(sender As Object, e As EventArgs) Handles lblOnline.Click
+        pctOnline_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub mnuCommonTest_Click(sender As Object, e As EventArgs) Handles mnuCommonTest.Click
+        ' After the test dialog closes, the online state is checked again at once instead of
+        ' waiting for the 30-minute tmrOnline tick.
+        frmCommonTest.ShowDialog(Me)
+        tmrOnline_Tick(Nothing, Nothing)
+    End Sub
+
+    Private Sub tmrOnline_Tick(sender As Object, e As EventArgs) Handles tmrOnline.Tick
+        Dim tmpTread As New Threading.Thread(AddressOf pctOnline_ChangeTag)
+        tmpTread.Start()
+    End Sub
+
+    Private Sub btnSP_Click(sender As Object, e As EventArgs) Handles btnSP.Click
+        processScan()
+    End Sub
+
+    Private Sub txtSPValue_KeyUp(sender As Object, e As KeyEventArgs) Handles txtSPValue.KeyUp
+        ' Enter in the scan box does the same as the button.
+        If e.KeyCode = Keys.Enter Then
+            processScan()
+        End If
+    End Sub
+
+    Private Sub pctSendData_Click(sender As Object, e As EventArgs) Handles pctSendData.Click
+    End Sub
+
+    Private Sub mnuDeactivatePNRanges_Click(sender As Object, e As EventArgs) Handles mnuDeactivatePNRanges.Click
+        Using lgn As New FrmLogin(False, True)
+            If lgn.ShowDialog(Me) = DialogResult.OK Then
+                ' Nothing is deactivated when the login returns an empty password.
+                If Not String.IsNullOrEmpty(lgn.Password) Then
+                    deleteParcelNumberRanges(lgn.Password)
+                End If
+            End If
+        End Using
+    End Sub
+
+    Private Sub tmrDataImport_Tick(sender As Object, e As EventArgs) Handles tmrDataImport.Tick
+        ' Checks the import folder by polling, in addition to the watcher's own events.
+        FileSystemWatcher.Instance.ManualCheck()
+    End Sub
+
+    Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles mnuSendClientEmail2.Click
+        Using f As New FrmSendEmails
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub pctLogo_Click(sender As Object, e As EventArgs) Handles pctLogo.Click
+
+    End Sub
+
+    Private Sub tmrUpdateApp_Tick(sender As Object, e As EventArgs) Handles tmrUpdateApp.Tick
+        If Not DotNetVersionInfo.IsProperlyVersion Then Exit Sub
+        ' After lnkNewUpdate has been shown, for a found update or a download error, the hourly
+        ' check no longer runs. The tours database update below still runs on every tick.
+        If Not lnkNewUpdate.Visible Then
+            checkUpdateAsync()
+        End If
+        ToursUtil.This.UpdateToursDatabase_Async()
+    End Sub
+
+    Private Sub checkUpdateAsync()
+        If Not DotNetVersionInfo.IsProperlyVersion Then Exit Sub
+        ' A new Updater is created for each check, and the handlers are attached to that instance.
+        appUpdater = New Updater
+        AddHandler appUpdater.ErrorOccured, AddressOf updater_ErrorOccured
+        AddHandler appUpdater.UpdateDone, AddressOf updater_UpdateDone
+        AddHandler appUpdater.ForcedUpdate, AddressOf updater_ForcedUpdate
+
+        appUpdater.Start_Async()
+
+    End Sub
+
+    Private Delegate Sub updater_UpdateDone_del(ByVal newApplicationAvailable As Boolean)
+
+    Private Delegate Sub updater_ForcedUpdate_del(ByVal reason As ForcedUpdateReason)
+    ''' <summary>
+    ''' A forced update starts a countdown instead of updating at once. tmrForcedUpdate ticks every
+    ''' 500 ms and adds one Step until the bar is full. With the default Maximum 100 and Step 10,
+    ''' that is 10 ticks, about 5 seconds. The updater can raise this from another thread, so it is
+    ''' marshalled through lnkNewUpdate.
+    ''' </summary>
+    Private Sub updater_ForcedUpdate(reason As ForcedUpdateReason)
+        If lnkNewUpdate.InvokeRequired Then
+            lnkNewUpdate.Invoke(New updater_ForcedUpdate_del(AddressOf updater_ForcedUpdate), reason)
+        Else
+            pbarForcedUpdate.Visible = True
+            tmrForcedUpdate.Enabled = True
+        End If
+    End Sub
+
+    Private Sub tmrForcedUpdate_Tick(sender As Object, e As EventArgs) Handles tmrForcedUpdate.Tick
+        ' The timer stays enabled after the bar fills, so this guard stops DoUpdate from being
+        ' called on every later tick. Maximum must be a multiple of Step above the starting Value.
+        ' Otherwise the equality below is never hit, and ProgressBar throws when Value is set past
+        ' Maximum.
+        If pbarForcedUpdate.Value = pbarForcedUpdate.Maximum Then Exit Sub
+        pbarForcedUpdate.Value += pbarForcedUpdate.Step
+        If pbarForcedUpdate.Value = pbarForcedUpdate.Maximum Then
+            Updater.DoUpdate(True)
+        End If
+    End Sub
+
+    Private Delegate Sub updater_ErrorOccured_del(ByVal sender As Updater, ByVal ex As Exception)
+    Private Sub updater_ErrorOccured(ByVal sender As Updater, ByVal ex As Exception)
+        If lnkNewUpdate.InvokeRequired Then
+            lnkNewUpdate.Invoke(New updater_ErrorOccured_del(AddressOf updater_ErrorOccured), sender, ex)
+        Else
+            ' The full exception is logged. The link shows only the message, and clicking it
+            ' starts the update.
+            Log.This.LogError("LiveUpdate", ex.ToString)
+            lnkNewUpdate.Text = "Unable to download update! " & ex.Message
+            lnkNewUpdate.Show()
+        End If
+    End Sub
+
+    Private Sub lnkNewUpdate_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNewUpdate.LinkClicked
+        Update.Updater.DoUpdate(True)
+    End Sub
+
+    Private Sub mnuSearchForUpdate_Click(sender As Object, e As EventArgs) Handles mnuSearchForUpdate.Click
+        showInfoIfNoUpdate = True
+        checkUpdateAsync()
+    End Sub
+
+    Private Sub mnuUpdateCOD_Click(sender As Object, e As EventArgs) Handles mnuUpdateCOD.Click
+        Dim f As New frmUpdateCOD
+        f.ShowDialog(Me)
+    End Sub
+
+    Private Sub MenuItem2_Click_1(sender As Object, e As EventArgs) Handles MenuItem2.Click
+        Dim td As String = "http://weboffice.parcel-carrier.example/QDR"
+        ' Only HU, SK and HR get a country page. Every other country keeps the default address.
+        Select Case Countries.This.DefaultCountry.CtrCode.ToUpper
+            Case "HU"
+                td = "https://carrier-portal.example/HU/hu/kapcsolat/reklamacio"
+            Case "SK"
+                td = "https://carrier-portal.example/SK/sk/reklamacie"
+            Case "HR"
+                td = "https://carrier-portal.example/HR/hr/poslovni-korisnici/savjeti-za-otpremu"
+            Case Else
+        End Select
+        Process.Start(td)
+    End Sub
+
+    Private Sub MenuItem9_Click(sender As Object, e As EventArgs) Handles MenuItem9.Click
+        Dim td As String = "http://online.parcel-carrier.example/index.php?page=subindex.php%3Fmodule%3Duserrequests%26controller%3Dclaim%26cmd%3DformPage"
+        Select Case Countries.This.DefaultCountry.CtrCode.ToUpper
+            Case "HU"
+                td = "https://carrier-portal.example/HU/hu/kapcsolat/reklamacio"
+            Case "SK"
+                td = "https://carrier-portal.example/SK/sk/reklamacie"
+            Case "HR"
+                td = "https://carrier-portal.example/HR/hr/poslovni-korisnici/savjeti-za-otpremu"
+            Case Else
+        End Select
+        Process.Start(td)
+    End Sub
+
+    Private Sub mnuPNRangeOrder_Click(sender As Object, e As EventArgs) Handles mnuPNRangeOrder.Click
+        Dim f As New frmPNRangeOrder
+        f.ShowDialog(Me)
+    End Sub
+
+    Private Sub tmrCheckClient_Tick(sender As Object, e As EventArgs) Handles tmrCheckClient.Tick
+        ' A new client check is not started while the previous one is still running.
+        If CCThread.ThreadState = Threading.ThreadState.Running Then
+            Exit Sub
+        End If
+        CCThread = New Threading.Thread(AddressOf Clients.CheckDataAndLock)
+        CCThread.Start()
+    End Sub
+
+    Private Sub lnkDotNetInstall_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDotNetInstall.LinkClicked
+        Process.Start("http://go.microsoft.com/fwlink/?LinkId=397707")
+        lnkDotNetInstall.Visible = False
+        DotNetVersionInfo.Clear()
+    End Sub
+
+    Private Sub MenuItem10_Click(sender As Object, e As EventArgs) Handles MenuItem10.Click
+        LinkToClientRegion("http://weboffice.parcel-carrier.example/qdr/connectclient/entrycustoms?ctrcode={0}", "")
+    End Sub
+End Class

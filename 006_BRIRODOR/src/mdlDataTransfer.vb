@@ -1,0 +1,115 @@
+Imports System.IO
+Imports BRIRODOR.WSC
+Imports BRIRODOR.Utility
+
+Module mdlDataTransfer
+
+    Dim WithDlg As Boolean = False
+    ''' <summary>
+    ''' Val gives 0 for empty or non-numeric text, so only a nonzero number turns this on. The value
+    ''' is read once per run.
+    ''' </summary>
+    Dim WeightReq As Boolean = Val(mdlXml.GetXmlAttr("Routing", "SendWeight", "", "")) <> 0
+    Dim OKParcels As String
+    Dim pcls_smsSent As List(Of String)
+    Dim TimeStamp As String
+
+    Private dataTransferLocker As New Object
+    ''' <param name="selectedParcels">List of parcel numbers that will be send. If Nothing, use all packages.</param>
+    Public Function StartDataTransfer(ByVal ShowDlg As Boolean, Optional ownerFrm As Form = Nothing, Optional selectedParcels As Long() = Nothing, Optional hasEmergency As Boolean = False) As Boolean
+        ' Whole transfers run one at a time, so two calls never use the shared temporary folder
+        ' together.
+        SyncLock dataTransferLocker
+            Return StartDataTransfer_locked(ShowDlg, ownerFrm, selectedParcels, hasEmergency)
+        End SyncLock
+    End Function
+
+    Private Sub clearTmpFiles()
+        ' Deletes every file in the folder, whatever its type.
+        TryKill(Directory.GetFiles(DataSendingTmpFolder))
+    End Sub
+
+    Private _dataSendingTmpFolder As String = Nothing
+    ''' <summary>
+    ''' Gets the directory for storing temporary files needed for packge data sending.
+    ''' </summary>
+    Public ReadOnly Property DataSendingTmpFolder() As String
+        Get
+            ' The path is built and the folder created only on first access.
+            If IsNothing(_dataSendingTmpFolder) Then
+                _dataSendingTmpFolder = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "BRIRODOR Connect"), "DataSendingTmp")
+                If Not Directory.Exists(_dataSendingTmpFolder) Then
+                    Try
+                        Directory.CreateDirectory(_dataSendingTmpFolder)
+                    Catch ex As Exception
+                        MsgBox(String.Format("Unable to create temporary directory {0} for datansending!", _dataSendingTmpFolder), MsgBoxStyle.Critical, "Error")
+                        Return Nothing
+                    End Try
+                End If
+            End If
+            Return _dataSendingTmpFolder
+        End Get
+    End Property
+
+
+    Private Function zipXMLFiles() As Boolean
+
+        Dim tmpFiles = Directory.GetFiles(mdlDataTransfer.DataSendingTmpFolder, "*.xml")
+
+        For i = 0 To tmpFiles.Length - 1
+            ' Each name.xml becomes name.zip beside it, and the xml is deleted only after its zip
+            ' succeeds. The first failure returns False and leaves the remaining xml files
+            ' unzipped.
+            If ZipUtil.ZipFile(tmpFiles(i), Path.Combine(Path.GetDirectoryName(tmpFiles(i)), Path.GetFileNameWithoutExtension(tmpFiles(i)) & ".zip")) Then
+                Common.TryKill(tmpFiles(i))
+
+            Else : Return False
+
+            End If
+        Next
+
+        Return True
+
+    End Function
+
+    Public Function PutToFtp(MyFiles() As String) As Boolean
+        SyncLock putToFtpLocker
+            Return PutToFtp_locked(MyFiles)
+        End SyncLock
+    End Function
+
+    Public Sub CreateKey()
+        TryKill(Application.StartupPath & "\_")
+        Dim Lines = Split("PuTTY-User-Key-File-2: ssh-dss#Encryption: aes256-cbc#Comment: imported-openssh-key#Public-Lines: 10#<PUBLIC_KEY_LINES>#Private-Lines: 1#<PRIVATE_KEY_LINE>#Private-MAC: <PRIVATE_MAC>", "#")
+        For Each line In Lines
+            AddRowToFile(Application.StartupPath & "\_", line, Nothing, True, True)
+        Next
+        IO.File.SetAttributes(Application.StartupPath & "\_", IO.FileAttributes.Hidden)
+    End Sub
+
+    Public Function SendFilesViaHttp(ByVal files As String(), _
+                                     Optional ByVal hasEmergency As Boolean = False) As Boolean
+        ' HTTP sending uses its own lock, separate from FTP, so one HTTP send and one FTP upload
+        ' can run at the same time.
+        SyncLock httpSendingLocker
+            Return SendFilesViaHttp_locked(files, hasEmergency)
+        End SyncLock
+    End Function
+
+    Private Sub phpWebSvcErrHandler(sender As PHPWebService, ex As Exception)
+        ' Formatting the exception writes its full text, including the stack trace.
+        WriteLog(String.Format("SendDataByHttp - {0}", ex))
+    End Sub
+
+    ''' <summary>
+    ''' VB names are case-insensitive, so this is the putToFtpLocker that PutToFtp locks.
+    ''' </summary>
+    Dim puttoftplocker As New Object
+#Region "FTP"
+
+
+    Dim httpSendingLocker As New Object
+
+
+#End Region
+End Module
