@@ -10,7 +10,7 @@ namespace UpdateTool
     static class Program
     {
         static string UPDATE_DIR = Path.Combine(Application.StartupPath, "AppUpdate");
-        static string BACKUP_DIR = Path.Combine(Application.StartupPath, @"AppUpdate\Backup");
+        static string BACKUP_DIR = Path.Combine(UPDATE_DIR, "Backup");
         private const int EXEWAIT_TIMEOUT = 15;// in seconds
 
         [STAThread]

@@ -1,4 +1,3 @@
-using BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.IncomingMoney;
 using System.ComponentModel;
 using System;
 using System.Collections.Generic;
@@ -6,9 +5,6 @@ using System.Linq;
 using System.IO;
 using System.Xml.Serialization;
 using BRIRODOR.Utility;
-using BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.Parcels;
-using BRIRODOR.Common.Resources;
-using BRIRODOR.DalveTor.ServiceData.Common.DTOs.Encoding;
 namespace BRIRODOR
 {
     /// <summary>

@@ -1,4 +1,3 @@
-using BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.Parcels;
 using System.Windows.Forms;
 using System;
 using BRIRODOR.Utility;

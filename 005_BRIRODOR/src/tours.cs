@@ -7,7 +7,6 @@ using System.Xml;
 using BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.MasterData;
 using BRIRODOR.Utility;
 using BRIRODOR.Controls;
-using BRIRODOR.DalveTor.ServiceData.APIDTOs.Login;
 
 
 [System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038")]

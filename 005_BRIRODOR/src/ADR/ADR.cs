@@ -7,7 +7,6 @@ namespace BRIRODOR.ADR
     using System.Web.Services;
     using System.Web.Services.Protocols;
     using System;
-    using BRIRODOR.DAL;
     using BRIRODOR.Utility;
     using System.IO;
     using BRIRODOR.Cities;

@@ -11,9 +11,6 @@ namespace BRIRODOR.Cities
     using System.Linq;
     using BRIRODOR.Utility;
     using System.IO;
-    using BRIRODOR.DAL;
-    using Chilkat;
-    using BRIRODOR.VB;
     using System.Windows.Forms;
 
     public class CitiesDB

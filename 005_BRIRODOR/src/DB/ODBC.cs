@@ -2,7 +2,7 @@ using System;
 using System.Data;
 using System.Data.Odbc;
 using System.Windows.Forms;
-using BRIRODOR.AppSettings;
+using static BRIRODOR.AppSettings;
 using BRIRODOR.Utility;
 
 namespace BRIRODOR.DB

@@ -1,9 +1,6 @@
 using System;
-using BRIRODOR.Entity;
 using BRIRODOR.Utility;
 using System.Data;
-using BRIRODOR.Parcel;
-using BRIRODOR.Services.Common;
 using BRIRODOR.WSC;
 
 

@@ -8,9 +8,7 @@ namespace BRIRODOR.Services
   using System.Windows.Forms;
   using DataTypes;
   using DTU;
-  using CS_IBase.IBase;
   using Utility;
-  using VB_IBase.IBase;
   using System.Diagnostics;
 
   [Serializable]

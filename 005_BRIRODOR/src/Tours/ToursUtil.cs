@@ -7,7 +7,6 @@ using System.Threading;
 using System.Windows.Forms;
 using System.Data;
 using BRIRODOR.DalveTor;
-using BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.ClientData;
 using BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.MasterData;
 using BRIRODOR.Update;
 using BRIRODOR.Utility;

@@ -1,0 +1,9 @@
+#!/usr/bin/env bash
+# Starts on this machine what BRIRODOR.exe and its tests need: the local MariaDB (reached through
+# unixODBC and odbc-mariadb). Safe to run again when they already run.
+set -u
+if ! mysqladmin ping --silent >/dev/null 2>&1; then
+  (service mariadb start || service mysql start) >/dev/null 2>&1 || { mysqld_safe --bind-address=127.0.0.1 >/dev/null 2>&1 & }
+  for i in $(seq 1 30); do mysqladmin ping --silent >/dev/null 2>&1 && break; sleep 1; done
+fi
+mysqladmin ping --silent || { echo "MariaDB did not start" >&2; exit 1; }
