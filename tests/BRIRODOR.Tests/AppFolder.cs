@@ -1,11 +1,17 @@
 using System;
 using System.Diagnostics;
 using System.IO;
+using System.Reflection;
 using System.Threading;
+using Xunit;
 
 namespace BRIRODOR.Tests
 {
-    /// <summary>The program folder that the build fills (bin/ at the repository root), and runs of its programs under Mono.</summary>
+    /// <summary>
+    /// The program folder that the build fills (bin/ at the repository root), and runs of programs in it under Mono.
+    /// The program reads its files from Application.StartupPath, which under the test host is the runner's folder:
+    /// InProgram runs a test body in a process of this test exe started from the program folder instead.
+    /// </summary>
     static class AppFolder
     {
         public static readonly string Dir = find();
@@ -23,6 +29,49 @@ namespace BRIRODOR.Tests
             string dir = Path.Combine(Path.GetTempPath(), "brirodor-test-" + Guid.NewGuid().ToString("N"));
             Directory.CreateDirectory(dir);
             return dir;
+        }
+
+        /// <summary>Runs the public static method body of type T in a process started from the program folder; fails with its error.</summary>
+        public static void InProgram<T>(string body, int timeoutMs = 120000)
+        {
+            string self = new Uri(typeof(AppFolder).Assembly.CodeBase).LocalPath;
+            string link = Path.Combine(Dir, "BRIRODOR.Tests.exe");
+            using (var ln = Process.Start(new ProcessStartInfo("ln", "-sf \"" + self + "\" \"" + link + "\"") { UseShellExecute = false }))
+                ln.WaitForExit();
+            var psi = new ProcessStartInfo("mono", "\"" + link + "\" " + typeof(T).FullName + " " + body)
+            {
+                UseShellExecute = false,
+                RedirectStandardError = true,
+                WorkingDirectory = Dir,
+            };
+            psi.EnvironmentVariables["MONO_IOMAP"] = "all";
+            psi.EnvironmentVariables["BRIRODOR_TESTS_DIR"] = Path.GetDirectoryName(self);
+            using (var p = Process.Start(psi))
+            {
+                string err = p.StandardError.ReadToEndAsync().Result;
+                if (!p.WaitForExit(timeoutMs)) { p.Kill(); throw new TimeoutException(body); }
+                Assert.True(p.ExitCode == 0, body + " failed in the program folder:\n" + err);
+            }
+        }
+
+        [STAThread]
+        static int Main(string[] args)
+        {
+            AppDomain.CurrentDomain.AssemblyResolve += (s, e) =>
+            {
+                string file = Path.Combine(Environment.GetEnvironmentVariable("BRIRODOR_TESTS_DIR"), new AssemblyName(e.Name).Name + ".dll");
+                return File.Exists(file) ? Assembly.LoadFrom(file) : null;
+            };
+            try
+            {
+                typeof(AppFolder).Assembly.GetType(args[0], true).GetMethod(args[1]).Invoke(null, null);
+                return 0;
+            }
+            catch (TargetInvocationException ex)
+            {
+                Console.Error.WriteLine(ex.InnerException);
+                return 1;
+            }
         }
 
         /// <summary>Runs exe under Mono in its own folder; when dismissTitle is given, presses Return on the first window of that title.</summary>
