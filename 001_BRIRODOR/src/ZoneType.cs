@@ -12,6 +12,11 @@ namespace BRIRODOR
         EF = 4, 
         EK = 5, 
         EU = 6,
-        NonEU = 7        
+        NonEU = 7,
+        // The names the VB forms and Holidays use for the same zones.
+        National = HU_SK,
+        euro = EE,
+        eurobusiness = EF,
+        interlines = EK
     }
 }

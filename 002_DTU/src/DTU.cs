@@ -5,6 +5,14 @@ namespace DTU
 	using System;
 
 	/// <summary>
+	/// Where the data comes from; sent as its number in DTU.DataSource.
+	/// </summary>
+	public enum ServiceMode
+	{
+		OLMAXDB
+	}
+
+	/// <summary>
 	/// Root of the exchange document, holding shipments and pickup requests together in one
 	/// payload.
 	/// </summary>

@@ -28,6 +28,9 @@ namespace DTU
     {
         INFO = 0,
         CONTENT = 1,
-        PID = 2
+        PID = 2,
+        SMSText = 3,
+        ServiceCode = 4,
+        ExtraCover = 5
     }
 }

@@ -9,6 +9,11 @@ namespace BRIRODOR.Print
         L2x2 = 0,
         L4x1 = 1,
         NotA4 = 2,
-        NotSet = 3
+        NotSet = 3,
+        // The A4 printer types of FrmListForPrint2; None is the unset field value 0.
+        None = 0,
+        A4 = L2x2,
+        A4_K = L4x1,
+        CSVOnly = NotA4
     }
 }

@@ -498,4 +498,80 @@ namespace BRIRODOR.Services
       }
     }
   }
+
+  [Serializable]
+  [System.CodeDom.Compiler.GeneratedCode("xsd", "2.0.50727.3038")]
+  [DebuggerStepThrough]
+  [System.ComponentModel.DesignerCategory("code")]
+  [XmlType(AnonymousType = true)]
+  public class SDSItem
+  {
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string CtrCode { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public byte From { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public byte To { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public byte Min { get; set; }
+  }
+
+  [Serializable]
+  [System.CodeDom.Compiler.GeneratedCode("xsd", "2.0.50727.3038")]
+  [DebuggerStepThrough]
+  [System.ComponentModel.DesignerCategory("code")]
+  [XmlType(AnonymousType = true)]
+  public class servicesDDS
+  {
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public byte MaxDays { get; set; }
+  }
+
+  [Serializable]
+  [System.CodeDom.Compiler.GeneratedCode("xsd", "2.0.50727.3038")]
+  [DebuggerStepThrough]
+  [System.ComponentModel.DesignerCategory("code")]
+  [XmlType(AnonymousType = true)]
+  public class SMSItem
+  {
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string CtrCode { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string AreaCode { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string OpCodes { get; set; }
+  }
+
+  [Serializable]
+  [System.CodeDom.Compiler.GeneratedCode("xsd", "2.0.50727.3038")]
+  [DebuggerStepThrough]
+  [System.ComponentModel.DesignerCategory("code")]
+  [XmlType(AnonymousType = true)]
+  public class PSS_PRS
+  {
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string CtrCode { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string LatestHour_Nat { get; set; }
+
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string LatestHour_Int { get; set; }
+  }
+
+  [Serializable]
+  [System.CodeDom.Compiler.GeneratedCode("xsd", "2.0.50727.3038")]
+  [DebuggerStepThrough]
+  [System.ComponentModel.DesignerCategory("code")]
+  [XmlType(AnonymousType = true)]
+  public class PickupReq
+  {
+    [System.Xml.Serialization.XmlAttributeAttribute()]
+    public string CtrCode { get; set; }
+  }
 }

@@ -34,6 +34,7 @@ namespace BRIRODOR.DalveTor.ServiceData.ConnectAPIDTOs.MasterData
     {
         Odd = 0x1,
         Even = 0x2,
-        Both = Odd | Even
+        Both = Odd | Even,
+        Any = Both
     }
 }
