@@ -7,3 +7,10 @@ if ! mysqladmin ping --silent >/dev/null 2>&1; then
   for i in $(seq 1 30); do mysqladmin ping --silent >/dev/null 2>&1 && break; sleep 1; done
 fi
 mysqladmin ping --silent || { echo "MariaDB did not start" >&2; exit 1; }
+# The user BRIRODOR.exe connects as (config.xml Database), with the password constant DBPWD of
+# mdlMain.vb as it stands, allowed every database whose name starts with brirodor: the program
+# creates its own on first start, and the tests one each.
+pwd=$(sed -n 's/.*Const DBPWD = "\(.*\)".*/\1/p' "$(dirname "$0")/../006_BRIRODOR/src/mdlMain.vb")
+for h in localhost 127.0.0.1; do
+  mysql -e "CREATE USER IF NOT EXISTS 'brirodor'@'$h' IDENTIFIED BY '$pwd'; GRANT ALL PRIVILEGES ON \`brirodor%\`.* TO 'brirodor'@'$h';" || exit 1
+done

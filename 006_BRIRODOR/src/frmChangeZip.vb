@@ -25,4 +25,19 @@ Public Class frmChangeZip
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' OK closes the dialog through frmChangeZip_Closing, which keeps it open while the zip code
+    ''' does not fit the country and otherwise leaves the formatted code in Tag.
+    ''' </summary>
+    Private Sub btnOK_Click(sender As Object, e As EventArgs)
+        DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub frmChangeZip_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+        If DialogResult <> DialogResult.OK Then Exit Sub
+        e.Cancel = Not CheckZipLength(IsoCode, txtZip.Text)
+        SetErrColor(txtZip, e.Cancel)
+        If Not e.Cancel Then Tag = FormatZipCode(IsoCode, Trim(txtZip.Text))
+    End Sub
 End Class

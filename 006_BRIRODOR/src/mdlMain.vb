@@ -2,8 +2,9 @@ Option Explicit On
 Imports BRIRODOR.DataTypes
 Imports BRIRODOR.Services
 Imports BRIRODOR.Utility
+Imports System.Data.Odbc
 
-Partial Module mdlMain
+Public Partial Module mdlMain
 
     ''' <summary>
     ''' The resource assembly is loaded from the program folder when the module is first used. If it
@@ -880,26 +881,6 @@ Partial Module mdlMain
         End If
     End Function
 
-    ''' <param name="parcelNrs">parcel numbers to duplicate and print</param>
-    ''' <returns>success</returns>
-    Public Function PrintSRSLabel(parcelNrs As List(Of String)) As Boolean
-        Dim parcelNrDuplsPlaceholder As List(Of String)
-        If duplicateParcel(parcelNrs, True, parcelNrDuplsPlaceholder) Then
-            Dim MyPDatas As ParcelData() = Nothing
-            Return PrintLabels(MyPDatas, Nothing, parcelNrDuplsPlaceholder, Nothing, False, Nothing, True)
-        End If
-        Return False
-    End Function
-
-    Public Function PrintSRSLabel(pData As List(Of ParcelData)) As Boolean
-        Dim parcelNrDuplsPlaceholder As List(Of String)
-        If duplicateParcelDataForShopReturn(pData, parcelNrDuplsPlaceholder) Then
-            Dim MyPDatas As ParcelData() = Nothing
-            Return PrintLabels(MyPDatas, Nothing, parcelNrDuplsPlaceholder, Nothing, False, Nothing, True)
-        End If
-        Return False
-    End Function
-
     Public Function GetListOfServices(svcData As DataTable) As SafeDictionary(Of String, String)
         If IsNothing(svcData) Then
             Return New SafeDictionary(Of String, String)
@@ -1194,5 +1175,413 @@ Partial Module mdlMain
         ' The saved code page is chosen by prefix match; an unknown value leaves nothing selected.
         mdlMain.SelectCmbItemByText(cmbCodePage, mdlXml.GetXmlAttr("CsvExport", "CodePage", "", ""))
     End Sub
+
+#Region "Local database"
+    Private dbReady As Boolean = False
+    Private ReadOnly dbLock As New Object
+
+    ''' <summary>
+    ''' Opens a connection to the program's database: config.xml Database/@ConnectionString (ODBC,
+    ''' without the password) and Database/@Name. The first call of the process creates the
+    ''' database and its missing tables from schema.sql. Backslashes in string literals are plain
+    ''' characters, so doubling the quotes (PrepareCharField) is all the quoting SQL text needs.
+    ''' </summary>
+    Public Function OpenDB() As OdbcConnection
+        Dim cs As String = GetXmlAttr("Database", "ConnectionString") & ";PWD=" & DBPWD
+        Dim name As String = "`" & GetXmlAttr("Database", "Name").Replace("`", "``") & "`"
+        SyncLock dbLock
+            If Not dbReady Then
+                Using con As New OdbcConnection(cs)
+                    con.Open()
+                    Dim sqls As New List(Of String) From {"CREATE DATABASE IF NOT EXISTS " & name, "USE " & name}
+                    sqls.AddRange(IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "schema.sql")).Split(";"c).Where(Function(s) s.Trim <> ""))
+                    For Each sql As String In sqls
+                        Using cmd As New OdbcCommand(sql, con)
+                            cmd.ExecuteNonQuery()
+                        End Using
+                    Next
+                End Using
+                dbReady = True
+            End If
+        End SyncLock
+        Dim dbCon As New OdbcConnection(cs & ";DATABASE=" & name.Trim("`"c).Replace("``", "`"))
+        dbCon.Open()
+        Using cmd As New OdbcCommand("SET SESSION sql_mode=CONCAT(@@sql_mode, ',NO_BACKSLASH_ESCAPES')", dbCon)
+            cmd.ExecuteNonQuery()
+        End Using
+        Return dbCon
+    End Function
+
+    ''' <summary>
+    ''' Runs SQL with its ? parameters on DBCon, or on a connection of its own; Fill gets the rows
+    ''' of a query. Returns the affected (or read) row count, -1 on an error, which goes to
+    ''' errors.log, to a message box with ShowErrMsg, and to the caller with ThrowErr. A given
+    ''' connection is closed afterwards with CloseCon.
+    ''' </summary>
+    Private Function runOnDB(SQL As String, Prms As Object(), ShowErrMsg As Boolean, DBCon As OdbcConnection, CloseCon As Boolean, ThrowErr As Boolean, Fill As DataTable) As Integer
+        Dim ownCon As Boolean = IsNothing(DBCon)
+        Try
+            If ownCon Then DBCon = OpenDB()
+            Using cmd As New OdbcCommand(SQL, DBCon)
+                If Not IsNothing(Prms) Then
+                    For Each p As Object In Prms
+                        cmd.Parameters.AddWithValue("?", If(p, DBNull.Value))
+                    Next
+                End If
+                If IsNothing(Fill) Then Return cmd.ExecuteNonQuery()
+                Using da As New OdbcDataAdapter(cmd)
+                    Return da.Fill(Fill)
+                End Using
+            End Using
+        Catch ex As Exception
+            WriteLog("DB - " & ex.Message & " - " & SQL)
+            If ShowErrMsg Then MessageBox.Show(ex.Message, "DB Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If ThrowErr Then Throw
+            Return -1
+        Finally
+            If Not IsNothing(DBCon) AndAlso (ownCon OrElse CloseCon) Then DBCon.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The rows of a query, or Nothing on an error (see runOnDB for the arguments).
+    ''' </summary>
+    Public Function GetDBData(SQL As String, Optional ShowErrMsg As Boolean = True, Optional DBCon As OdbcConnection = Nothing, Optional CloseCon As Boolean = True, Optional ThrowErr As Boolean = False) As DataTable
+        Dim dt As New DataTable
+        If runOnDB(SQL, Nothing, ShowErrMsg, DBCon, CloseCon, ThrowErr, dt) = -1 Then Return Nothing
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' The number of rows the statement changed, -1 on an error. A given connection stays open.
+    ''' </summary>
+    Public Function ExecOnDB(SQL As String, Optional ShowErrMsg As Boolean = True, Optional ThrowErr As Boolean = False, Optional DBCon As OdbcConnection = Nothing) As Integer
+        Return runOnDB(SQL, Nothing, ShowErrMsg, DBCon, False, ThrowErr, Nothing)
+    End Function
+
+    Friend Function dbQuery(SQL As String, ParamArray Prms() As Object) As DataTable
+        Dim dt As New DataTable
+        If runOnDB(SQL, Prms, False, Nothing, True, False, dt) = -1 Then Return Nothing
+        Return dt
+    End Function
+
+    Friend Function dbExec(SQL As String, ParamArray Prms() As Object) As Integer
+        Return runOnDB(SQL, Prms, False, Nothing, True, False, Nothing)
+    End Function
+
+    Private Function _GetNextID(TableName As String, FieldName As String) As Long
+        Dim dt As DataTable = dbQuery("SELECT COALESCE(MAX(" & FieldName & "), 0) + 1 FROM " & TableName)
+        If IsNothing(dt) Then Return -1
+        Return CLng(dt.Rows(0)(0))
+    End Function
+
+    ''' <summary>
+    ''' A text value for SQL text: cut to MaxLen (when above 0), quotes doubled, in quotes; an empty
+    ''' value gives null. Example: O'Neil gives 'O''Neil'.
+    ''' </summary>
+    Public Function PrepareCharField(Value As Object, Optional MaxLen As Integer = 0) As String
+        If IsNothing(Value) OrElse IsDBNull(Value) OrElse Value.ToString = "" Then Return "null"
+        Dim s As String = Value.ToString
+        If MaxLen > 0 AndAlso s.Length > MaxLen Then s = s.Substring(0, MaxLen)
+        Return "'" & s.Replace("'", "''") & "'"
+    End Function
+
+    ''' <summary>
+    ''' A number for SQL text with a '.' separator, whichever of ',' and '.' it came with; 0 when
+    ''' it is not a number. Example: "2,5" gives 2.5.
+    ''' </summary>
+    Public Function MyCDbl_ForSql(Value As Object) As String
+        Dim d As Double
+        If Not Double.TryParse(Convert.ToString(Value).Replace(",", "."), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, d) Then d = 0
+        Return d.ToString(Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Public Function NZ(Value As Object, Optional IfNull As String = "") As String
+        If IsNothing(Value) OrElse IsDBNull(Value) Then Return IfNull
+        Return Value.ToString
+    End Function
+
+    ''' <summary>
+    ''' Parcel numbers are stored as 11 digits, zero-padded. Text that is not a number is returned as
+    ''' it is.
+    ''' </summary>
+    Public Function ParcelNrFormat(ParcelNr As String) As String
+        Dim nr As Long
+        If Not Long.TryParse(Trim(ParcelNr), nr) Then Return ParcelNr
+        Return ParcelNrFormat(nr)
+    End Function
+
+    Public Function ParcelNrFormat(ParcelNr As Long) As String
+        Return ParcelNr.ToString("00000000000")
+    End Function
+#End Region
+
+#Region "Client numbers and parcel numbers"
+    ''' <summary>
+    ''' Client numbers have nine digits (shorter ones are zero-padded in front); the first two name
+    ''' the client's country.
+    ''' </summary>
+    Private ReadOnly ctrCNrs As String() = {"HU36", "CZ20", "SK21", "RO40", "PL48", "SI86", "HR85", "RS81"}
+
+    Public Function CnrToCtrCode(ClientNr As String) As String
+        Dim pre As String = Trim(ClientNr).PadLeft(9, "0"c).Substring(0, 2)
+        Return If(ctrCNrs.FirstOrDefault(Function(c) c.Substring(2) = pre)?.Substring(0, 2), "")
+    End Function
+
+    Public Function CtrCodeToCNr(CtrCode As String) As String
+        Return If(ctrCNrs.FirstOrDefault(Function(c) c.Substring(0, 2) = UCase(CtrCode))?.Substring(2), "")
+    End Function
+
+    ''' <summary>
+    ''' Takes Count free numbers from the client's ranges in pnrange: export ranges when the
+    ''' countries differ, P&amp;S/P&amp;R (pds) ranges for echo packs. Each number gets its
+    ''' CreateCtrlNum check digit and is reserved by a parcels row (clientnr; iclientnr for COD to
+    ''' the country of the range's partner number), and a range only moves on when no other program
+    ''' moved it first. Nothing, with no number kept, when the ranges run out.
+    ''' </summary>
+    Public Function GetParcelNrs(ClientNr As String, FromCtr As String, ToCtr As String, Cod As Double, Count As Integer, Echo As Boolean) As String()
+        Dim result As New List(Of String)
+        Dim cnr As String = Trim(ClientNr)
+        For attempt As Integer = 1 To 5
+            Dim ranges As DataTable = dbQuery("SELECT id, nextnr, tonr, iclientnr FROM pnrange WHERE (clientnr=? OR clientnr=?) AND export=? AND pds=? AND nextnr<=tonr ORDER BY fromnr",
+                                              cnr, cnr.PadLeft(9, "0"c), If(UCase(FromCtr) <> UCase(ToCtr), 1, 0), If(Echo, 1, 0))
+            If IsNothing(ranges) OrElse ranges.Rows.Count = 0 Then Exit For
+            For Each r As DataRow In ranges.Rows
+                Dim nextNr As Long = CLng(r("nextnr"))
+                Dim take As Long = Math.Min(Count - result.Count, CLng(r("tonr")) - nextNr + 1)
+                If take > 0 AndAlso dbExec("UPDATE pnrange SET nextnr=? WHERE id=? AND nextnr=?", nextNr + take, r("id"), nextNr) = 1 Then
+                    Dim iCnr As Object = If(Cod > 0 AndAlso CnrToCtrCode(NZ(r("iclientnr"))) = UCase(ToCtr), r("iclientnr"), Nothing)
+                    For nr As Long = nextNr To nextNr + take - 1
+                        Dim pnr As String = ParcelNrFormat(CStr(nr) & CreateCtrlNum(CStr(nr)))
+                        If dbExec("INSERT INTO parcels (parcelnr, clientnr, iclientnr, imported) VALUES (?, ?, ?, ?)", pnr, cnr, iCnr, Now.ToString(Date_Format)) = 1 Then result.Add(pnr)
+                    Next
+                End If
+            Next
+            If result.Count >= Count Then Return result.ToArray
+        Next
+        If result.Count > 0 Then DeleteAndFreeParcelNr(Nothing, String.Join(" ", result), "GetParcelNrs: not enough free numbers")
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Deletes the parcels (every parcel of the shipment FirstPNr, and the space-separated
+    ''' ParcelNrs) with their services and SMS rows, and gives the numbers at the end of what a
+    ''' range handed out back to it. Parcels whose data was sent are only marked deleted. The
+    ''' numbers and the Reason go to errors.log.
+    ''' </summary>
+    Public Function DeleteAndFreeParcelNr(FirstPNr As String, ParcelNrs As String, Reason As String) As Boolean
+        Dim nrs As New List(Of String)(Split(Trim(ParcelNrs), " ").Where(Function(n) n <> ""))
+        If Not String.IsNullOrEmpty(FirstPNr) Then
+            Dim dt As DataTable = dbQuery("SELECT parcelnr FROM parcels WHERE firstpnr=?", ParcelNrFormat(FirstPNr))
+            If IsNothing(dt) Then Return False
+            nrs.AddRange(dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        End If
+        WriteLog("DeleteAndFreeParcelNr (" & Reason & "): " & String.Join(" ", nrs))
+        Dim ok As Boolean = True
+        For Each pnr As String In nrs.Select(Function(n) ParcelNrFormat(n)).Distinct.OrderByDescending(Function(n) n)
+            Dim sent As Integer = dbExec("UPDATE parcels SET deleted=? WHERE parcelnr=? AND datasent<>''", Now.ToString(Date_Format), pnr)
+            If sent <> 0 Then
+                ok = ok AndAlso sent > 0
+                Continue For
+            End If
+            ok = ok AndAlso dbExec("DELETE FROM services WHERE parcelnr=?", pnr) > -1 AndAlso dbExec("DELETE FROM smsdata WHERE parcelnr=?", pnr) > -1 AndAlso dbExec("DELETE FROM parcels WHERE parcelnr=?", pnr) > -1
+            Dim nr As Long = CLng(pnr) \ 10
+            dbExec("UPDATE pnrange SET nextnr=? WHERE fromnr<=? AND tonr>=? AND nextnr=?", nr, nr, nr, nr + 1)
+        Next
+        Return ok
+    End Function
+
+    ''' <summary>
+    ''' The client numbers of pnrange, and their countries (with those of the partner numbers for
+    ''' GetAllPNangeCtrCodes).
+    ''' </summary>
+    Public Function GetClientNrs() As String()
+        Dim dt As DataTable = dbQuery("SELECT DISTINCT clientnr FROM pnrange")
+        If IsNothing(dt) Then Return New String() {}
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray
+    End Function
+
+    Public Function GetClientCountries() As String()
+        Return GetClientNrs().Select(Function(c) CnrToCtrCode(c)).Distinct.ToArray
+    End Function
+
+    Public Function GetAllPNangeCtrCodes() As String()
+        Dim dt As DataTable = dbQuery("SELECT clientnr FROM pnrange UNION SELECT iclientnr FROM pnrange WHERE iclientnr<>''")
+        If IsNothing(dt) Then Return Nothing
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) CnrToCtrCode(CStr(r(0)))).Where(Function(c) c <> "").Distinct.ToArray
+    End Function
+
+    ''' <summary>
+    ''' The CID of the address book's default sender, "" when there is none.
+    ''' </summary>
+    Public Function GetDefSender() As String
+        Dim dt As DataTable = dbQuery("SELECT cid FROM clients WHERE issender=1 AND defsender=1")
+        If IsNothing(dt) OrElse dt.Rows.Count = 0 Then Return ""
+        Return CStr(dt.Rows(0)(0))
+    End Function
+
+    Public Function GetZone_ByClientNr(ClientNr As String, Country As String) As ZoneType
+        Return ServicesUtil.GetZone(CnrToCtrCode(ClientNr), UCase(Mid(Country, 1, 2)))
+    End Function
+
+    ''' <summary>
+    ''' Copies each parcel into a new parcels row with a new number of its client, and its
+    ''' services; copies of one shipment form one shipment again. For a shop return the sender and
+    ''' the consignee swap places and the columns of EXCLUDED_FROM_DUPL_SRS stay empty.
+    ''' </summary>
+    Public Function duplicateParcel(ParcelNrs As List(Of String), forShopReturn As Boolean, ByRef newParcelNrs As List(Of String)) As Boolean
+        newParcelNrs = New List(Of String)
+        Dim firsts As New Dictionary(Of String, String)
+        For Each pnr As String In ParcelNrs
+            Dim dt As DataTable = dbQuery("SELECT * FROM parcels WHERE parcelnr=?", ParcelNrFormat(pnr))
+            Dim svc As DataTable = dbQuery("SELECT serviceid FROM services WHERE parcelnr=? AND serviceid IN (2, 3)", ParcelNrFormat(pnr))
+            If IsNothing(dt) OrElse dt.Rows.Count = 0 OrElse IsNothing(svc) Then Return False
+            Dim r As DataRow = dt.Rows(0)
+            Dim fromCtr As String = Mid(NZ(r("from_country")), 1, 2), toCtr As String = Mid(NZ(r("to_country")), 1, 2)
+            Dim nrs As String() = If(forShopReturn, GetParcelNrs(NZ(r("clientnr")), toCtr, fromCtr, 0, 1, False),
+                                     GetParcelNrs(NZ(r("clientnr")), fromCtr, toCtr, Val(NZ(r("cod"))), 1, svc.Rows.Count > 0))
+            If IsNothing(nrs) Then Return False
+            Dim first As String = NZ(r("firstpnr"), nrs(0))
+            If Not firsts.ContainsKey(first) Then firsts(first) = nrs(0)
+            Dim cols As List(Of String) = dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName.ToLower).
+                Where(Function(c) Not EXCLUDED_FROM_DUPL.Contains("|" & c & "|") AndAlso Not (forShopReturn AndAlso EXCLUDED_FROM_DUPL_SRS.Contains("|" & c & "|"))).ToList
+            Dim prms As New List(Of Object)(cols.Select(Function(c) r(c)))
+            prms.AddRange({firsts(first), nrs(0)})
+            If dbExec("UPDATE parcels SET " & String.Join(", ", cols.Select(Function(c) getDestColname(c, forShopReturn) & "=?")) & ", firstpnr=? WHERE parcelnr=?", prms.ToArray) <> 1 Then Return False
+            If Not forShopReturn AndAlso dbExec("INSERT INTO services (parcelnr, serviceid, info) SELECT ?, serviceid, info FROM services WHERE parcelnr=?", nrs(0), r("parcelnr")) = -1 Then Return False
+            newParcelNrs.Add(nrs(0))
+        Next
+        Return True
+    End Function
+
+    Private Const ADDR_COLS = "{0}name=?, {0}address=?, {0}housenumber=?, {0}housenumberinfo=?, {0}zip=?, {0}city=?, {0}country=?, {0}contact=?, {0}phone=?"
+
+    Private Function addrValues(a As ClientData) As Object()
+        Return {a.Name, a.Address, If(IsNumeric(a.HouseNumber), CObj(a.HouseNumber), DBNull.Value), a.HouseNumberInfo, a.Zip, a.City, a.Country, a.Contact, a.Phone}
+    End Function
+
+    ''' <summary>
+    ''' Stores a shop-return parcel for each parcel of pData: a new number of its client, the
+    ''' consignee as sender and the sender as consignee, the content and the weight.
+    ''' </summary>
+    Public Function duplicateParcelDataForShopReturn(pData As List(Of ParcelData), ByRef newParcelNrs As List(Of String)) As Boolean
+        newParcelNrs = New List(Of String)
+        For Each p As ParcelData In pData
+            Dim nrs As String() = GetParcelNrs(p.ClientNr, Mid(p.to_addr.Country, 1, 2), Mid(p.from_addr.Country, 1, 2), 0, 1, False)
+            If IsNothing(nrs) Then Return False
+            Dim prms As New List(Of Object) From {nrs(0)}
+            prms.AddRange(addrValues(p.to_addr))
+            prms.AddRange(addrValues(p.from_addr))
+            prms.AddRange({p.Content, MyCDbl_ForSql(p.Weight), nrs(0)})
+            If dbExec("UPDATE parcels SET firstpnr=?, nr=1, pcount=1, " & String.Format(ADDR_COLS, "from_") & ", " & String.Format(ADDR_COLS, "to_") & ", info=?, weight=? WHERE parcelnr=?", prms.ToArray) <> 1 Then Return False
+            newParcelNrs.Add(nrs(0))
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Deletes every parcel-number range (maintenance). Where a deletion password is set (settings
+    ''' row 'delpwd'), pwd must match it.
+    ''' </summary>
+    Public Function deleteParcelNumberRanges(pwd As String) As Boolean
+        Dim dt As DataTable = dbQuery("SELECT value FROM settings WHERE name='delpwd'")
+        If IsNothing(dt) Then Return False
+        If dt.Rows.Count > 0 AndAlso NZ(dt.Rows(0)(0)) <> "" AndAlso NZ(dt.Rows(0)(0)) <> pwd Then
+            MessageBox.Show(GetMsg("WrongPassword"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End If
+        WriteLog("deleteParcelNumberRanges")
+        DB.ParcelNumberRanges.This.Reset()
+        Return dbExec("DELETE FROM pnrange") > -1
+    End Function
+
+    ''' <summary>
+    ''' True while printed parcels wait to be sent.
+    ''' </summary>
+    Public Function DataSendingNeeded() As Boolean
+        Dim dt As DataTable = dbQuery("SELECT COUNT(*) FROM parcels WHERE printed<>'' AND (datasent='' OR datasent IS NULL) AND (deleted='' OR deleted IS NULL)")
+        Return Not IsNothing(dt) AndAlso CLng(dt.Rows(0)(0)) > 0
+    End Function
+#End Region
+
+#Region "Language, files, links"
+    Private _selLang As String
+
+    ''' <summary>
+    ''' The user's language code (EN, HU, ...), kept in config.xml Settings/@Language.
+    ''' </summary>
+    Public Property SelLang As String
+        Get
+            If IsNothing(_selLang) Then _selLang = GetXmlAttr("Settings", "Language", "", "EN")
+            Return _selLang
+        End Get
+        Set(value As String)
+            _selLang = value
+            SetXmlAttr("Settings", "Language", value, "")
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The message text in the selected language, else in English, else the id itself.
+    ''' </summary>
+    Public Function GetMsg(MsgID As String) As String
+        Dim msg As String = Lang.This.GetMsg(LCase(SelLang), MsgID)
+        If msg = "" Then msg = Lang.This.GetMsg("en", MsgID)
+        Return If(msg = "", MsgID, msg)
+    End Function
+
+    ''' <summary>
+    ''' Writes Row (and a line break with NewLine) to the file, appended or replacing it, in
+    ''' FileEncoding or the system's default encoding. False when the file cannot be written.
+    ''' </summary>
+    Public Function AddRowToFile(FName As String, Row As String, Optional FileEncoding As System.Text.Encoding = Nothing, Optional Append As Boolean = True, Optional NewLine As Boolean = True) As Boolean
+        Try
+            Using sw As New IO.StreamWriter(FName, Append, If(FileEncoding, System.Text.Encoding.Default))
+                sw.Write(Row & If(NewLine, vbCrLf, ""))
+            End Using
+            Return True
+        Catch
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Set by the tours update when the street-level (GEO) routing data is in use.
+    ''' </summary>
+    Public GEORouting_Enabled As Boolean
+
+    ''' <summary>
+    ''' A link to the tracking page as a format string whose {0} takes the parcel number. The page
+    ''' is config.xml TrackAndTrace/@Url with {0} the parcel number, {1} the country of the client
+    ''' number (else the sender's) and {2} the consignee's country.
+    ''' </summary>
+    Public Function GetTTLink(FromCtr As String, ToCtr As String, ClientNr As String) As String
+        Dim ctr As String = CnrToCtrCode(ClientNr)
+        Return "<a href=""" & String.Format(GetXmlAttr("TrackAndTrace", "Url"), "{0}", If(ctr = "", FromCtr, ctr), ToCtr) & """>{0}</a>"
+    End Function
+
+    Public Function GetHtmlBodyFromText(Text As String) As String
+        Return "<html><body>" & Replace(Replace(Text, vbCrLf, vbLf), vbLf, "<br>") & "</body></html>"
+    End Function
+
+    ''' <summary>
+    ''' The system's proxy for url with the user's credentials; Nothing when url bypasses it.
+    ''' </summary>
+    Public Function getProxySettings(url As String) As Net.IWebProxy
+        Dim proxy As Net.IWebProxy = Net.WebRequest.GetSystemWebProxy()
+        If proxy.IsBypassed(New Uri(url)) Then Return Nothing
+        proxy.Credentials = Net.CredentialCache.DefaultCredentials
+        Return proxy
+    End Function
+
+    ''' <summary>
+    ''' Opens the page LinkFormat names for the client's region: {0} is the default country, {1}
+    ''' Param.
+    ''' </summary>
+    Public Sub LinkToClientRegion(LinkFormat As String, Param As String)
+        Process.Start(String.Format(LinkFormat, Countries.This.DefaultCountry.CtrCode, Param))
+    End Sub
+#End Region
+
 
 End Module
