@@ -888,6 +888,16 @@ namespace BRIRODOR
             }
         }
 
+        /// <summary>
+        /// The e-mail profiles FrmSendEmails falls back to: "Delivery", and "Pickup" for PSS parcels.
+        /// </summary>
+        public void LoadDefaultSmtpSettings()
+        {
+            if (SendEmails == null)
+                SendEmails = new SendEmails_Type() { SettingsVisible = true };
+            SendEmails.SmtpSettings = new List<SmtpSettings_Type>() { new SmtpSettings_Type() { ID = "Delivery" }, new SmtpSettings_Type() { ID = "Pickup" } };
+        }
+
         private void loadDefaultSettings()
         {
             // Fills in the current singleton; the sections not set here (EKAER, General, DoItOnce)

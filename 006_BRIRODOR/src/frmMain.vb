@@ -739,7 +739,7 @@ Public Class frmMain
     End Sub
 
     Private Sub lnkNewUpdate_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkNewUpdate.LinkClicked
-        Update.Updater.DoUpdate(True)
+        Global.BRIRODOR.Update.Updater.DoUpdate(True)
     End Sub
 
     Private Sub mnuSearchForUpdate_Click(sender As Object, e As EventArgs) Handles mnuSearchForUpdate.Click

@@ -9,11 +9,11 @@ using System.Diagnostics;
 namespace BRIRODOR.Utility
 {
 
-    public class Common
+    public static class Common
     {
         private static Regex reEmailA = new Regex(@"^(([^<>()[\]\\.,;:\s@\""]+(\.[^<>()[\]\\.,;:\s@\""]+)*)|(\"".+\""))@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\])|(([a-zA-Z\-0-9]+\.)+[a-zA-Z]{2,}))$");
 
-        public static string RemoveDiacritics(string s)
+        public static string RemoveDiacritics(this string s)
         {
             if (s == null)
             {
@@ -101,12 +101,12 @@ namespace BRIRODOR.Utility
             return expression.ToString().Trim();
         }
 
-        public static bool IsNullOrEmpty(object value)
+        public static bool IsNullOrEmpty(this object value)
         {
             return value == null || value == DBNull.Value || value.ToString().Trim().Length == 0;
         }
 
-        public static bool IsNumeric(object value, out decimal result)
+        public static bool IsNumeric(this object value, out decimal result)
         {
             if (IsNullOrEmpty(value))
             {
@@ -117,7 +117,7 @@ namespace BRIRODOR.Utility
             return decimal.TryParse(value.ToString().Replace(",", "."), NumberStyles.Number, CultureInfo.InvariantCulture, out result);
         }
 
-        public static bool IsValidEmail(object value)
+        public static bool IsValidEmail(this object value)
         {
             if (IsNullOrEmpty(value))
             {

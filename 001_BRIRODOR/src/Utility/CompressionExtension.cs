@@ -55,7 +55,7 @@ namespace BRIRODOR.Utility
             }
         }
 
-        public static T DeCompressJson<T>(byte[] data, bool throwException = false)
+        public static T DeCompressJson<T>(this byte[] data, bool throwException = false)
         {
             try
             {

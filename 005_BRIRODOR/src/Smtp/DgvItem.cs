@@ -73,10 +73,10 @@ namespace BRIRODOR.Smtp
       if (string.IsNullOrEmpty(expression)) { return true; }
 
       bool invalidEmailOnly = false;
-      if (expression.StartsWith(BRIRODOR.Smtp.Form1.InvalidEmailTag))
+      if (expression.StartsWith(FrmSendEmails.InvalidEmailTag))
       {
         invalidEmailOnly = true;
-        expression = expression.Substring(BRIRODOR.Smtp.Form1.InvalidEmailTag.Length);
+        expression = expression.Substring(FrmSendEmails.InvalidEmailTag.Length);
       }
 
       // Both sides are lower-cased and stripped of diacritics, so "Zürich" and "zurich" match

@@ -31,6 +31,7 @@ namespace BRIRODOR.Smtp
         private BindingSource itemsBS;
         private FilteredBindingList<DgvItem> items;
         private bool initDone = false;
+        public const string InvalidEmailTag = "#InvalidEmail#";
         private string pickupTT = mdlMain.GetMsg("Pickup");
         private string deliveryTT = mdlMain.GetMsg("Delivery");
 
@@ -81,7 +82,7 @@ namespace BRIRODOR.Smtp
             // Falls back to default profiles when none are stored.
             if (AppSettings.This.SendEmails == null || AppSettings.This.SendEmails.SmtpSettings == null || AppSettings.This.SendEmails.SmtpSettings.Count == 0)
             {
-                Utility.LoadDefaultSettings();
+                AppSettings.This.LoadDefaultSmtpSettings();
             }
             // Set before initDone, so no save warning is shown.
             settingsAreVisible = AppSettings.This.SendEmails.SettingsVisible;
@@ -221,6 +222,22 @@ namespace BRIRODOR.Smtp
                     curr.ForCountry = frmP.SelCountry;
                     curr.ForSender = frmP.SelSender;
                     refreshComboItems();
+                    showSaveWarning();
+                }
+            }
+        }
+
+        private void btnAddProfile_Click(object sender, EventArgs e)
+        {
+            using (FrmProfileName frmP = new FrmProfileName(FrmProfileName.Operation.Add, "", null, null))
+            {
+                if (frmP.ShowDialog(this) == DialogResult.OK)
+                {
+                    var profile = new AppSettings.SmtpSettings_Type() { ID = frmP.ProfileName, ForCountry = frmP.SelCountry, ForSender = frmP.SelSender };
+                    profile.PropertyChanged += settings_PropertyChanged;
+                    settings.Add(profile);
+                    refreshComboItems();
+                    cmbProfiles.SelectedItem = profile;
                     showSaveWarning();
                 }
             }
@@ -383,7 +400,7 @@ namespace BRIRODOR.Smtp
                 // The filter is the "#InvalidEmail#" token, when that button is checked, followed
                 // by the search text, for example "#InvalidEmail#smith". The placeholder text is
                 // never used as a search term.
-                itemsBS.Filter = (btnInvalidEmailAddresses.Checked ? "#InvalidEmail#" : "") + (txtSearch.Text != searchInitText ? txtSearch.Text : "");
+                itemsBS.Filter = (btnInvalidEmailAddresses.Checked ? InvalidEmailTag : "") + (txtSearch.Text != searchInitText ? txtSearch.Text : "");
             }
         }
 

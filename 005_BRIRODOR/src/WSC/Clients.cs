@@ -30,7 +30,7 @@ namespace BRIRODOR.WSC
                     // Clients are grouped by the country code derived from their number, because
                     // CheckClients takes a single ctrcode per call. A null response (request or
                     // unzip failed) is skipped rather than aborting the other countries.
-                    dt.AsEnumerable().Select(i => new be<string, string>(mdlMain.CnrToCtrCode(Convert.ToString(i[0])), Convert.ToString(i[0]))).GroupBy(i => i.CtrCode).Select(i => wsc.CheckClients(i.Key, i.Select(i2 => i2.ClientNr).ToArray())).Where(i => i != null).SelectMany(i => i).Where(i => !i.Value).Select(i => i.Key.ToString().PadLeft(9, '0')).ToList();
+                    dt.AsEnumerable().Select(i => new { CtrCode = mdlMain.CnrToCtrCode(Convert.ToString(i[0])), ClientNr = Convert.ToString(i[0]) }).GroupBy(i => i.CtrCode).Select(i => wsc.CheckClients(i.Key, i.Select(i2 => i2.ClientNr).ToArray())).Where(i => i != null).SelectMany(i => i).Where(i => !i.Value).Select(i => i.Key.ToString().PadLeft(9, '0')).ToList();
                 }
             }
         }
@@ -51,7 +51,7 @@ namespace BRIRODOR.WSC
                     // Convert.ToInt32 strips leading zeros before sending, so "000012345" is sent
                     // as "12345". Clients with a blank country list are dropped and keep their
                     // stored value.
-                    var clientR = dt.AsEnumerable().Select(i => new be<string, string>(mdlMain.CnrToCtrCode(Convert.ToString(i[0])), Convert.ToInt32(i[0]).ToString())).GroupBy(i => i.CtrCode).Select(i => wsc.CheckClientsData(i.Key, i.Select(i2 => i2.ClientNr).ToArray())).Where(i => i != null).SelectMany(i => i).Where(i => !String.IsNullOrWhiteSpace(i.ICountries)).ToList();
+                    var clientR = dt.AsEnumerable().Select(i => new { CtrCode = mdlMain.CnrToCtrCode(Convert.ToString(i[0])), ClientNr = Convert.ToInt32(i[0]).ToString() }).GroupBy(i => i.CtrCode).Select(i => wsc.CheckClientsData(i.Key, i.Select(i2 => i2.ClientNr).ToArray())).Where(i => i != null).SelectMany(i => i).Where(i => !String.IsNullOrWhiteSpace(i.ICountries)).ToList();
                     clientR.ForEach(r =>
                     {
                         // "PL" is removed from the semicolon list, e.g. "DE;PL;SK" becomes

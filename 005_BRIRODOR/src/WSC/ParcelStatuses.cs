@@ -28,7 +28,7 @@ namespace BRIRODOR.WSC
                     // countries, the first chunk of a later country can hold fewer than 1000
                     // parcels. Each returned line is
                     // "parcelnr|weight|stcode|stdate|stinfo|returnflag".
-                    dt.AsEnumerable().Select(i=>new bf<string,string>(mdlMain.CnrToCtrCode(Convert.ToString(i[1])), mdlMain.ParcelNrFormat(Convert.ToString(i[0])))).GroupBy(i=>i.CtrCode).SelectMany(i=>i.GroupBy(i2=>(int)(gIndex++/1000d)).Select(i2=>wsc.GetStatuses(i.Key, i2.Select(i3=>i3.ParcelNr).ToArray())).Where(i2=>i2!=null).Select(i2=>i2.Select(i3=>i3.Split('|'))).ToArray()).SelectMany(i=>i).ToList().ForEach(r =>
+                    dt.AsEnumerable().Select(i=>new { CtrCode = mdlMain.CnrToCtrCode(Convert.ToString(i[1])), ParcelNr = mdlMain.ParcelNrFormat(Convert.ToString(i[0])) }).GroupBy(i=>i.CtrCode).SelectMany(i=>i.GroupBy(i2=>(int)(gIndex++/1000d)).Select(i2=>wsc.GetStatuses(i.Key, i2.Select(i3=>i3.ParcelNr).ToArray())).Where(i2=>i2!=null).Select(i2=>i2.Select(i3=>i3.Split('|'))).ToArray()).SelectMany(i=>i).ToList().ForEach(r =>
                     {
                         // Expects at least six fields per line; a shorter line throws
                         // IndexOutOfRangeException and ends the whole update.
