@@ -15,28 +15,6 @@ namespace BRIRODOR.Tests
     /// </summary>
     public class DbTests
     {
-        /// <summary>
-        /// A config folder of the body's own holds a copy of the program's config.xml that names a new
-        /// database; the program creates it on its first connection, and Dispose drops it.
-        /// </summary>
-        sealed class TestDb : IDisposable
-        {
-            public readonly string Name = "brirodor_t" + Guid.NewGuid().ToString("N").Substring(0, 12);
-
-            public TestDb(string lang = null)
-            {
-                string home = AppFolder.NewTempDir();
-                Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", home);
-                Directory.CreateDirectory(Path.Combine(home, "BRIRODOR Connect"));
-                XDocument cfg = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "config.xml"));
-                cfg.Root.Element("Database").SetAttributeValue("Name", Name);
-                if (lang != null) cfg.Root.Add(new XElement("Settings", new XAttribute("Language", lang)));
-                cfg.Save(Path.Combine(home, "BRIRODOR Connect", "config.xml"));
-            }
-
-            public void Dispose() => mdlMain.ExecOnDB("DROP DATABASE IF EXISTS " + Name, false);
-        }
-
         static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
 
         static void range(long from, long to, int export = 0) =>
