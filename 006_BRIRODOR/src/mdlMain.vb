@@ -1195,4 +1195,37 @@ Partial Module mdlMain
         mdlMain.SelectCmbItemByText(cmbCodePage, mdlXml.GetXmlAttr("CsvExport", "CodePage", "", ""))
     End Sub
 
+    ''' <summary>
+    ''' Paints a help button as a round "?" in the look HelpStat asks for: 0 pressed, 1 normal, 2 hovered.
+    ''' </summary>
+    Public Sub DrawButton(pct As PictureBox, g As Graphics)
+        Dim back As Color = Color.FromArgb(6, 26, 177)
+        If HelpStat = 0 Then back = Color.FromArgb(19, 0, 107)
+        If HelpStat = 2 Then back = Color.FromArgb(88, 53, 255)
+        g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
+        Dim r As New Rectangle(1, 1, pct.ClientSize.Width - 3, pct.ClientSize.Height - 3)
+        Using b As New SolidBrush(back), f As New Font(FontFamily.GenericSansSerif, r.Height * 0.45F, FontStyle.Bold, GraphicsUnit.Pixel)
+            g.FillEllipse(b, r)
+            g.DrawEllipse(Pens.White, r)
+            TextRenderer.DrawText(g, "?", f, r, Color.White, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Opens Help.htm of the program folder at the given anchor ("#name", or "" for the top) with the system's opener.
+    ''' </summary>
+    Public Sub ShowHelp(anchor As String)
+        Dim url As String = New Uri(IO.Path.Combine(Application.StartupPath, "Help.htm")).AbsoluteUri & anchor
+        Try
+            ' Mono on Linux does not hand a document to the desktop's opener by itself.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", """" & url & """")
+            Else
+                Process.Start(url)
+            End If
+        Catch ex As Exception
+            WriteLog("ShowHelp - " & ex.Message)
+        End Try
+    End Sub
+
 End Module
