@@ -18,7 +18,7 @@ Public Class PrintDoc(Of T)
         MyBase.Print()
     End Sub
 
-    Public Event PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs, ByVal data As T)
+    Public Shadows Event PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs, ByVal data As T)
 
     ''' <summary>
     ''' Calling parent's OnPrintPage with data parameter included.

@@ -238,6 +238,19 @@ Partial Public Class frmPrintingTestPage
         Activate()
     End Sub
 
+    ''' <summary>
+    ''' From the intro panel to the print panel; the first test page goes to the printer the user
+    ''' picks.
+    ''' </summary>
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
+        pnlIntro.Hide()
+        btnNext.Hide()
+        pnlPrint.Show()
+        btnAgain.Show()
+        PrintTestPage(True)
+        Activate()
+    End Sub
+
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         Close()
     End Sub

@@ -42,6 +42,38 @@ Partial Module mdlPrint
       e.HasMorePages = False
    End Sub
 
+   ''' <summary>
+   ''' The test label: the 80 x 64 mm frame of the layouts, a title and a barcode, placed by CustX
+   ''' and CustY. It keeps the caller's transform, so the preview can scale and rotate it.
+   ''' </summary>
+   Public Sub DrawTestPage(g As Graphics)
+      margin = New PointF(0, 0)
+      MyDrawPolygon(g, GetPointFromXY(0, 0), GetPointFromXY(80, 0), GetPointFromXY(80, 64), GetPointFromXY(0, 64))
+      EasyDrawString("BRIRODOR Connect", New Font("Arial", 12, FontStyle.Bold), g, 4, 4, 0)
+      EasyDrawString("Test page", New Font("Arial", 10), g, 4, 12, 0)
+      Dim p As PointF = GetPointFFromXY(4, 40)
+      Draw2of5Barcode(g, p.X, p.Y, 72 * IpM, 16 * IpM, "12345678901")
+   End Sub
+
+   ''' <summary>
+   ''' Prints the test label on the label printer at the saved CustPrinter offsets. ShowDlg lets the
+   ''' user pick the printer first, and the pick is saved.
+   ''' </summary>
+   Public Sub PrintTestPage(ShowDlg As Boolean)
+      Dim doc As New PrintDocument With {.DocumentName = "BRIRODOR Connect - test page"}
+      If Not SetPrinterName(doc.PrinterSettings, "LabelPrinter") Then Exit Sub
+      If ShowDlg Then
+         Using dlg As New PrintDialog With {.PrinterSettings = doc.PrinterSettings, .AllowPrintToFile = False}
+            If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+         End Using
+         SetXmlAttr("PrinterSettings", "LabelPrinter", doc.PrinterSettings.PrinterName, "")
+      End If
+      CustX = Val(GetXmlAttr("CustPrinter", "X", "", ""))
+      CustY = Val(GetXmlAttr("CustPrinter", "Y", "", ""))
+      AddHandler doc.PrintPage, AddressOf TestDoc_PrintPage
+      doc.Print()
+   End Sub
+
    Private Sub EasyDrawString(MyString As String, MyFont As Font, MyGraphics As Graphics, X As Integer, Y As Integer, R As Integer)
       With MyGraphics
          .TranslateTransform((CustX + X + margin.X) * IpM, (CustY + Y + margin.Y) * IpM)
@@ -198,8 +230,27 @@ Partial Module mdlPrint
       End If
    End Function
 
+   Private Function GetPosition(ByVal node As XmlNode, ByVal WhichPos As String) As Double
+      Dim v As Double = Val(MyAttrVal(node.Attributes(WhichPos)))
+      If Mid(WhichPos, 1, 1) = "X" Then
+         Return (v + CustX + margin.X) * IpM
+      ElseIf Mid(WhichPos, 1, 1) = "Y" Then
+         Return (v + CustY + margin.Y) * IpM
+      End If
+      Return If(WhichPos = "R", v, v * IpM)
+   End Function
+
    Private Sub printOptionalTexts(ByVal g As Graphics, ByVal xmlDoc As XmlDocument, ByVal onePrnData As mdlDataStructures.ParcelData)
       printOptionalTexts(g, xmlDoc, onePrnData.from_addr.IsoCode, onePrnData.to_addr.IsoCode)
+   End Sub
+
+   ''' <summary>
+   ''' Text/OPT_From is printed in the sender country's language and Text/OPT_To in the
+   ''' consignee's, each only where the layout has a text for that language.
+   ''' </summary>
+   Private Sub printOptionalTexts(ByVal g As Graphics, ByVal xmlDoc As XmlDocument, ByVal fromIso As String, ByVal toIso As String)
+      DrawOnPrinter_OPT(xmlDoc, g, "Text/OPT_From", LCase(fromIso))
+      DrawOnPrinter_OPT(xmlDoc, g, "Text/OPT_To", LCase(toIso))
    End Sub
 
    Private Function getLabelInitialPos(index As Integer, printFile As String) As PointF
@@ -284,6 +335,142 @@ Partial Module mdlPrint
          Return result
       End SyncLock
    End Function
+
+   ''' <summary>
+   ''' Prints ForPrint, else the live parcels of the shipments FirstParcels or of ParcelNrs, in
+   ''' sortInfo order, else every live parcel not printed yet. The layout is PrinterSettings/Type;
+   ''' the A4 layouts fill a sheet's four slots from A4InitPos on. Printed parcels get their printed
+   ''' date, a log row when createLog, and are sent when withDataTransfer. True when all printed.
+   ''' </summary>
+   Private Function printLabels_safe(ByRef ForPrint() As ParcelData, FirstParcels As List(Of String), ParcelNrs As List(Of String),
+                                     OwnerForm As Form, createLog As Boolean, sortInfo As String, withDataTransfer As Boolean) As Boolean
+      Dim printFile As String = LCase(GetXmlAttr("PrinterSettings", "Type", "", ""))
+      Dim layout As XmlDocument = OpenXmlFile(Path.Combine(Application.StartupPath, printFile))
+      If IsNothing(layout) Then Return False
+      If IsNothing(ForPrint) Then
+         Dim nrs As List(Of String) = If(FirstParcels, ParcelNrs)
+         Dim where As String = If(IsNothing(nrs), "(printed IS NULL OR printed='')", If(IsNothing(FirstParcels), "parcelnr", "firstpnr") & " IN (" & inParams(nrs) & ")")
+         forPrnData = GetDBData("SELECT * FROM parcels WHERE (deleted IS NULL OR deleted='') AND " & where &
+                                " ORDER BY " & If(sortInfo, "firstpnr") & ", parcelnr", nrs).Rows.Cast(Of DataRow).Select(AddressOf toParcelData).ToArray()
+      End If
+      If forPrnData.Length = 0 Then
+         MessageBox.Show(OwnerForm, GetMsg("NoParcelData"), GetMsg("InfoTitle"))
+         Return False
+      End If
+      Dim pnrs As List(Of String) = forPrnData.Select(Function(p) p.ParcelNr).ToList()
+      Dim svcs As Dictionary(Of String, String) = GetAllServInString(GetDBData("SELECT parcelnr, serviceid, info FROM services WHERE parcelnr IN (" & inParams(pnrs) & ")", pnrs))
+      A4Printing = {"print_a.xml", "print_k.xml", "print_b.xml", "print_borbis.xml"}.Contains(printFile)
+      CustX = Val(GetXmlAttr("CustPrinter", "X", "", ""))
+      CustY = Val(GetXmlAttr("CustPrinter", "Y", "", ""))
+      Dim logFile As String = If(String.IsNullOrEmpty(reportLogsFolder) OrElse IsNothing(reportFile), reportFile, Path.Combine(CreateFoldersByDate(reportLogsFolder), Path.GetFileName(reportFile)))
+
+      Dim pdoc As New PrintDoc(Of PrintPclsData)
+      If Not SetPrinterName(pdoc.PrinterSettings, "LabelPrinter") Then Return False
+      pdoc.DefaultPageSettings.Landscape = A4Printing AndAlso printFile <> "print_a.xml"
+      ' Each page takes the job's next parcels from printedPcls: one, or up to a sheet's slots.
+      AddHandler pdoc.PrintPage, Sub(s, e, d)
+                                    Dim slot As Integer = If(A4Printing, A4InitPos - 1, 0)
+                                    Do
+                                       OnePrnDataIndex += 1
+                                       OnePrnData = forPrnData(OnePrnDataIndex)
+                                       margin = getLabelInitialPos(slot, printFile)
+                                       drawLabel(e.Graphics, layout, OnePrnData, If(Not IsNothing(svcs) AndAlso svcs.ContainsKey(OnePrnData.ParcelNr), svcs(OnePrnData.ParcelNr), ""))
+                                       printedIndexes.Add(OnePrnDataIndex)
+                                       If d.createLog AndAlso Not IsNothing(logFile) Then CreatePrintLog(logFile, OnePrnData.ParcelNr, OnePrnData.to_addr.Reference)
+                                       d.printedPcls.RemoveAt(0)
+                                       slot += 1
+                                    Loop While A4Printing AndAlso slot < 4 AndAlso d.printedPcls.Count > 0
+                                    A4InitPos = 1
+                                    e.HasMorePages = d.printedPcls.Count > 0
+                                 End Sub
+      printedIndexes = New List(Of Integer)
+      Try
+         Dim jobs As IEnumerable(Of List(Of String)) = If(useCrefAsDocName, pnrs.Select(Function(n) New List(Of String) From {n}), {New List(Of String)(pnrs)})
+         For Each job As List(Of String) In jobs
+            If useCrefAsDocName Then pdoc.DocumentName = forPrnData(OnePrnDataIndex + 1).to_addr.Reference
+            pdoc.Print(New PrintPclsData With {.createLog = createLog, .printedPcls = job})
+         Next
+      Catch ex As Exception
+         WriteLog("printLabels - " & ex.Message)
+         MessageBox.Show(OwnerForm, ex.Message, GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+      End Try
+      margin = New PointF(0, 0)
+
+      Dim printed As List(Of String) = printedIndexes.Select(Function(i) forPrnData(i).ParcelNr).ToList()
+      If printed.Count = 0 Then Return False
+      ExecOnDB("UPDATE parcels SET printed=? WHERE (printed IS NULL OR printed='') AND parcelnr IN (" & inParams(printed) & ")",
+               New List(Of String) From {Now.ToString(Date_Format)}.Concat(printed).ToList())
+      If withDataTransfer Then StartDataTransfer(False, OwnerForm, printed.Select(Function(n) CLng(Val(n))).ToArray())
+      Return printed.Count = forPrnData.Length
+   End Function
+
+   Private Function inParams(values As List(Of String)) As String
+      Return String.Join(",", values.Select(Function(v) "?"))
+   End Function
+
+   ''' <summary>
+   ''' One label: the layout's squares, lines, pictures and texts in the language of the route,
+   ''' then the parcel's fields into the layout's nodes of the same names. A node the layout lacks
+   ''' is not printed; OPT_COD (square and caption) comes only with a COD amount.
+   ''' </summary>
+   Private Sub drawLabel(g As Graphics, layout As XmlDocument, pd As ParcelData, services As String)
+      setPrnLang(pd.from_addr.Country, pd.to_addr.Country)
+      PrintXmlSquare(layout, g)
+      PrintXmlLine(layout, g)
+      PrintXmlPicture(layout, g)
+      PrintXmlText(layout, g)
+      printOptionalTexts(g, layout, pd)
+      With pd
+         Draw2of5Barcode(g, GetPosition(layout, "Barcode", "X"), GetPosition(layout, "Barcode", "Y"), GetPosition(layout, "Barcode", "W"), GetPosition(layout, "Barcode", "H"), .ParcelNr)
+         DrawOnPrinter(layout, g, .ParcelNr, "ParcelNr")
+         DrawOnPrinter(layout, g, .PNum & "/" & .PCount, "PclCount")
+         DrawOnPrinter(layout, g, .ClientNr, "ClientNr")
+         DrawOnPrinter(layout, g, Mid(.Imported, 1, 10), "Date")
+         DrawOnPrinter(layout, g, .Weight & " kg", "Weight")
+         DrawOnPrinter(layout, g, .to_addr.Reference, "ClientRef")
+         DrawOnPrinter(layout, g, services, "Services")
+         drawAddress(g, layout, .from_addr, "Sender")
+         drawAddress(g, layout, .to_addr, "Consig")
+         If Val(.Cod) <> 0 Then
+            PrintXmlSquare(layout, g, "OPT_COD", True)
+            PrintXmlText(layout, g, GetXmlNodeList("Text/OPT_COD", layout), True)
+            DrawOnPrinter(layout, g, .Cod & " " & .Curr, "COD", True)
+         End If
+      End With
+   End Sub
+
+   Private Sub drawAddress(g As Graphics, layout As XmlDocument, a As ClientData, node As String)
+      DrawOnPrinter(layout, g, a.Name, node & "Name")
+      DrawOnPrinter(layout, g, String.Format("{0} {1} {2}", a.Address, a.HouseNumber, a.HouseNumberInfo).Trim, node & "Street")
+      DrawOnPrinter(layout, g, Mid(a.Country, 1, 2) & "-" & a.Zip & " " & a.City, node & "City")
+      DrawOnPrinter(layout, g, getCountryNameByPrnLng(a.Country), node & "Country")
+      DrawOnPrinter(layout, g, Trim(a.Contact & " " & a.Phone), node & "Contact")
+   End Sub
+
+   Private Function toParcelData(r As DataRow) As ParcelData
+      Dim f = Function(c As String) Convert.ToString(r(c))
+      Dim addr = Function(pre As String) New ClientData With {.Name = f(pre & "name"), .Address = f(pre & "address"), .HouseNumber = f(pre & "housenumber"),
+         .HouseNumberInfo = f(pre & "housenumberinfo"), .Zip = f(pre & "zip"), .City = f(pre & "city"), .Country = f(pre & "country"),
+         .IsoCode = Mid(f(pre & "country"), 1, 2), .Contact = f(pre & "contact"), .Phone = f(pre & "phone")}
+      Dim pd As New ParcelData With {.ParcelNr = f("parcelnr"), .ClientNr = f("clientnr"), .Content = f("info"), .Weight = f("weight"), .Cod = f("cod"),
+         .Curr = f("curr"), .Imported = f("imported"), .PNum = Val(f("nr")), .PCount = Val(f("pcount")), .DontMultiply = True, .from_addr = addr("from_"), .to_addr = addr("to_")}
+      pd.to_addr.Reference = f("clientref")
+      pd.to_addr.CodRef = f("codref")
+      pd.to_addr.Email = f("email")
+      pd.to_addr.SMS = f("smsnr")
+      pd.to_addr.MatchCode = f("to_matchcode")
+      Return pd
+   End Function
+
+   ''' <summary>
+   ''' Asks for a parcel number (the last one printed is offered) and prints its label again; from
+   ''' the label list with a log row, as the list prints.
+   ''' </summary>
+   Public Sub RePrintParcel(owner As Form, fromList As Boolean)
+      Dim nr As String = GetInputVal(GetMsg("EnterParcelNr"), owner, If(IsNothing(forPrnData) OrElse forPrnData.Length = 0, "", forPrnData.Last.ParcelNr))
+      If String.IsNullOrEmpty(nr) Then Exit Sub
+      PrintLabels(Nothing, Nothing, New List(Of String) From {ParcelNrFormat(nr)}, owner, fromList, Nothing, False)
+   End Sub
 
    Public Sub CreatePrintLog(ByVal LogFName As String, ByVal ParcelNr As String, ByVal ClientRef As String)
       ' The row format is parcel;yyyyMMdd;HHmmss;00;;client reference.
@@ -440,6 +627,14 @@ Partial Module mdlPrint
       Next
       MyNodes = Nothing
    End Sub
+
+   ''' <summary>
+   ''' Fill is a colour name ("LightGray"); any other value, such as "1", fills black.
+   ''' </summary>
+   Private Function getFillColor(fill As String) As Color
+      Dim c As Color = Color.FromName(fill)
+      Return If(c.IsKnownColor, c, Color.Black)
+   End Function
 
    Public Sub PrintXmlPicture(ByVal PrintXmlDoc As XmlDocument, ByVal MyGraphics As Graphics, Optional MyNodes As XmlNodeList = Nothing, Optional OPTPrint As Boolean = False)
       If IsNothing(MyNodes) Then MyNodes = GetXmlNodeList("Picture/*", PrintXmlDoc)
