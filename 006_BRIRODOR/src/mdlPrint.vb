@@ -350,15 +350,16 @@ Partial Module mdlPrint
       If IsNothing(ForPrint) Then
          Dim nrs As List(Of String) = If(FirstParcels, ParcelNrs)
          Dim where As String = If(IsNothing(nrs), "(printed IS NULL OR printed='')", If(IsNothing(FirstParcels), "parcelnr", "firstpnr") & " IN (" & inParams(nrs) & ")")
-         forPrnData = GetDBData("SELECT * FROM parcels WHERE (deleted IS NULL OR deleted='') AND " & where &
-                                " ORDER BY " & If(sortInfo, "firstpnr") & ", parcelnr", nrs).Rows.Cast(Of DataRow).Select(AddressOf toParcelData).ToArray()
+         Dim rows As DataTable = dbQuery("SELECT * FROM parcels WHERE (deleted IS NULL OR deleted='') AND " & where &
+                                         " ORDER BY " & If(sortInfo, "firstpnr") & ", parcelnr", nrs?.ToArray())
+         forPrnData = If(rows?.Rows.Cast(Of DataRow).Select(AddressOf toParcelData).ToArray(), {})
       End If
       If forPrnData.Length = 0 Then
          MessageBox.Show(OwnerForm, GetMsg("NoParcelData"), GetMsg("InfoTitle"))
          Return False
       End If
       Dim pnrs As List(Of String) = forPrnData.Select(Function(p) p.ParcelNr).ToList()
-      Dim svcs As Dictionary(Of String, String) = GetAllServInString(GetDBData("SELECT parcelnr, serviceid, info FROM services WHERE parcelnr IN (" & inParams(pnrs) & ")", pnrs))
+      Dim svcs As Dictionary(Of String, String) = GetAllServInString(dbQuery("SELECT parcelnr, serviceid, info FROM services WHERE parcelnr IN (" & inParams(pnrs) & ")", pnrs.ToArray()))
       A4Printing = {"print_a.xml", "print_k.xml", "print_b.xml", "print_borbis.xml"}.Contains(printFile)
       CustX = Val(GetXmlAttr("CustPrinter", "X", "", ""))
       CustY = Val(GetXmlAttr("CustPrinter", "Y", "", ""))
@@ -398,8 +399,8 @@ Partial Module mdlPrint
 
       Dim printed As List(Of String) = printedIndexes.Select(Function(i) forPrnData(i).ParcelNr).ToList()
       If printed.Count = 0 Then Return False
-      ExecOnDB("UPDATE parcels SET printed=? WHERE (printed IS NULL OR printed='') AND parcelnr IN (" & inParams(printed) & ")",
-               New List(Of String) From {Now.ToString(Date_Format)}.Concat(printed).ToList())
+      dbExec("UPDATE parcels SET printed=? WHERE (printed IS NULL OR printed='') AND parcelnr IN (" & inParams(printed) & ")",
+             New Object() {Now.ToString(Date_Format)}.Concat(printed).ToArray())
       If withDataTransfer Then StartDataTransfer(False, OwnerForm, printed.Select(Function(n) CLng(Val(n))).ToArray())
       Return printed.Count = forPrnData.Length
    End Function

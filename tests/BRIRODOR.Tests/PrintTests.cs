@@ -1,0 +1,83 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+using Xunit;
+
+namespace BRIRODOR.Tests
+{
+    /// <summary>
+    /// Labels and test pages go to the default printer, CUPS's cups-pdf queue (scripts/services.sh),
+    /// which writes each job as a PDF into ~/PDF.
+    /// </summary>
+    public class PrintTests
+    {
+        const string Pnr = "20212345678";
+
+        [Fact]
+        public void PrintingAParcelRow_LandsItsLabelAsPdfAndSetsPrinted() => AppFolder.InProgram<PrintTests>(nameof(PrintRowBody));
+
+        public static void PrintRowBody()
+        {
+            using (new TestDb())
+            {
+                mdlMain.ExecOnDB("INSERT INTO parcels (parcelnr, firstpnr, nr, pcount, clientnr, from_name, from_zip, from_city, from_country, " +
+                    "to_name, to_address, to_zip, to_city, to_country, cod, curr, weight, imported) VALUES ('" + Pnr + "','" + Pnr + "',1,1,'100000001'," +
+                    "'Sender Kft.','1011','Budapest','HU-Hungary','Consignee Kft.','Fo utca 1','6720','Szeged','HU-Hungary',12500,'HUF',2.5,'2026.01.02-10:00:00')");
+                DateTime since = DateTime.Now.AddSeconds(-1);
+
+                // mdlPrint is a Friend module: PrintLabels(ForPrint, FirstParcels, ParcelNrs, OwnerForm, createLog, sortInfo, withDataTransfer).
+                var printLabels = typeof(mdlMain).Assembly.GetType("BRIRODOR.mdlPrint").GetMethods().First(m => m.Name == "PrintLabels" && m.GetParameters().Length == 7);
+                Assert.True((bool)printLabels.Invoke(null, new object[] { null, new List<string> { Pnr }, null, null, false, null, false }));
+
+                string pdf = WaitPdfText(since, Pnr);
+                Assert.Contains("Consignee Kft.", pdf);
+                Assert.Contains("12500", pdf);
+                Assert.StartsWith(DateTime.Now.ToString("yyyy.MM.dd"), mdlMain.NZ(mdlMain.GetDBData("SELECT printed FROM parcels WHERE parcelnr='" + Pnr + "'").Rows[0][0]));
+            }
+        }
+
+        [Fact]
+        public void TestPage_SavesTheMovedOffsetsAndPrintsAtThem() => AppFolder.InProgram<PrintTests>(nameof(TestPageBody));
+
+        public static void TestPageBody()
+        {
+            using (new TestDb())
+            using (var f = new frmPrintingTestPage())
+            {
+                f.Show();
+                Application.DoEvents();
+                DateTime since = DateTime.Now.AddSeconds(-1);
+                foreach (string handler in new[] { "pctRight_MouseUp", "pctDown_MouseUp", "btnAgain_Click" })
+                    typeof(frmPrintingTestPage).GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, null });
+
+                Assert.Equal("-1", mdlXml.GetXmlAttr("CustPrinter", "X", "", ""));
+                Assert.Equal("-1", mdlXml.GetXmlAttr("CustPrinter", "Y", "", ""));
+                WaitPdfText(since, "Test page");
+            }
+        }
+
+        /// <summary>The text of the first PDF written since then that holds expected; fails after 60 s.</summary>
+        static string WaitPdfText(DateTime since, string expected)
+        {
+            string dir = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF");
+            for (int i = 0; i < 120; i++, Thread.Sleep(500))
+                foreach (string pdf in Directory.Exists(dir) ? Directory.GetFiles(dir, "*.pdf") : new string[0])
+                {
+                    if (File.GetLastWriteTime(pdf) < since) continue;
+                    var psi = new ProcessStartInfo("pdftotext", "\"" + pdf + "\" -") { UseShellExecute = false, RedirectStandardOutput = true };
+                    using (var p = Process.Start(psi))
+                    {
+                        string text = p.StandardOutput.ReadToEnd();
+                        p.WaitForExit();
+                        if (text.Contains(expected)) return text;
+                    }
+                }
+            throw new Xunit.Sdk.XunitException("no PDF with \"" + expected + "\" in " + dir);
+        }
+    }
+}
