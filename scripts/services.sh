@@ -14,3 +14,11 @@ pwd=$(sed -n 's/.*Const DBPWD = "\(.*\)".*/\1/p' "$(dirname "$0")/../006_BRIRODO
 for h in localhost 127.0.0.1; do
   mysql -e "CREATE USER IF NOT EXISTS 'brirodor'@'$h' IDENTIFIED BY '$pwd'; GRANT ALL PRIVILEGES ON \`brirodor%\`.* TO 'brirodor'@'$h';" || exit 1
 done
+# The printer: CUPS with a cups-pdf queue "PDF" as the default printer; printed pages land as PDF
+# files in ~/PDF of the user who prints. The queue is raw, so landscape pages keep their layout.
+grep -q '^Label 2' /etc/cups/cups-pdf.conf || echo 'Label 2' >> /etc/cups/cups-pdf.conf
+if ! lpstat -r 2>/dev/null | grep -q 'is running'; then
+  /usr/sbin/cupsd
+  for i in $(seq 1 10); do lpstat -r 2>/dev/null | grep -q 'is running' && break; sleep 1; done
+fi
+lpadmin -p PDF -v cups-pdf:/ -E -m raw 2>/dev/null && lpadmin -d PDF || { echo "The cups-pdf printer could not be set up" >&2; exit 1; }

@@ -11,6 +11,9 @@ namespace BRIRODOR.Tests
     sealed class TestDb : IDisposable
     {
         public readonly string Name = "brirodor_t" + Guid.NewGuid().ToString("N").Substring(0, 12);
+        // The program mirrors a saved config into the common one; the test's must not stay there.
+        static readonly string common = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "BRIRODOR Connect", "config.xml");
+        readonly string commonBefore = File.Exists(common) ? File.ReadAllText(common) : null;
 
         public TestDb(string lang = null)
         {
@@ -23,6 +26,11 @@ namespace BRIRODOR.Tests
             cfg.Save(Path.Combine(home, "BRIRODOR Connect", "config.xml"));
         }
 
-        public void Dispose() => mdlMain.ExecOnDB("DROP DATABASE IF EXISTS " + Name, false);
+        public void Dispose()
+        {
+            mdlMain.ExecOnDB("DROP DATABASE IF EXISTS " + Name, false);
+            if (commonBefore != null) File.WriteAllText(common, commonBefore);
+            else if (File.Exists(common)) File.Delete(common);
+        }
     }
 }
