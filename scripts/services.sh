@@ -6,7 +6,7 @@ if ! mysqladmin ping --silent >/dev/null 2>&1; then
   (service mariadb start || service mysql start) >/dev/null 2>&1 || { mysqld_safe --bind-address=127.0.0.1 >/dev/null 2>&1 & }
   for i in $(seq 1 30); do mysqladmin ping --silent >/dev/null 2>&1 && break; sleep 1; done
 fi
-mysqladmin ping --silent || { echo "MariaDB did not start" >&2; exit 1; }
+mysqladmin ping --silent >/dev/null || { echo "MariaDB did not start" >&2; exit 1; }
 # The user BRIRODOR.exe connects as (config.xml Database), with the password constant DBPWD of
 # mdlMain.vb as it stands, allowed every database whose name starts with brirodor: the program
 # creates its own on first start, and the tests one each.
@@ -22,3 +22,8 @@ if ! lpstat -r 2>/dev/null | grep -q 'is running'; then
   for i in $(seq 1 10); do lpstat -r 2>/dev/null | grep -q 'is running' && break; sleep 1; done
 fi
 lpadmin -p PDF -v cups-pdf:/ -E -m raw 2>/dev/null && lpadmin -d PDF || { echo "The cups-pdf printer could not be set up" >&2; exit 1; }
+# The stand-in for the carrier's web service (config.xml WebService/@Host points at it).
+if ! curl -s -o /dev/null http://127.0.0.1:8089/glsconnect/testReq.php; then
+  nohup python3 "$(dirname "$0")/../stubs/webservice/webservice.py" 8089 /tmp/brirodor-webservice >/tmp/brirodor-webservice.log 2>&1 &
+  for i in $(seq 1 10); do curl -s -o /dev/null http://127.0.0.1:8089/glsconnect/testReq.php && break; sleep 0.5; done
+fi

@@ -19,7 +19,14 @@ namespace BRIRODOR.WSC
     {
         private static bool certifValidCallbackIsSet = false;
 
-        protected String HOST = BRIRODOR.Update.Updater.GetUpdateType() == UpdateType.Test ? "https://datarequester.test.parcels.example" : "https://datarequester.parcels.example";
+        protected String HOST = hostSetting() ?? (BRIRODOR.Update.Updater.GetUpdateType() == UpdateType.Test ? "https://datarequester.test.parcels.example" : "https://datarequester.parcels.example");
+
+        /// <summary>config.xml WebService/@Host, when set, stands for the carrier's host.</summary>
+        private static String hostSetting()
+        {
+            String host = ConfigMaintenance.This.GetXmlAttr("WebService", "Host");
+            return host == "" ? null : host;
+        }
 
         protected String USER = BRIRODOR.Update.Updater.GetUpdateType() == UpdateType.Test ? "YOUR_TEST_USER" : "YOUR_USER";
         protected String PASSWORD = BRIRODOR.Update.Updater.GetUpdateType() == UpdateType.Test ? "YOUR_TEST_PASSWORD" : "YOUR_PASSWORD";
