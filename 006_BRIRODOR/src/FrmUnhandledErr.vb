@@ -26,6 +26,13 @@ Public Class FrmUnhandledErr
 
     End Sub
 
+    ''' <summary>
+    ''' The report: program version, system, time and the error text.
+    ''' </summary>
+    Private Function generateBody() As String
+        Return String.Join(vbCrLf, "BRIRODOR Connect " & Application.ProductVersion, Environment.OSVersion.ToString, Now.ToString(Date_Format), "", txtError.Text)
+    End Function
+
     Private Sub FrmUnhandledErr_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub

@@ -53,6 +53,37 @@ Public Class frmMain
     Dim appUpdater As Updater
     Dim showInfoIfNoUpdate As Boolean
 
+    ''' <summary>
+    ''' Joins the handlers that the designer does not: keys, resize and click of the form, network
+    ''' changes, scan-and-print messages and files for the automatic import.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        oneFileImport = New Object
+        CCThread = New Threading.Thread(AddressOf Clients.CheckDataAndLock)
+        AddHandler KeyUp, AddressOf frmMain_KeyUp
+        AddHandler Resize, AddressOf Form1_Resize
+        AddHandler Click, AddressOf frmMain_Click
+        AddHandler Net.NetworkInformation.NetworkChange.NetworkAvailabilityChanged, AddressOf networkAvailabilityChanged
+        AddHandler GetPrintData.ErrorOccurred, AddressOf PS_ErrorMsg
+        AddHandler FileSystemWatcher.Instance.FileAdded, AddressOf newFileToImport
+    End Sub
+
+    ''' <summary>
+    ''' Starts the background work: the import folders are watched, the online state is tested,
+    ''' the first tooltip fades in and the timers run.
+    ''' </summary>
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LastResItemNr = GetLastResItemNr("ToolTip_" & UCase(SelLang) & "_")
+        Set_lnkDotNetInstall_Visible()
+        FileSystemWatcher.Instance.Init()
+        tmrOnline_Tick(Nothing, Nothing)
+        pctTooltip_Click(Nothing, Nothing)
+        For Each tmr As Windows.Forms.Timer In {tmrDataTransfer, tmrUpdateSt, tmrDataImport, tmrUpdateApp, tmrCheckClient, tmrCtrlProcess}
+            tmr.Enabled = True
+        Next
+    End Sub
+
     Private Delegate Sub Me_Refresh_Delegated()
     Private Sub Me_Refresh()
 
@@ -312,6 +343,7 @@ Public Class frmMain
 
         MyBase.Show()
 
+        LastResItemNr = GetLastResItemNr("ToolTip_" & UCase(SelLang) & "_")
         Dim tooltipThread As New System.Threading.Thread(AddressOf PaintTooltip)
         tooltipThread.Start()
 
@@ -345,6 +377,16 @@ Public Class frmMain
     End Sub
 
     Private Delegate Sub Set_lnkDotNetInstall_Visible_Delegate()
+    ''' <summary>
+    ''' The link to the .NET installer shows while the installed framework is older than needed.
+    ''' </summary>
+    Private Sub Set_lnkDotNetInstall_Visible()
+        If lnkDotNetInstall.InvokeRequired Then
+            lnkDotNetInstall.Invoke(New Set_lnkDotNetInstall_Visible_Delegate(AddressOf Set_lnkDotNetInstall_Visible))
+        Else
+            lnkDotNetInstall.Visible = Not DotNetVersionInfo.IsProperlyVersion
+        End If
+    End Sub
 
     ''' <summary>
     ''' Runs the transfer first, so the warning icon reflects the state after sending. The helpers
@@ -363,6 +405,12 @@ Public Class frmMain
         dlg.ShowDialog(Me)
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
         dlg.Dispose()
+    End Sub
+
+    Private Sub emtyDBItems_Click(sender As Object, e As EventArgs) Handles emtyDBItems.Click
+        Using dlg As New frmEmptyDb
+            dlg.ShowDialog(Me)
+        End Using
     End Sub
 
     'Kilépés
@@ -395,13 +443,20 @@ Public Class frmMain
     'Nyelv megváltoztatásához.
     Private Sub setLangItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles setLangItem.Click
         Dim selLangDlg As New frmSelLang
-        selLangDlg.ShowDialog(Me)
+        If selLangDlg.ShowDialog(Me) = DialogResult.OK Then ApplyLngResources()
     End Sub
 
     'Törlési jelszó engedélyezése, elutasítása.
     Private Sub addDelPwdItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addDelPwdItem.Click
         Dim delPwdDlg As New frmDeletePwd
         delPwdDlg.ShowDialog(Me)
+    End Sub
+
+    'Nyomtató beállítások, tesztoldal.
+    Private Sub mnuOtherSettings_Click(sender As Object, e As EventArgs) Handles mnuOtherSettings.Click
+        Using dlg As New frmPrintingTestPage
+            dlg.ShowDialog(Me)
+        End Using
     End Sub
 
     'A cég címszámait kezelő dialógusablak megjelenítése.
@@ -596,6 +651,20 @@ Public Class frmMain
         tooltipThread.Start()
     End Sub
 
+    ''' <summary>
+    ''' Draws tooltip ActTT of the language (ToolTip_EN_01, ...) with the opacity MyTrans.
+    ''' </summary>
+    Private Sub pctTooltip_Paint(sender As Object, e As PaintEventArgs) Handles pctTooltip.Paint
+        Dim img As Image = ResMan.GetObject("ToolTip_" & UCase(SelLang) & "_" & Format(ActTT, "00"))
+        If IsNothing(img) Then Exit Sub
+        MatrixItems = {New Single() {1, 0, 0, 0, 0}, New Single() {0, 1, 0, 0, 0}, New Single() {0, 0, 1, 0, 0}, New Single() {0, 0, 0, MyTrans, 0}, New Single() {0, 0, 0, 0, 1}}
+        MyColMatrix = New Drawing.Imaging.ColorMatrix(MatrixItems)
+        ImageAttr = New Drawing.Imaging.ImageAttributes
+        ImageAttr.SetColorMatrix(MyColMatrix)
+        ToolTipRect = New Rectangle(0, 0, pctTooltip.Width, pctTooltip.Height)
+        e.Graphics.DrawImage(img, ToolTipRect, 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ImageAttr)
+    End Sub
+
     'Frissítés a tempstat.xml fájlba. 5 percenként.
     Private Sub tmrUpdateSt_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrUpdateSt.Tick
         ' A Thread object can be started only once, and a second Start throws. So the timer is
@@ -606,6 +675,14 @@ Public Class frmMain
 
     Private Sub pctOnline_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles pctOnline.MouseEnter
         pctOnline.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' The ok or x mark of the online state over the lower right quarter of the picture.
+    ''' </summary>
+    Private Sub pctOnline_Paint(sender As Object, e As PaintEventArgs) Handles pctOnline.Paint
+        If IsNothing(imgOnline) Then Exit Sub
+        e.Graphics.DrawImage(imgOnline, pctOnline.Width \ 2, pctOnline.Height \ 2, pctOnline.Width \ 2, pctOnline.Height \ 2)
     End Sub
 
     Private Sub mnuPickupReq_Click(sender As Object, e As EventArgs) Handles mnuPickupReq.Click
@@ -764,7 +841,7 @@ Public Class frmMain
                 td = "https://carrier-portal.example/HR/hr/poslovni-korisnici/savjeti-za-otpremu"
             Case Else
         End Select
-        Process.Start(td)
+        LinkToClientRegion(td, "")
     End Sub
 
     Private Sub MenuItem9_Click(sender As Object, e As EventArgs) Handles MenuItem9.Click
@@ -778,7 +855,7 @@ Public Class frmMain
                 td = "https://carrier-portal.example/HR/hr/poslovni-korisnici/savjeti-za-otpremu"
             Case Else
         End Select
-        Process.Start(td)
+        LinkToClientRegion(td, "")
     End Sub
 
     Private Sub mnuPNRangeOrder_Click(sender As Object, e As EventArgs) Handles mnuPNRangeOrder.Click
@@ -796,7 +873,7 @@ Public Class frmMain
     End Sub
 
     Private Sub lnkDotNetInstall_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDotNetInstall.LinkClicked
-        Process.Start("http://go.microsoft.com/fwlink/?LinkId=397707")
+        LinkToClientRegion("http://go.microsoft.com/fwlink/?LinkId=397707", "")
         lnkDotNetInstall.Visible = False
         DotNetVersionInfo.Clear()
     End Sub

@@ -1576,10 +1576,11 @@ Public Partial Module mdlMain
 
     ''' <summary>
     ''' Opens the page LinkFormat names for the client's region: {0} is the default country, {1}
-    ''' Param.
+    ''' Param. Mono on Linux hands it to the desktop's opener (see ShowHelp).
     ''' </summary>
     Public Sub LinkToClientRegion(LinkFormat As String, Param As String)
-        Process.Start(String.Format(LinkFormat, Countries.This.DefaultCountry.CtrCode, Param))
+        Dim url As String = String.Format(LinkFormat, Countries.This.DefaultCountry.CtrCode, Param)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & url & """") Else Process.Start(url)
     End Sub
 #End Region
 

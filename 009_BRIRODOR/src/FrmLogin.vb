@@ -12,6 +12,9 @@ Public Class FrmLogin
         ' Add any initialization after the InitializeComponent() call.
         _onlyAdmin = onlyAdmin
         _customLogin = customLogin
+        ' Mono raises FormClosing as soon as a button sets the dialog result, before its Click
+        ' handler runs, so OK closes the form itself once the login succeeded.
+        btnOK.DialogResult = DialogResult.None
     End Sub
 
     Public ReadOnly Property Password As String
@@ -24,11 +27,9 @@ Public Class FrmLogin
         If Not LoginUtility.Login(txtUsername.Text, txtPassword.Text, Not _onlyAdmin, _customLogin) Then
             MessageBox.Show(GetMsg("WrongUsernameOrPassword"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtPassword.SelectAll()
-            ' btnOK has DialogResult OK, which starts a close. Setting this to False makes
-            ' FormClosing cancel it, so the user can retry.
-            canClose = False
         Else
             canClose = True
+            DialogResult = DialogResult.OK
         End If
     End Sub
 

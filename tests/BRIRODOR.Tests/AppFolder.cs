@@ -97,7 +97,7 @@ namespace BRIRODOR.Tests
             }
         }
 
-        static string xdotool(string args)
+        internal static string xdotool(string args)
         {
             var psi = new ProcessStartInfo("xdotool", args) { UseShellExecute = false, RedirectStandardOutput = true, RedirectStandardError = true };
             using (var p = Process.Start(psi))

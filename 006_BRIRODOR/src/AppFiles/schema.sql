@@ -43,6 +43,8 @@ CREATE TABLE IF NOT EXISTS clients (
 CREATE TABLE IF NOT EXISTS users (
   username VARCHAR(50) NOT NULL PRIMARY KEY, password VARCHAR(255), isadmin TINYINT DEFAULT 0
 );
+-- The users of the program (LoginUtility.Login): a new database has the administrator admin with an empty password.
+INSERT IGNORE INTO users (username, password, isadmin) VALUES ('admin', '', 1);
 -- Program settings shared by every program on the database (the deletion password: 'delpwd').
 CREATE TABLE IF NOT EXISTS settings (
   name VARCHAR(50) NOT NULL PRIMARY KEY, value VARCHAR(255)
