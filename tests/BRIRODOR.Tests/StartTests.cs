@@ -1,7 +1,11 @@
 using System;
+using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
+using System.Linq;
+using System.Reflection;
 using System.Threading;
+using System.Windows.Forms;
 using Xunit;
 
 namespace BRIRODOR.Tests
@@ -71,6 +75,100 @@ namespace BRIRODOR.Tests
                 }
             }
         }
+
+        /// <summary>
+        /// Each menu item of the main window against what it opens: a form (closed again at once), or
+        /// an address handed to the system's opener (xdg-open, here a script that notes it).
+        /// </summary>
+        [Fact] public void MenuItems_OpenTheirFormsAndLinks() => AppFolder.InProgram<StartTests>(nameof(MenuBody));
+        public static void MenuBody()
+        {
+            using (new TestDb("EN"))
+            {
+                string bin = AppFolder.NewTempDir(), links = Path.Combine(bin, "links");
+                File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh\necho \"$1\" >> '" + links + "'\n");
+                Process.Start("chmod", "+x " + bin + "/xdg-open").WaitForExit();
+                Environment.SetEnvironmentVariable("PATH", bin + ":" + Environment.GetEnvironmentVariable("PATH"));
+                var main = new frmMain();
+                main.Show();
+                Assert.All(new[] { main.tmrDataTransfer, main.tmrUpdateSt, main.tmrDataImport, main.tmrUpdateApp, main.tmrCheckClient, main.tmrCtrlProcess }, t => Assert.True(t.Enabled));
+                var shown = new List<string>();
+                var closer = new System.Windows.Forms.Timer { Interval = 200 };
+                closer.Tick += (s, e) =>
+                {
+                    foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f != main && f.Visible).ToList())
+                    {
+                        shown.Add(f.GetType().Name);
+                        f.Close();
+                    }
+                };
+                closer.Start();
+                Func<MenuItem, string> open = item =>
+                {
+                    shown.Clear();
+                    mdlMain.EnableCtrls(main, true);
+                    item.PerformClick();
+                    for (int i = 0; i < 100 && shown.Count == 0; i++) { Application.DoEvents(); Thread.Sleep(20); }
+                    return string.Join(",", shown);
+                };
+                var forms = new Dictionary<MenuItem, string>
+                {
+                    { main.custData, "frmCustomerData" }, { main.emtyDBItems, "frmEmptyDb" }, { main.mnuPrintCodList, "frmLabelList" },
+                    { main.pnumbersItem, "frmParcelNum" }, { main.mnuOtherSettings, "frmPrintingTestPage" }, { main.addDelPwdItem, "frmDeletePwd" },
+                    { main.mnuCommonTest, "frmCommonTest" }, { main.createItem, "frmCreate" }, { main.mnuListForPrint, "FrmListForPrint2" },
+                    { main.mnuCtrlScan, "frmCtrlScan" }, { main.mnuSendClientEmail, "frmSendClientEmail" }, { main.mnuSendClientEmail2, "FrmSendEmails" },
+                    { main.mnuSendClientSMS, "frmSendClientSMS" }, { main.mnuTT, "frmTrackAndTrace" }, { main.mnuPickupReq, "frmPickupReq" },
+                    { main.mnuUpdateCOD, "frmUpdateCOD" }, { main.mnuPNRangeOrder, "frmPNRangeOrder" }, { main.mnuVerInfo, "frmNews" },
+                };
+                foreach (var f in forms) Assert.Contains(f.Value, open(f.Key));
+
+                // Ctrl+Alt+S shows the maintenance menu, whose item asks for a login.
+                typeof(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(main, new object[] { new KeyEventArgs(Keys.Control | Keys.Alt | Keys.S) });
+                Assert.True(main.mnuMaintenance.Visible);
+                Assert.Contains("FrmLogin", open(main.mnuDeactivatePNRanges));
+
+                foreach (MenuItem m in new[] { main.MenuItem2, main.MenuItem10, main.mnuHelp }) m.PerformClick();
+                for (int i = 0; i < 50 && (!File.Exists(links) || File.ReadAllLines(links).Length < 3); i++) Thread.Sleep(100);
+                string[] urls = File.ReadAllLines(links);
+                Assert.Contains(urls, u => u.EndsWith("/HU/hu/kapcsolat/reklamacio"));
+                Assert.Contains(urls, u => u.EndsWith("entrycustoms?ctrcode=HU"));
+                Assert.Contains(urls, u => u.EndsWith("/Help.htm"));
+
+                pump();
+                main.exitItem.PerformClick();
+                Assert.True(main.IsDisposed);
+            }
+        }
+
+        /// <summary>The language menu: frmSelLang saves the choice, and the main window applies it.</summary>
+        [Fact] public void Language_ChangedFromTheMainWindow() => AppFolder.InProgram<StartTests>(nameof(LanguageBody));
+        public static void LanguageBody()
+        {
+            using (new TestDb("EN"))
+            {
+                var main = new frmMain();
+                main.Show();
+                var pick = new System.Windows.Forms.Timer { Interval = 200 };
+                pick.Tick += (s, e) =>
+                {
+                    frmSelLang dlg = Application.OpenForms.OfType<frmSelLang>().FirstOrDefault();
+                    if (dlg == null || !dlg.Visible) return;
+                    pick.Stop();
+                    dlg.lstLang.SelectedIndex = Array.IndexOf(dlg.LangData, "HU");
+                    dlg.btnOK.PerformClick();
+                };
+                pick.Start();
+                main.setLangItem.PerformClick();
+                Assert.Equal("HU", mdlXml.GetXmlAttr("Settings", "Language", "", ""));
+                Assert.Equal("hu", Thread.CurrentThread.CurrentUICulture.Name);
+                Assert.True(main.Visible);
+                pump();
+                main.Close();
+            }
+        }
+
+        /// <summary>Lets the tooltip fade (a thread that paints through the form) finish before the form closes.</summary>
+        static void pump() { for (int i = 0; i < 100; i++) { Application.DoEvents(); Thread.Sleep(20); } }
 
         static Process start() =>
             Process.Start(new ProcessStartInfo("mono", "BRIRODOR.exe") { UseShellExecute = false, WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory });
