@@ -27,3 +27,7 @@ if ! curl -s -o /dev/null http://127.0.0.1:8089/glsconnect/testReq.php; then
   nohup python3 "$(dirname "$0")/../stubs/webservice/webservice.py" 8089 /tmp/brirodor-webservice >/tmp/brirodor-webservice.log 2>&1 &
   for i in $(seq 1 10); do curl -s -o /dev/null http://127.0.0.1:8089/glsconnect/testReq.php && break; sleep 0.5; done
 fi
+# The mail servers of consignee e-mails (scripts/mail.sh): SMTP on port 2525, POP3 on 1110.
+if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
+  bash "$(dirname "$0")/mail.sh" /tmp/brirodor-mail 2525 1110 brirodor brirodor || exit 1
+fi

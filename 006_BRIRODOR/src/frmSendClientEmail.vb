@@ -26,6 +26,30 @@ Public Class frmSendClientEmail
         AddHandler btnSendTest.Click, AddressOf btnSendTest_Click
     End Sub
 
+    ''' <summary>
+    ''' The login is read from its encrypted form, or from the plain attributes older settings kept.
+    ''' POP3 before SMTP is on when ClientEmail/@POP3Host is set; it logs in with the SMTP login.
+    ''' </summary>
+    Private Sub frmSendClientEmail_Load(sender As Object, e As EventArgs)
+        Dim x As XmlDocument = OpenXmlFile("", True)
+        If IsNothing(x) Then Exit Sub
+        txtMailServer.Text = GetXmlAttr("ClientEmail", "MailServer", x)
+        txtUserName.Text = If(Utility.CryptoUtil.Decrypt(GetXmlAttr("ClientEmail", "Usr", x, Nothing)), GetXmlAttr("ClientEmail", "UserName", x))
+        txtPassword.Text = If(Utility.CryptoUtil.Decrypt(GetXmlAttr("ClientEmail", "Pwd", x, Nothing)), GetXmlAttr("ClientEmail", "Password", x))
+        txtFrom.Text = GetXmlAttr("ClientEmail", "From", x)
+        txtCC.Text = GetXmlAttr("ClientEmail", "CC", x)
+        txtBCC.Text = GetXmlAttr("ClientEmail", "BCC", x)
+        txtSubject.Text = GetXmlAttr("ClientEmail", "Subject", x)
+        txtSMTPPort.Text = GetXmlAttr("ClientEmail", "SMTPPort", x, "25")
+        chbUseSSL.Checked = (GetXmlAttr("ClientEmail", "SSL", x) = "1")
+        DeliveryBody = GetXmlAttr("ClientEmail", "Body", x)
+        PickUpBody = GetXmlAttr("ClientEmail", "Body_PU", x)
+        txtBody.Text = If(radDelivery.Checked, DeliveryBody, PickUpBody)
+        pop3Host = GetXmlAttr("ClientEmail", "POP3Host", x)
+        pop3Port = Val(GetXmlAttr("ClientEmail", "POP3Port", x, "110"))
+        usePop3Auth = (pop3Host <> "")
+    End Sub
+
     Private Sub SaveSettings()
         Dim myXMLFile As XmlDocument = OpenXmlFile("", True)
 
@@ -73,6 +97,49 @@ Public Class frmSendClientEmail
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         SaveSettings()
+    End Sub
+
+    ''' <summary>
+    ''' The settings on screen as a sending profile with the given body. With POP3 before SMTP the
+    ''' login goes to the POP3 server only.
+    ''' </summary>
+    Private Function getProfile(body As String) As AppSettings.SmtpSettings_Type
+        pop3User = txtUserName.Text
+        pop3Pwd = txtPassword.Text
+        Return New AppSettings.SmtpSettings_Type With {.Host = txtMailServer.Text.Trim, .Port = Val(txtSMTPPort.Text), .SSLReq = chbUseSSL.Checked,
+            .CustomSMTP = specClientIsNecessary, .AuthReq = (txtUserName.Text <> "" AndAlso Not usePop3Auth), .UserName = txtUserName.Text, .Password = txtPassword.Text,
+            .Sender_Address = txtFrom.Text, .CC = txtCC.Text, .BCC = txtBCC.Text, .Subject = txtSubject.Text, .Body = body,
+            .POP3Auth = New AppSettings.POP3Auth With {.Enabled = usePop3Auth, .Host = pop3Host, .Port = pop3Port, .UserName = pop3User, .Password = pop3Pwd}}
+    End Function
+
+    ''' <summary>
+    ''' Sends the e-mails of the printed parcels that wait for one, the pickup text to PSS parcels,
+    ''' and marks the parcels sent.
+    ''' </summary>
+    Private Sub btnSend_Click(sender As Object, e As EventArgs)
+        SaveSettings()
+        Dim items As List(Of Smtp.DgvItem) = Smtp.FrmSendEmails.GetItems().Where(Function(i) i.EmailIsValid).ToList()
+        If items.Count = 0 OrElse MessageBox.Show(GetMsg("RealySendEmail").Replace("#Count#", items.Count.ToString), GetMsg("WarningTitle"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        Dim delivery As AppSettings.SmtpSettings_Type = getProfile(DeliveryBody), pickup As AppSettings.SmtpSettings_Type = getProfile(PickUpBody)
+        items.ForEach(Sub(i) i.Profile = If(i.IsPSS, pickup, delivery))
+        Dim sent As List(Of Long) = Nothing, errMsg As String = Nothing
+        Cursor = Cursors.WaitCursor
+        Smtp.Send.SendEmails(items, sent, errMsg)
+        Smtp.FrmSendEmails.setEmailSentFlag(sent)
+        Cursor = Cursors.Default
+        If errMsg <> "" Then
+            MessageBox.Show(GetMsg("EmailErrorLog") & vbCrLf & errMsg, GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Else
+            MessageBox.Show(GetMsg("EmailSent"), GetMsg("InfoTitle"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sends a sample of the selected text to the From address.
+    ''' </summary>
+    Private Sub btnSendTest_Click(sender As Object, e As EventArgs)
+        radDelivery_CheckedChanged(Nothing, Nothing)
+        Smtp.Send.Test(getProfile(If(radDelivery.Checked, DeliveryBody, PickUpBody)))
     End Sub
 
     Private Sub pctHelp_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles pctHelp.MouseDown

@@ -300,8 +300,9 @@ namespace BRIRODOR.Utility
 			byte[] dataArray = new byte[1024];
 			string body = "";
 
-			// Reads until the buffer ends with CRLF or the stream closes.
-			while ( !body.EndsWith( "\r\n" ) ) // response is ended by \r\n
+			// Reads until the buffer ends with CRLF or the stream closes; a multi-line reply ("250-...")
+			// ends with its last line ("250 ...").
+			while ( !body.EndsWith( "\r\n" ) || Regex.IsMatch( body, @"(^|\n)\d{3}-[^\n]*\r\n$" ) ) // response is ended by \r\n
 			{
 				int bytes = dataStream.Read( dataArray, 0, dataArray.Length );
 				if ( bytes == 0 )

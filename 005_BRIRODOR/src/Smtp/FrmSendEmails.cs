@@ -140,7 +140,16 @@ namespace BRIRODOR.Smtp
 
         private void loadData()
         {
-            items = new FilteredBindingList<DgvItem>();
+            items = new FilteredBindingList<DgvItem>() { SrcItems = GetItems() };
+            itemsBS = new BindingSource(items, null);
+            dgvList.DataSource = itemsBS;
+        }
+
+        /// <summary>
+        /// The printed parcels that wait for their e-mail, one item per firstpnr.
+        /// </summary>
+        public static List<DgvItem> GetItems()
+        {
             using (DataTable Dt = mdlMain.GetDBData(GETDATASQL))
             {
                 if (Dt != null)
@@ -149,7 +158,7 @@ namespace BRIRODOR.Smtp
                     // row, while Pcls keeps every parcel of the group with its own COD data. A
                     // non-null ispss switches the address to from_email, the same column the email
                     // edit writes back to.
-                    items.SrcItems = Dt.AsEnumerable().GroupBy(r => Convert.ToInt64(r["firstpnr"])).Select(r => new DgvItem()
+                    return Dt.AsEnumerable().GroupBy(r => Convert.ToInt64(r["firstpnr"])).Select(r => new DgvItem()
                     {
                         FirstPclID = r.Key,
                         Imported = Convert.ToString(r.First()["imported1"]),
@@ -177,8 +186,7 @@ namespace BRIRODOR.Smtp
                     }).ToList();
                 }
             }
-            itemsBS = new BindingSource(items, null);
-            dgvList.DataSource = itemsBS;
+            return new List<DgvItem>();
         }
 
         private void setDefaultProfiles()
@@ -328,12 +336,14 @@ namespace BRIRODOR.Smtp
 
         private void btnSelect_All_Click(object sender, EventArgs e)
         {
+            dgvList.EndEdit();
             items.SrcItems.ForEach(i => { i.Checked = true; });
             itemsBS.ResetBindings(true);
         }
 
         private void btnSelect_Clear_Click(object sender, EventArgs e)
         {
+            dgvList.EndEdit();
             items.SrcItems.ForEach(i => { i.Checked = false; });
             itemsBS.ResetBindings(true);
         }
@@ -600,7 +610,7 @@ namespace BRIRODOR.Smtp
             }
         }
 
-        private void setEmailSentFlag(List<long> firstPcls)
+        public static void setEmailSentFlag(List<long> firstPcls)
         {
             var gIndex = 0;
             // Splits the IDs into batches of 100 by running index, so each UPDATE's IN list stays

@@ -162,7 +162,7 @@ namespace BRIRODOR.Smtp
                     Sender = new ClientData()
                     {
                         Name = "Sender name",
-                        ZipCode = t.ZipCode,
+                        ZipCode = t?.ZipCode,
                         Address = "Sender address",
                         HouseNumber = "Sender housenumber",
                         HouseNumberInfo = "Sender housenumberinfo",
@@ -174,7 +174,7 @@ namespace BRIRODOR.Smtp
                     Consignee = new ClientData()
                     {
                         Name = "Consignee name",
-                        ZipCode = t.ZipCode,
+                        ZipCode = t?.ZipCode,
                         Address = "Consignee address",
                         HouseNumber = "Consignee housenumber",
                         HouseNumberInfo = "Consignee housenumberinfo",

@@ -1,0 +1,157 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Reflection;
+using System.Text;
+using System.Text.RegularExpressions;
+using System.Windows.Forms;
+using BRIRODOR.Smtp;
+using Xunit;
+
+namespace BRIRODOR.Tests
+{
+    /// <summary>Consignee e-mails through the program's forms, to fresh mail servers of this machine (scripts/mail.sh).</summary>
+    public class EmailTests
+    {
+        [Fact] public void TestMail_UsesTheSavedSettings_AndReachesTheSmtpServer() => AppFolder.InProgram<EmailTests>(nameof(TestMailBody));
+        public static void TestMailBody()
+        {
+            using (var mail = new MailServers())
+            using (new TestDb())
+            {
+                using (var f = new frmSendClientEmail())
+                {
+                    f.Show();
+                    f.txtMailServer.Text = "127.0.0.1";
+                    f.txtSMTPPort.Text = mail.Smtp.ToString();
+                    f.txtUserName.Text = MailServers.User;
+                    f.txtPassword.Text = MailServers.Password;
+                    f.txtFrom.Text = "shop@example.hu";
+                    f.txtSubject.Text = "Your parcel is on its way";
+                    Ui.Click(f, "btnSave_Click");
+                }
+                Assert.NotEqual(MailServers.Password, mdlXml.GetXmlAttr("ClientEmail", "Pwd"));
+                // POP3 before SMTP, and the program's own SMTP client.
+                mdlXml.SetXmlAttr("ClientEmail", "POP3Host", "127.0.0.1");
+                mdlXml.SetXmlAttr("ClientEmail", "POP3Port", mail.Pop3.ToString());
+                mdlXml.SetXmlAttr("ClientEmail", "SpecClient", "1");
+                using (var f = new frmSendClientEmail())
+                {
+                    f.Show();
+                    Assert.Equal(new[] { "Information" }, Ui.Answering(() => Ui.Click(f, "btnSendTest_Click")));
+                }
+                string m = mail.Received().Single();
+                Assert.Equal("Your parcel is on its way", MailServers.Subject(m));
+                Assert.Contains("X-RcptTo: shop@example.hu", m);
+            }
+        }
+
+        [Fact] public void SendEmails_AfterThePop3Login_MailsEachConsigneeTheTrackingLink_AndMarksTheParcels() => AppFolder.InProgram<EmailTests>(nameof(SendEmailsBody));
+        public static void SendEmailsBody()
+        {
+            using (var mail = new MailServers())
+            using (new TestDb())
+            {
+                string[] nrs = { "20212345678", "20212345689" };
+                foreach (string nr in nrs)
+                    mdlMain.ExecOnDB("INSERT INTO parcels (parcelnr, firstpnr, pcount, clientnr, from_name, from_country, to_name, to_country, cod, curr, email, sendemail, printed) " +
+                        $"VALUES ('{nr}', '{nr}', 1, '360000001', 'Shop', 'HU-Hungary', 'Buyer', 'HU-Hungary', 0, 'HUF', 'c{nr}@example.hu', 1, '2026.01.02-10:00:00')");
+                AppSettings.This.LoadDefaultSmtpSettings();
+                var p = AppSettings.This.SendEmails.SmtpSettings.First(s => s.ID == "Delivery");
+                p.Host = "127.0.0.1";
+                p.Port = mail.Smtp;
+                p.Sender_Address = "shop@example.hu";
+                p.Subject = "Parcel #ParcelNr#";
+                p.Body = "Follow it: #ParcelNr#";
+                p.POP3Auth = new AppSettings.POP3Auth { Enabled = true, Host = "127.0.0.1", Port = mail.Pop3, UserName = MailServers.User, Password = "wrong" };
+                using (var f = new FrmSendEmails())
+                {
+                    f.Show();
+                    Ui.Click(f, "btnSelect_All_Click");
+                    Assert.Equal(new[] { "Warning", "Error" }, Ui.Answering(() => Ui.Click(f, "btnSendEmails_Click")));
+                    Assert.Empty(mail.Received());
+                    p.POP3Auth.Password = MailServers.Password;
+                    Assert.Equal(new[] { "Warning", "Information" }, Ui.Answering(() => Ui.Click(f, "btnSendEmails_Click")));
+                }
+                foreach (string nr in nrs)
+                {
+                    string m = mail.Received().Single(r => MailServers.Subject(r) == "Parcel " + nr);
+                    Assert.Contains($"X-RcptTo: c{nr}@example.hu", m);
+                    Assert.Contains($"<a href=\"https://online.parcel-carrier.example/tt?pclid={nr}&ctr=HU\">{nr}</a>", m);
+                }
+                Assert.Equal(0, mdlMain.GetDBData("SELECT * FROM parcels WHERE emailsent IS NULL").Rows.Count);
+            }
+        }
+    }
+
+    /// <summary>Fresh mail servers on free ports: aiosmtpd (SMTP) keeps each mail, Dovecot (POP3) knows one user.</summary>
+    sealed class MailServers : IDisposable
+    {
+        public const string User = "shop", Password = "secret";
+        readonly string dir = AppFolder.NewTempDir();
+        public readonly int Smtp = freePort(), Pop3 = freePort();
+
+        public MailServers() => Assert.Equal(0, run($"{Smtp} {Pop3} {User} {Password}"));
+
+        public string[] Received()
+        {
+            string d = Path.Combine(dir, "Maildir", "new");
+            return Directory.Exists(d) ? Directory.GetFiles(d).Select(File.ReadAllText).ToArray() : new string[0];
+        }
+
+        public static string Subject(string mail) => decode(Regex.Match(mail, @"^Subject: (.*?)\r?$", RegexOptions.Multiline).Groups[1].Value);
+
+        static string decode(string s) => Regex.Replace(s, @"=\?utf-8\?B\?(.*?)\?=", m => Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups[1].Value)), RegexOptions.IgnoreCase);
+
+        public void Dispose() => run("stop");
+
+        int run(string args)
+        {
+            string script = Path.Combine(AppFolder.Dir, "..", "scripts", "mail.sh");
+            using (var p = Process.Start(new ProcessStartInfo("bash", $"\"{script}\" \"{dir}\" {args}") { UseShellExecute = false }))
+            {
+                p.WaitForExit();
+                return p.ExitCode;
+            }
+        }
+
+        static int freePort()
+        {
+            var l = new TcpListener(IPAddress.Loopback, 0);
+            l.Start();
+            int port = ((IPEndPoint)l.LocalEndpoint).Port;
+            l.Stop();
+            return port;
+        }
+    }
+
+    static class Ui
+    {
+        public static void Click(Form f, string handler) =>
+            f.GetType().GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, EventArgs.Empty });
+
+        /// <summary>Runs a, answering each message box with its default button and cancelling other dialogs; gives their titles.</summary>
+        public static List<string> Answering(Action a)
+        {
+            var titles = new List<string>();
+            using (var t = new Timer { Interval = 200 })
+            {
+                t.Tick += (s, e) =>
+                {
+                    foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
+                    {
+                        titles.Add(f.Text);
+                        if (f.GetType().Name == "MessageBoxForm") f.AcceptButton.PerformClick(); else f.Close();
+                    }
+                };
+                t.Start();
+                a();
+            }
+            return titles;
+        }
+    }
+}
