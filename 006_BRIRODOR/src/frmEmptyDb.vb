@@ -47,4 +47,18 @@ Public Class frmEmptyDb
     Private Sub frmEmptyDb_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
+
+    ''' <summary>
+    ''' Deletes the master data, the address book of senders and consignees, when the deletion
+    ''' password (if one is set) is given.
+    ''' </summary>
+    Private Sub okBtn_Click(sender As Object, e As EventArgs)
+        Dim pwd As String = frmDeletePwd.StoredPwd()
+        If pwd <> "" AndAlso oldPwd.Text <> pwd Then
+            MessageBox.Show(GetMsg("WrongPassword"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            oldPwd.SelectAll()
+            Exit Sub
+        End If
+        If dbExec("DELETE FROM clients") > -1 Then DialogResult = DialogResult.OK
+    End Sub
 End Class

@@ -365,6 +365,13 @@ Public Class frmMain
         dlg.Dispose()
     End Sub
 
+    'Deletes the master data (the address book)
+    Private Sub emtyDBItems_Click(sender As Object, e As EventArgs) Handles emtyDBItems.Click
+        Using dlg As New frmEmptyDb
+            dlg.ShowDialog(Me)
+        End Using
+    End Sub
+
     'Kilépés
     Private Sub exitItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exitItem.Click
         Me.Close()
