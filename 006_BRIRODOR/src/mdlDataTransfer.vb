@@ -24,6 +24,37 @@ Module mdlDataTransfer
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' Writes the unsent (or the selected) parcels as DTU XML files, zips and sends them one by one, over
+    ''' HTTP when config.xml Settings/@HttpDataSending is 1, else over SFTP, and flags the parcels of each
+    ''' file that arrived. With ShowDlg a wait dialog runs meanwhile and the result is shown.
+    ''' </summary>
+    Private Function StartDataTransfer_locked(ShowDlg As Boolean, ownerFrm As Form, selectedParcels As Long(), hasEmergency As Boolean) As Boolean
+        WithDlg = ShowDlg
+        Dim prg As frmProgress = Nothing
+        If WithDlg Then
+            prg = New frmProgress With {.Owner = ownerFrm}
+            prg.Wait()
+        End If
+        Dim pcls As Long() = selectedParcels
+        Dim byFile As Dictionary(Of String, Long()) = Nothing
+        Dim ok As Boolean
+        Try
+            clearTmpFiles()
+            ok = DataSending.Engine.This.PrepareData(If(pcls Is Nothing OrElse pcls.Length = 0, DataSending.ParcelDataCollector.CollectionType.Regular, DataSending.ParcelDataCollector.CollectionType.Selected), DataSendingTmpFolder, pcls, byFile) AndAlso zipXMLFiles()
+            Dim http As Boolean = GetXmlAttr("Settings", "HttpDataSending", "", "0") = "1"
+            For Each f In If(ok, byFile, New Dictionary(Of String, Long()))
+                Dim zip() As String = {Path.ChangeExtension(f.Key, ".zip")}
+                ok = If(http, SendFilesViaHttp(zip, hasEmergency), PutToFtp(zip)) AndAlso DataSending.Engine.This.SetDatasentFlag(If(http, "H"c, "F"c), New Dictionary(Of String, Long()) From {{f.Key, f.Value}}) AndAlso ok
+            Next
+        Finally
+            clearTmpFiles()
+            If prg IsNot Nothing Then prg.Close()
+        End Try
+        If WithDlg Then MsgBox(GetMsg(If(IsNothing(pcls), "NoParcelData", If(ok, "DataSent", "DataNotSent"))), If(ok, MsgBoxStyle.Information, MsgBoxStyle.Exclamation))
+        Return ok
+    End Function
+
     Private Sub clearTmpFiles()
         ' Deletes every file in the folder, whatever its type.
         TryKill(Directory.GetFiles(DataSendingTmpFolder))
@@ -96,6 +127,12 @@ Module mdlDataTransfer
         End SyncLock
     End Function
 
+    Private Function SendFilesViaHttp_locked(files As String(), hasEmergency As Boolean) As Boolean
+        Dim svc As New PHPWebService
+        AddHandler svc.ErrorOccured, AddressOf phpWebSvcErrHandler
+        Return files.All(Function(f) svc.SendZIPXMLFile(f, hasEmergency))
+    End Function
+
     Private Sub phpWebSvcErrHandler(sender As PHPWebService, ex As Exception)
         ' Formatting the exception writes its full text, including the stack trace.
         WriteLog(String.Format("SendDataByHttp - {0}", ex))
@@ -106,6 +143,30 @@ Module mdlDataTransfer
     ''' </summary>
     Dim puttoftplocker As New Object
 #Region "FTP"
+    ''' <summary>
+    ''' Puts the files with psftp (putty-tools) to the carrier's host, logging in with the key of CreateKey;
+    ''' the key is deleted again. A failure is logged.
+    ''' </summary>
+    Private Function PutToFtp_locked(MyFiles() As String) As Boolean
+        Dim key As String = Path.Combine(Application.StartupPath, "_")
+        Dim script As String = Path.Combine(DataSendingTmpFolder, "psftp.txt")
+        Try
+            CreateKey()
+            File.WriteAllLines(script, MyFiles.Select(Function(f) "put """ & f & """"))
+            Dim host As String = New Uri(GetXmlAttr("WebService", "Host", "", "")).Host
+            Using p As Process = Process.Start(New ProcessStartInfo("psftp", String.Format("-batch -i ""{0}"" -b ""{1}"" {2}", key, script, host)) With {.UseShellExecute = False, .RedirectStandardError = True})
+                Dim err As String = p.StandardError.ReadToEnd()
+                p.WaitForExit()
+                If p.ExitCode <> 0 Then Throw New IOException(err)
+            End Using
+            Return True
+        Catch ex As Exception
+            WriteLog(String.Format("PutToFtp - {0}", ex))
+            Return False
+        Finally
+            TryKill({key, script})
+        End Try
+    End Function
 
 
     Dim httpSendingLocker As New Object

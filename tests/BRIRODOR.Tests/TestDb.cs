@@ -22,7 +22,7 @@ namespace BRIRODOR.Tests
             Directory.CreateDirectory(Path.Combine(home, "BRIRODOR Connect"));
             XDocument cfg = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "config.xml"));
             cfg.Root.Element("Database").SetAttributeValue("Name", Name);
-            if (lang != null) cfg.Root.Add(new XElement("Settings", new XAttribute("Language", lang)));
+            if (lang != null) cfg.Root.Element("Settings").SetAttributeValue("Language", lang);
             cfg.Save(Path.Combine(home, "BRIRODOR Connect", "config.xml"));
         }
 
