@@ -9,6 +9,33 @@ Public Class frmSMSNumberInput
     End Sub
 
     ''' <summary>
+    ''' Asks the SMS number of the parcel; Number is the one it has, shown when it is valid for Country.
+    ''' </summary>
+    Public Sub New(PclID As String, Name As String, City As String, Address As String, Country As CountryRecord, Number As String)
+        Me.New()
+        lblPclID.Text = PclID
+        lblName.Text = Name
+        lblCity.Text = City
+        lblAddress.Text = Address
+        CR = Country
+        SMSNumber = Number
+    End Sub
+
+    Private Sub okBtn_Click(sender As Object, e As EventArgs)
+        Dim nr As SMSNumber = Nothing
+        If IsNothing(CR) OrElse Not BRIRODOR.Services.SMSNumber.TryParse(CR.CtrCode, lblCountryCallNum.Text & cmbSMS.Text & txtSMS.Text, nr) Then
+            MessageBox.Show(GetMsg("SMSNumberFail"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        _SMSNumber = nr
+        DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub cancelBtn_Click(sender As Object, e As EventArgs)
+        DialogResult = DialogResult.Cancel
+    End Sub
+
+    ''' <summary>
     ''' Eingegebene SMS-Nummer
     ''' </summary>
     Public Property SMSNumber() As String

@@ -850,7 +850,7 @@ Public Partial Module mdlMain
     ''' Placeholders are matched case-insensitively. Diacritics are removed from the template before
     ''' #ParcelNr# and #COD# are inserted, so the inserted values keep theirs.
     ''' </summary>
-    Private Function prepareCustomSMSText(baseText As String, p As ParcelData) As String
+    Friend Function prepareCustomSMSText(baseText As String, p As ParcelData) As String
         If String.IsNullOrEmpty(baseText) OrElse IsNothing(p) Then
             Return baseText
         End If
