@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Installs from Debian's packages what the build, the tests and the program need, when missing.
 set -u
-pkgs=(curl mono-complete xvfb xauth xdotool xdg-utils unixodbc odbc-mariadb mariadb-server imagemagick cups printer-driver-cups-pdf poppler-utils)
+pkgs=(curl mono-complete xvfb xauth xdotool xdg-utils putty-tools unixodbc odbc-mariadb mariadb-server imagemagick cups printer-driver-cups-pdf poppler-utils)
 need=()
 for p in "${pkgs[@]}"; do dpkg -s "$p" >/dev/null 2>&1 || need+=("$p"); done
 if [ ${#need[@]} -gt 0 ]; then

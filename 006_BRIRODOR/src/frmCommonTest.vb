@@ -42,6 +42,64 @@ Public Class frmCommonTest
 
     End Sub
 
+    Private ReadOnly TestFolders As String() = {Application.StartupPath, DataSendingTmpFolder}
+
+    ''' <summary>
+    ''' Runs every test as the dialog opens; Paint draws the results beside the rows.
+    ''' </summary>
+    Private Sub frmCommonTest_Load(sender As Object, e As EventArgs)
+        Cursor = Cursors.WaitCursor
+        TestResults.WRights = Result(TestFolders.All(AddressOf TestOneFolder))
+        TestResults.LiveUpdate = Result(TestLiveUpdate())
+        TestResults.DataTransfer = Result(TestDataTransfer())
+        TestResults.PclRangeNat = Result(TestPclRange(0))
+        TestResults.PclRangeExp = Result(TestPclRange(1))
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Function Result(ok As Boolean) As Test_OK_Results_Type
+        Return If(ok, Test_OK_Results_Type.OK, Test_OK_Results_Type.Failed)
+    End Function
+
+    ''' <summary>
+    ''' The update server answers the request for update.xml; an empty answer (no update) counts.
+    ''' </summary>
+    Private Function TestLiveUpdate() As Boolean
+        Dim phpSvc As New PHPWebService, failed As Boolean
+        AddHandler phpSvc.ErrorOccured, Sub(s, ex)
+                                            failed = True
+                                            phpWebSvcErrHandler(s, ex)
+                                        End Sub
+        Dim tmp As String = IO.Path.GetTempFileName()
+        phpSvc.DownloadUpdateFile(Global.BRIRODOR.Update.Updater.GetUpdateType(), "update.xml", tmp)
+        TryKill({tmp, tmp & ".gz"})
+        Return Not failed
+    End Function
+
+    ''' <summary>
+    ''' A domestic (Export 0) or export range of a client of the default country has free numbers.
+    ''' </summary>
+    Private Function TestPclRange(Export As Integer) As Boolean
+        Dim dt As DataTable = dbQuery("SELECT clientnr FROM pnrange WHERE export=? AND nextnr<=tonr", Export)
+        Return Not IsNothing(dt) AndAlso dt.Rows.Cast(Of DataRow).Any(Function(r) CnrToCtrCode(CStr(r(0))) = getDefaultCtrCode())
+    End Function
+
+    Private Function getDefaultCtrCode() As String
+        Return GetXmlAttr("defaultCountry", "CtrCode", "", "HU")
+    End Function
+
+    ''' <summary>
+    ''' The notes of the folder and data-transfer tests name the folders they write to.
+    ''' </summary>
+    Private Sub lblTT_Spec_Click(sender As Object, e As EventArgs)
+        Dim folders As String = If(sender Is lblFoldersTT, String.Join(vbCrLf, TestFolders), DataSendingTmpFolder)
+        MessageBox.Show(String.Format(GetMsg(sender.Tag), folders), GetMsg("InfoTitle"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub lblsTT_Click(sender As Object, e As EventArgs)
+        MessageBox.Show(GetMsg(sender.Tag), GetMsg("InfoTitle"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
 
     ''' <summary>
     ''' Returns False on any exception, a read-back mismatch, or a file that survives deletion.

@@ -357,6 +357,25 @@ Public Class frmMain
         Set_lnkDotNetInstall_Visible()
     End Sub
 
+    Private Sub tmrDataTransfer_Tick(sender As Object, e As EventArgs) Handles tmrDataTransfer.Tick
+        ' One automatic transfer at a time, off the UI thread.
+        If DTThread IsNot Nothing AndAlso DTThread.IsAlive Then Exit Sub
+        DTThread = New Threading.Thread(AddressOf AutoDataTransfer)
+        DTThread.Start()
+    End Sub
+
+    ' Data menu: send the data now (pctSendData too).
+    Private Sub mnuAplExport_Click(sender As Object, e As EventArgs) Handles mnuAplExport.Click
+        StartDataTransfer(True, Me)
+        pctWarning.Visible = DataSendingNeeded()
+    End Sub
+
+    Private Sub pctWarning_Click(sender As Object, e As EventArgs) Handles pctWarning.Click
+        Using dlg As New FrmDisableBck
+            If dlg.ShowDialog(Me) = DialogResult.OK Then mnuAplExport_Click(Nothing, Nothing)
+        End Using
+    End Sub
+
     'Adatok felvitele
     Private Sub custData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles custData.Click
         Dim dlg As New frmCustomerData

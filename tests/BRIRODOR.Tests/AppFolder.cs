@@ -46,6 +46,8 @@ namespace BRIRODOR.Tests
             };
             psi.EnvironmentVariables["MONO_IOMAP"] = "all";
             psi.EnvironmentVariables["BRIRODOR_TESTS_DIR"] = Path.GetDirectoryName(self);
+            // Where Mono finds what the exe's own attributes name (Application.ProductVersion reads them).
+            psi.EnvironmentVariables["MONO_PATH"] = Path.GetDirectoryName(self);
             using (var p = Process.Start(psi))
             {
                 string err = p.StandardError.ReadToEndAsync().Result;

@@ -1,0 +1,77 @@
+using System.IO;
+using BRIRODOR.WSC;
+using Xunit;
+using static BRIRODOR.Tests.TransferTests;
+
+namespace BRIRODOR.Tests
+{
+    public class WebServiceTests
+    {
+        [Fact] public void SelfTest_TurnsOnHttpSendingOnlyWhileTheServiceAnswers() => AppFolder.InProgram<WebServiceTests>(nameof(SelfTestBody));
+        public static void SelfTestBody()
+        {
+            using (new TestDb())
+            {
+                var ws = new WebServiceStub();
+                mdlXml.SetXmlAttr("Settings", "HttpDataSending", "0", "");
+                using (var f = new frmCommonTest()) f.Show();
+                Assert.Equal("1", mdlXml.GetXmlAttr("Settings", "HttpDataSending", "", ""));
+                Assert.True(PHPWebService.Test());
+
+                ws.Dispose();
+                mdlXml.SetXmlAttr("Settings", "HttpDataSending", "0", "");
+                using (var f = new frmCommonTest()) f.Show();
+                Assert.Equal("0", mdlXml.GetXmlAttr("Settings", "HttpDataSending", "", ""));
+                Assert.False(PHPWebService.Test());
+            }
+        }
+
+        [Fact] public void CodChange_IsRecordedByTheService() => AppFolder.InProgram<WebServiceTests>(nameof(CodChangeBody));
+        public static void CodChangeBody()
+        {
+            using (new TestDb())
+            using (var ws = new WebServiceStub())
+            using (var f = new frmUpdateCOD())
+            {
+                string nr = Printed()[1];
+                f.Show();
+                f.txtParcelNum.Text = nr;
+                f.txtCod.Text = "1500,5";
+                f.txtEmail.Text = "shop@example.com";
+                f.btnOk.PerformClick();
+                Assert.Equal(System.Windows.Forms.DialogResult.OK, f.DialogResult);
+                Assert.Contains($"\"pclid\": {nr.TrimStart('0')}, \"senderids\": [360000001], \"email\": \"shop@example.com\", \"codamount\": 1500.5, \"ctrcode\": \"HU\"", ws.Read("cod.txt"));
+            }
+        }
+
+        [Fact] public void PickupRequest_IsRecordedByTheService() => AppFolder.InProgram<WebServiceTests>(nameof(PickupBody));
+        public static void PickupBody()
+        {
+            using (new TestDb())
+            using (var ws = new WebServiceStub())
+            using (var f = new frmPickupReq())
+            {
+                Printed();
+                mdlMain.ExecOnDB("INSERT INTO clients (name, address, housenumber, zip, city, issender, defsender) VALUES ('Shop', 'Main street', '5', '1111', 'Budapest', 1, 1)", false);
+                f.Show();
+                f.txtTime.Text = "10-14";
+                f.btnOk.PerformClick();
+                Assert.Equal(System.Windows.Forms.DialogResult.OK, f.DialogResult);
+                Assert.Contains("\"ptime\": \"10-14\", \"clientnr\": \"360000001\", \"name\": \"Shop\", \"address\": \"Main street 5\", \"city\": \"Budapest\", \"ctrcode\": \"HU\"", ws.Read("pickups.txt"));
+            }
+        }
+
+        [Fact] public void ClientCheck_StoresTheClientsCountriesWithoutPL() => AppFolder.InProgram<WebServiceTests>(nameof(ClientCheckBody));
+        public static void ClientCheckBody()
+        {
+            using (new TestDb())
+            using (var ws = new WebServiceStub())
+            {
+                Printed();
+                File.WriteAllText(Path.Combine(ws.State, "clients.txt"), "360000001|Shop|1|DE;PL;SK|0|0\n");
+                Clients.CheckDataAndLock();
+                Assert.Equal("DE;SK", Cell("SELECT icountries FROM pnrange"));
+            }
+        }
+    }
+}
