@@ -1,4 +1,5 @@
 using System;
+using System.IO;
 using Xunit;
 
 namespace BRIRODOR.Tests
@@ -29,6 +30,22 @@ namespace BRIRODOR.Tests
 
                 WSC.ParcelStatuses.Update();
                 Assert.Equal("01,01", Cell("SELECT GROUP_CONCAT(stcode) FROM parcels"));
+            }
+        }
+
+        [Fact] public void Transfer_ThatFails_LeavesTheParcelsUnsent() => AppFolder.InProgram<TransferTests>(nameof(FailedTransferBody));
+        public static void FailedTransferBody()
+        {
+            using (new TestDb())
+            {
+                Printed();
+                mdlXml.SetXmlAttr("Settings", "HttpDataSending", "0", "");
+                string log = Path.Combine(AppFolder.Dir, "errors.log");
+                long logged = File.Exists(log) ? new FileInfo(log).Length : 0;
+                Assert.False(mdlDataTransfer.StartDataTransfer(false));
+                Assert.True(mdlMain.DataSendingNeeded());
+                Assert.Contains("PutToFtp - ", File.ReadAllText(log).Substring((int)logged));
+                Assert.False(File.Exists(Path.Combine(AppFolder.Dir, "_")));
             }
         }
 
