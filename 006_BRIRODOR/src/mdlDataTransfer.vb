@@ -49,7 +49,7 @@ Module mdlDataTransfer
             Next
         Finally
             clearTmpFiles()
-            If prg IsNot Nothing Then prg.Close()
+            If prg IsNot Nothing Then prg.Hide() : prg.Dispose()
         End Try
         If WithDlg Then MsgBox(GetMsg(If(IsNothing(pcls), "NoParcelData", If(ok, "DataSent", "DataNotSent"))), If(ok, MsgBoxStyle.Information, MsgBoxStyle.Exclamation))
         Return ok
