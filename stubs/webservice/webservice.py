@@ -5,7 +5,9 @@ It answers what 005 PHPWebService ({HOST}/glsconnect/*.php, {HOST}/glsconnect/up
 Usage: python3 webservice.py [port (8089)] [state folder (/tmp/brirodor-webservice)]
 The seed files of data/ beside this script are copied into the state folder where missing there.
 State files: received/ (uploaded data files), parcels.txt, ranges.txt, clients.txt, cod.txt,
-pickups.txt, newsletters.txt; update/<live|test|beta>/ holds the files the update download serves.
+pickups.txt, newsletters.txt; update/<live|test|beta>/ holds the files the update download serves
+(update.xml: one element per file, named as the file, with its Version). Seed lists: holidays_, adr_,
+dropoff_<CC>.xml (the program's cache files), tours_<CC>.json (cities), locations_<CC>.json (masterdata).
 Basic auth is accepted and ignored."""
 import gzip, io, json, os, re, shutil, sys, threading, time, zipfile
 import xml.etree.ElementTree as ET
@@ -141,6 +143,15 @@ def service(f):
             return {'status': False, 'errorcode': 2, 'errordesc': 'No tours data for ' + ctr, 'data': None}
         tours = json.loads(text)
         return ok(None if (req.get('lastupdate') or '') >= tours['lastupdate'] else tours)
+    if (mod, act) == ('masterdata', 'getLocationsCompressed'):
+        # locations_<CC>.json {"lastupdate": ms, "data": [Location]}; Data is the gzipped JSON, dates \/Date(ms)\/
+        text = read('locations_%s.json' % (req.get('CountryIsoCode') or ctr).upper())
+        if not text:
+            return {'status': False, 'errorcode': 2, 'errordesc': 'No locations for ' + ctr, 'data': None}
+        locs = json.loads(text)
+        changed = int(re.search(r'-?\d+', req.get('LastUpdateTime') or '0').group()) < locs['lastupdate']
+        return ok({'IsChanged': changed, 'LastUpdateTime': '/Date(%d)/' % locs['lastupdate'],
+                   'Data': list(gzip.compress(json.dumps(locs['data']).encode())) if changed else None})
     return {'status': False, 'errorcode': 1, 'errordesc': 'Unknown module or action', 'data': None}
 
 
@@ -215,7 +226,8 @@ class Handler(BaseHTTPRequestHandler):
                 return self.reply(receive(*upload_file(self, body), UPLOADS[name]).encode())
             f = {k: v[0] for k, v in parse_qs(body.decode('utf-8'), keep_blank_values=True).items()}
             if path == '/public/service.php':
-                return self.reply(gzip.compress(json.dumps(service(f)).encode()))
+                out = json.dumps(service(f)).replace('"/Date(', '"\\/Date(').replace(')/"', ')\\/"')
+                return self.reply(gzip.compress(out.encode()))
             if path.startswith('/glsconnect/') and name in FORMS:
                 fn, zipped = FORMS[name]
                 out = fn(f).encode()
