@@ -696,6 +696,21 @@ Public Class frmMain
     End Sub
 
     Private Delegate Sub updater_UpdateDone_del(ByVal newApplicationAvailable As Boolean)
+    ''' <summary>
+    ''' A downloaded update is offered on lnkNewUpdate; a check from the menu also tells that there is none.
+    ''' </summary>
+    Private Sub updater_UpdateDone(ByVal newApplicationAvailable As Boolean)
+        If lnkNewUpdate.InvokeRequired Then
+            lnkNewUpdate.Invoke(New updater_UpdateDone_del(AddressOf updater_UpdateDone), newApplicationAvailable)
+        Else
+            If newApplicationAvailable Then
+                lnkNewUpdate.Show()
+            ElseIf showInfoIfNoUpdate Then
+                MsgBox(GetMsg("NoNewVersion"), MsgBoxStyle.Information)
+            End If
+            showInfoIfNoUpdate = False
+        End If
+    End Sub
 
     Private Delegate Sub updater_ForcedUpdate_del(ByVal reason As ForcedUpdateReason)
     ''' <summary>
