@@ -31,18 +31,18 @@ namespace BRIRODOR.Tests
             return dir;
         }
 
-        /// <summary>Runs the public static method body of type T in a process started from the program folder; fails with its error.</summary>
-        public static void InProgram<T>(string body, int timeoutMs = 120000)
+        /// <summary>Runs the public static method body of type T in a process started from the program folder (or dir); fails with its error.</summary>
+        public static void InProgram<T>(string body, int timeoutMs = 120000, string dir = null)
         {
             string self = new Uri(typeof(AppFolder).Assembly.CodeBase).LocalPath;
-            string link = Path.Combine(Dir, "BRIRODOR.Tests.exe");
+            string link = Path.Combine(dir ?? Dir, "BRIRODOR.Tests.exe");
             using (var ln = Process.Start(new ProcessStartInfo("ln", "-sf \"" + self + "\" \"" + link + "\"") { UseShellExecute = false }))
                 ln.WaitForExit();
             var psi = new ProcessStartInfo("mono", "\"" + link + "\" " + typeof(T).FullName + " " + body)
             {
                 UseShellExecute = false,
                 RedirectStandardError = true,
-                WorkingDirectory = Dir,
+                WorkingDirectory = dir ?? Dir,
             };
             psi.EnvironmentVariables["MONO_IOMAP"] = "all";
             psi.EnvironmentVariables["BRIRODOR_TESTS_DIR"] = Path.GetDirectoryName(self);
