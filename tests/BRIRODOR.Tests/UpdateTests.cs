@@ -32,12 +32,10 @@ namespace BRIRODOR.Tests
             l.Stop();
             string script = Path.Combine(AppFolder.Dir, "..", "stubs", "webservice", "webservice.py");
             ws = Process.Start(new ProcessStartInfo("sh", $"-c 'exec python3 \"{script}\" {port} \"{State}\" >/dev/null 2>&1'") { UseShellExecute = false });
-            foreach (string f in Directory.GetFiles(AppFolder.Dir, "*", SearchOption.AllDirectories))
-            {
-                string dst = Path.Combine(Bin, f.Substring(AppFolder.Dir.Length + 1));
-                Directory.CreateDirectory(Path.GetDirectoryName(dst));
-                File.Copy(f, dst);
-            }
+            // The program's own files: not the folders and the test link that other tests' runs change meanwhile.
+            Directory.CreateDirectory(Bin);
+            foreach (string f in Directory.GetFiles(AppFolder.Dir).Where(f => Path.GetFileName(f) != "BRIRODOR.Tests.exe"))
+                File.Copy(f, Path.Combine(Bin, Path.GetFileName(f)));
             XDocument cfg = XDocument.Load(Path.Combine(Bin, "config.xml"));
             cfg.Root.Element("WebService").SetAttributeValue("Host", "http://127.0.0.1:" + port);
             cfg.Save(Path.Combine(Bin, "config.xml"));
