@@ -8,6 +8,8 @@ namespace BRIRODOR.Tests
     {
         internal static string Cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
 
+        internal static string Sent(string file) => File.ReadAllText(Path.Combine(StandIn.BodyState, file));
+
         /// <summary>Two printed parcels of one HU shipment of client 360000001.</summary>
         internal static string[] Printed()
         {
@@ -17,16 +19,19 @@ namespace BRIRODOR.Tests
             return nrs;
         }
 
-        [Fact] public void Transfer_SendsThePrintedParcels_AndTheirStatusesComeBack() => AppFolder.InProgram<TransferTests>(nameof(TransferBody));
+        [Fact]
+        public void Transfer_SendsThePrintedParcels_AndTheirStatusesComeBack()
+        {
+            using (var s = new StandIn()) s.Run<TransferTests>(nameof(TransferBody));
+        }
         public static void TransferBody()
         {
             using (new TestDb())
-            using (var ws = new WebServiceStub())
             {
                 string[] nrs = Printed();
                 Assert.True(mdlDataTransfer.StartDataTransfer(false));
                 Assert.Equal("0", Cell("SELECT COUNT(*) FROM parcels WHERE NOT datasent LIKE 'H:%' OR datasent IS NULL"));
-                foreach (string nr in nrs) Assert.Contains(nr.TrimStart('0') + "|360000001|", ws.Read("parcels.txt"));
+                foreach (string nr in nrs) Assert.Contains(nr.TrimStart('0') + "|360000001|", Sent("parcels.txt"));
 
                 WSC.ParcelStatuses.Update();
                 Assert.Equal("01,01", Cell("SELECT GROUP_CONCAT(stcode) FROM parcels"));

@@ -1,4 +1,5 @@
 using System.IO;
+using System.Windows.Forms;
 using BRIRODOR.WSC;
 using Xunit;
 using static BRIRODOR.Tests.TransferTests;
@@ -7,18 +8,23 @@ namespace BRIRODOR.Tests
 {
     public class WebServiceTests
     {
-        [Fact] public void SelfTest_TurnsOnHttpSendingOnlyWhileTheServiceAnswers() => AppFolder.InProgram<WebServiceTests>(nameof(SelfTestBody));
+        static void run(string body)
+        {
+            using (var s = new StandIn()) s.Run<WebServiceTests>(body);
+        }
+
+        [Fact] public void SelfTest_TurnsOnHttpSendingOnlyWhileTheServiceAnswers() => run(nameof(SelfTestBody));
         public static void SelfTestBody()
         {
             using (new TestDb())
             {
-                var ws = new WebServiceStub();
                 mdlXml.SetXmlAttr("Settings", "HttpDataSending", "0", "");
                 using (var f = new frmCommonTest()) f.Show();
                 Assert.Equal("1", mdlXml.GetXmlAttr("Settings", "HttpDataSending", "", ""));
                 Assert.True(PHPWebService.Test());
 
-                ws.Dispose();
+                // The service down: nothing listens on port 1.
+                mdlXml.SetXmlAttr("WebService", "Host", "http://127.0.0.1:1", "");
                 mdlXml.SetXmlAttr("Settings", "HttpDataSending", "0", "");
                 using (var f = new frmCommonTest()) f.Show();
                 Assert.Equal("0", mdlXml.GetXmlAttr("Settings", "HttpDataSending", "", ""));
@@ -26,11 +32,10 @@ namespace BRIRODOR.Tests
             }
         }
 
-        [Fact] public void CodChange_IsRecordedByTheService() => AppFolder.InProgram<WebServiceTests>(nameof(CodChangeBody));
+        [Fact] public void CodChange_IsRecordedByTheService() => run(nameof(CodChangeBody));
         public static void CodChangeBody()
         {
             using (new TestDb())
-            using (var ws = new WebServiceStub())
             using (var f = new frmUpdateCOD())
             {
                 string nr = Printed()[1];
@@ -39,16 +44,15 @@ namespace BRIRODOR.Tests
                 f.txtCod.Text = "1500,5";
                 f.txtEmail.Text = "shop@example.com";
                 f.btnOk.PerformClick();
-                Assert.Equal(System.Windows.Forms.DialogResult.OK, f.DialogResult);
-                Assert.Contains($"\"pclid\": {nr.TrimStart('0')}, \"senderids\": [360000001], \"email\": \"shop@example.com\", \"codamount\": 1500.5, \"ctrcode\": \"HU\"", ws.Read("cod.txt"));
+                Assert.Equal(DialogResult.OK, f.DialogResult);
+                Assert.Contains($"\"pclid\": {nr.TrimStart('0')}, \"senderids\": [360000001], \"email\": \"shop@example.com\", \"codamount\": 1500.5, \"ctrcode\": \"HU\"", Sent("cod.txt"));
             }
         }
 
-        [Fact] public void PickupRequest_IsRecordedByTheService() => AppFolder.InProgram<WebServiceTests>(nameof(PickupBody));
+        [Fact] public void PickupRequest_IsRecordedByTheService() => run(nameof(PickupBody));
         public static void PickupBody()
         {
             using (new TestDb())
-            using (var ws = new WebServiceStub())
             using (var f = new frmPickupReq())
             {
                 Printed();
@@ -56,19 +60,18 @@ namespace BRIRODOR.Tests
                 f.Show();
                 f.txtTime.Text = "10-14";
                 f.btnOk.PerformClick();
-                Assert.Equal(System.Windows.Forms.DialogResult.OK, f.DialogResult);
-                Assert.Contains("\"ptime\": \"10-14\", \"clientnr\": \"360000001\", \"name\": \"Shop\", \"address\": \"Main street 5\", \"city\": \"Budapest\", \"ctrcode\": \"HU\"", ws.Read("pickups.txt"));
+                Assert.Equal(DialogResult.OK, f.DialogResult);
+                Assert.Contains("\"ptime\": \"10-14\", \"clientnr\": \"360000001\", \"name\": \"Shop\", \"address\": \"Main street 5\", \"city\": \"Budapest\", \"ctrcode\": \"HU\"", Sent("pickups.txt"));
             }
         }
 
-        [Fact] public void ClientCheck_StoresTheClientsCountriesWithoutPL() => AppFolder.InProgram<WebServiceTests>(nameof(ClientCheckBody));
+        [Fact] public void ClientCheck_StoresTheClientsCountriesWithoutPL() => run(nameof(ClientCheckBody));
         public static void ClientCheckBody()
         {
             using (new TestDb())
-            using (var ws = new WebServiceStub())
             {
                 Printed();
-                File.WriteAllText(Path.Combine(ws.State, "clients.txt"), "360000001|Shop|1|DE;PL;SK|0|0\n");
+                File.WriteAllText(Path.Combine(StandIn.BodyState, "clients.txt"), "360000001|Shop|1|DE;PL;SK|0|0\n");
                 Clients.CheckDataAndLock();
                 Assert.Equal("DE;SK", Cell("SELECT icountries FROM pnrange"));
             }
