@@ -3,7 +3,8 @@ Imports BRIRODOR.Utility
 Imports VB_Common.GOH
 
 Public Class frmAddrChange
-  Private forCS1 As Boolean
+  Friend forCS1 As Boolean
+  Friend IsSender As Boolean
   Private _SMSNumber As SMSNumber
   Private _CR As CountryRecord
   Friend ClData As mdlDataStructures.ClientData
@@ -117,7 +118,7 @@ Public Class frmAddrChange
 
     ' Valid when blank, or when it is numeric with at most 6 characters after trimming.
     Dim hnOK = (Trim(txtHouseNumber.Text) = "" OrElse
-                (IsNumeric(txtHouseNumber.Text) AndAlso Not Trim(txtHouseNumber.Text).Length > 6))
+                (mdlMain.IsNumeric(txtHouseNumber.Text) AndAlso Not Trim(txtHouseNumber.Text).Length > 6))
 
     SetErrColor(txtHouseNumber, Not hnOK)
     If Not hnOK Then IsOK = False
@@ -169,14 +170,31 @@ Public Class frmAddrChange
           Exit Sub
         End If
       End If
-      Me.Close()
+      DialogResult = DialogResult.OK
     End If
   End Sub
+  ''' <summary>
+  ''' ClData into the address book (clients): over the row of its CID, else as a new row (a sender's
+  ''' when IsSender) whose CID ClData gets.
+  ''' </summary>
+  Private Function saveDataToDB() As Boolean
+    Dim isNew As Boolean = String.IsNullOrEmpty(ClData.CID)
+    If isNew Then ClData.CID = CStr(GetNextID("clients", "cid"))
+    With ClData
+      Dim prms As Object() = {.MatchCode, .Name, .Zip, .City, .Address, .HouseNumber, .HouseNumberInfo, .Country, .Contact, .Phone, .Email, .SMS, .CID}
+      Const COLS = "matchcode=?, name=?, zip=?, city=?, address=?, housenumber=?, housenumberinfo=?, country=?, contact=?, phone=?, email=?, sms=?"
+      If Not isNew Then Return dbExec("UPDATE clients SET " & COLS & " WHERE cid=?", prms) > -1
+      If dbExec("INSERT INTO clients SET " & COLS & ", cid=?, issender=?", prms.Concat({If(IsSender, 1, 0)}).ToArray) = 1 Then Return True
+      .CID = Nothing
+      Return False
+    End With
+  End Function
+
   Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
     IsOK = True
     Me.Close()
   End Sub
-  Private Sub frmAddrChange_Closing(sender As Object, e As ComponentModel.CancelEventArgs)
+  Private Sub frmAddrChange_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
     e.Cancel = Not IsOK
   End Sub
 
@@ -218,10 +236,10 @@ Public Class frmAddrChange
     Dim hni = ""
     ' Runs only when the text starts with a digit. It splits the leading digits from the rest,
     ' e.g. "12a3" gives number "12" and info "a3" prefixed to the existing info.
-    If txtHouseNumber.Text.Length > 0 AndAlso IsNumeric(txtHouseNumber.Text.Substring(0, 1)) Then
+    If txtHouseNumber.Text.Length > 0 AndAlso mdlMain.IsNumeric(txtHouseNumber.Text.Substring(0, 1)) Then
 
       For Each c In CType(txtHouseNumber.Text, String)
-        If hn.Length > 0 AndAlso (Not IsNumeric(c) OrElse hni.Length > 0) Then
+        If hn.Length > 0 AndAlso (Not mdlMain.IsNumeric(c) OrElse hni.Length > 0) Then
           hni &= c
         Else
           hn &= c

@@ -77,6 +77,66 @@ Partial Public Class frmCreate
         AddHandler btnNext.Click, AddressOf btnNavig_Click
     End Sub
 
+    ''' <summary>
+    ''' Fills the lists and starts a new label, or with Tag "Edit-&lt;parcel number&gt;" shows that
+    ''' parcel's shipment for editing. The services window (frmServices) comes with the form, hidden.
+    ''' </summary>
+    Private Sub frmCreate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        newMsg = GetMsg("NewAddress")
+        modifyMsg = GetMsg("ModifyAddress")
+        noLabelMsg = Val(GetXmlAttr("Services", "NoLabelMsg", "", "")) <> 0
+        REFServices = New frmServices(Me)
+        components.Add(REFServices)
+        notLdsCompatibleServices = REFServices.AllService.Keys.Where(Function(k) Not frmServices.Pair(k, SvcID.LDS)).ToArray
+        Dim printType As String = LCase(GetXmlAttr("PrinterSettings", "Type", "", ""))
+        A4Printing = {"print_a.xml", "print_k.xml", "print_b.xml", "print_borbis.xml"}.Contains(printType)
+        showPositioningForm(printType)
+        AddHandler Move, AddressOf frmCreate_Move
+        AddHandler Activated, AddressOf create_Activated
+        PopulateCMBs()
+        FormIsLoaded = True
+        If If(CStr(Tag), "").StartsWith("Edit-") Then loadShipment(Mid(CStr(Tag), 6)) Else ResetForm(True)
+        CanCheckMatrix = True
+        REFServices.CheckMatrix()
+        setTooltipOnPrintA4Button()
+    End Sub
+
+    ''' <summary>
+    ''' The live parcels of the shipment of pnr into PDatas, pnr shown; none makes the form close.
+    ''' </summary>
+    Private Sub loadShipment(pnr As String)
+        Dim dt As DataTable = dbQuery("SELECT * FROM parcels WHERE firstpnr=(SELECT firstpnr FROM parcels WHERE parcelnr=?) AND (deleted IS NULL OR deleted='') ORDER BY nr", ParcelNrFormat(pnr))
+        If IsNothing(dt) OrElse dt.Rows.Count = 0 Then
+            Opacity = 0
+            Exit Sub
+        End If
+        PDatas = dt.Rows.Cast(Of DataRow).Select(AddressOf toParcelData).ToArray
+        firstPnr = NZ(dt.Rows(0)("firstpnr"))
+        EditMode = True
+        DeniControls()
+        For Each t In {detailsType.Sender, detailsType.Consignee}
+            Dim a As ClientData = If(t = detailsType.Sender, PDatas(0).from_addr, PDatas(0).to_addr)
+            setComboDetails(t, a.Name & "; " & Mid(a.Country, 1, 2) & "-" & a.Zip & " " & a.City & "; " & String.Format("{0} {1} {2}", a.Address, a.HouseNumber, a.HouseNumberInfo).Trim)
+        Next
+        txtCount.Text = PDatas.Length
+        ReadPData(Array.FindIndex(PDatas, Function(p) p.ParcelNr = ParcelNrFormat(pnr)) + 1)
+        Combos_SelectedIndexChanged_End()
+    End Sub
+
+    ''' <summary>
+    ''' The owner gets back what opening the form took: frmMain its controls, the label list its
+    ''' window (refreshed after an edit).
+    ''' </summary>
+    Private Sub frmCreate_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If IsNothing(Owner) OrElse CStr(Tag) = "New" Then Exit Sub
+        If If(CStr(Tag), "").StartsWith("Edit-") Then
+            Owner.Enabled = True
+            CObj(Owner).UpdateList()
+        Else
+            EnableCtrls(Owner, True)
+        End If
+    End Sub
+
 #Region "Form events"
 
     Friend Function FromCtrCode() As String
@@ -426,6 +486,21 @@ Partial Public Class frmCreate
         End With
     End Sub
 
+    Private Sub storePData()
+        With PDatas(Val(Mid(txtActNr.Text, 2)) - 1)
+            .Content = content.Text
+            .Weight = weight.Text
+            .Cod = txtCod.Text
+            .to_addr.CodRef = txtCodRef.Text
+            .to_addr.Reference = txtClientRef.Text
+        End With
+    End Sub
+
+    Private Sub btnNavig_Click(sender As Object, e As EventArgs)
+        storePData()
+        ReadPData(Val(Mid(txtActNr.Text, 2)) + If(sender Is btnNext, 1, -1))
+    End Sub
+
 
 #Region "Combobox events"
     Friend Sub Combos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbSender.SelectedIndexChanged,
@@ -532,6 +607,73 @@ Partial Public Class frmCreate
                         notLdsCompatibleServices.Contains(i.Key))
     End Sub
 
+    ''' <summary>
+    ''' After a choice of sender or consignee: the COD fields where the consignee's country has COD
+    ''' (with its currency), then the range, the services and the product picture of the route.
+    ''' </summary>
+    Private Sub Combos_SelectedIndexChanged_End()
+        Dim codItem As Services.CODItem = If(EditMode OrElse cmbConsig.SelectedIndex > -1, Services.ServicesUtil.Instance.GetCODRecord(ToCtrCode), Nothing)
+        For Each c As Control In {lblCod, txtCod, lblCodCurr, lblCodRef, txtCodRef}
+            c.Visible = Not IsNothing(codItem)
+        Next
+        lblCodCurr.Text = If(codItem?.Currency, "")
+        If EditMode Then ShowProductPict() Else cmbParcelRange_SelectedIndexChanged(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Senders and consignees from the address book (clients), by name or by match code, and the
+    ''' client numbers of the parcel-number ranges.
+    ''' </summary>
+    Private Sub PopulateCMBs()
+        Dim load = Function(where As String) If(dbQuery("SELECT * FROM clients WHERE " & where & " ORDER BY " & If(byNameRB.Checked, "name", "matchcode"))?.Rows.Cast(Of DataRow).
+                                                 Select(AddressOf toClientData).ToArray, {})
+        Dim senders As ClientData() = load("issender=1")
+        AllClDatas = load("COALESCE(issender, 0)=0")
+        ClDataForDisp = AllClDatas.Select(AddressOf clientText).ToArray
+        UnSet(cmbSender)
+        cmbSender.Items.Clear()
+        cmbSender.Items.AddRange(senders.Select(AddressOf clientText).ToArray)
+        cmbSender.Tag = senders
+        DS_cmbConsig(True)
+        cmbParcelRange.DisplayMember = "clientnr"
+        cmbParcelRange.ValueMember = "clientnr"
+        cmbParcelRange.DataSource = dbQuery("SELECT DISTINCT clientnr FROM pnrange ORDER BY clientnr")
+    End Sub
+
+    Private Function clientText(c As ClientData) As String
+        Return If(byNameRB.Checked, c.Name & " - " & c.City, c.MatchCode & " - " & c.Name)
+    End Function
+
+    Private Function toClientData(r As DataRow) As ClientData
+        Return New ClientData With {.CID = NZ(r("cid")), .MatchCode = NZ(r("matchcode")), .Name = NZ(r("name")), .Zip = NZ(r("zip")), .City = NZ(r("city")),
+            .Address = NZ(r("address")), .HouseNumber = NZ(r("housenumber")), .HouseNumberInfo = NZ(r("housenumberinfo")), .Country = NZ(r("country")),
+            .IsoCode = UCase(Mid(NZ(r("country")), 1, 2)), .Contact = NZ(r("contact")), .Phone = NZ(r("phone")), .Email = NZ(r("email")), .SMS = NZ(r("sms")),
+            .PNRangeID = NZ(r("pnrangeid"), Nothing)}
+    End Function
+
+    ''' <summary>
+    ''' The numbers left in the chosen client's ranges (export ones when the countries differ) and
+    ''' whether the client has P&amp;S/P&amp;R ranges.
+    ''' </summary>
+    Private Sub cmbParcelRange_SelectedIndexChanged(sender As Object, e As EventArgs)
+        Dim cnr As String = CStr(cmbParcelRange.SelectedValue)
+        txtRemain.Text = If(IsNothing(cnr), "", CStr(frmPNRangeOrder.Remaining(cnr, cmbConsig.SelectedIndex > -1 AndAlso FromCtrCode() <> ToCtrCode())))
+        Dim pds As DataTable = dbQuery("SELECT COUNT(*) FROM pnrange WHERE clientnr=? AND pds=1", cnr)
+        IsPDSClient = Not IsNothing(pds) AndAlso CLng(pds.Rows(0)(0)) > 0
+        If FormIsLoaded Then REFServices.CheckMatrix() : ShowProductPict()
+    End Sub
+
+    Private Sub txtRemain_TextChanged(sender As Object, e As EventArgs)
+        ChangePclCount()
+    End Sub
+
+    ''' <summary>
+    ''' The remaining numbers turn red while they are fewer than the parcels to make.
+    ''' </summary>
+    Private Sub ChangePclCount()
+        txtRemain.BackColor = If(txtRemain.Text <> "" AndAlso Val(txtRemain.Text) < Val(txtCount.Text), Color.Red, Color.White)
+    End Sub
+
 #End Region
 
     Private Sub cancelBtn_Click(sender As Object, e As EventArgs) Handles cancelBtn.Click
@@ -635,6 +777,74 @@ Partial Public Class frmCreate
 
     End Sub
 
+    ''' <summary>
+    ''' Stores the label: numbers from the chosen client's range (GetParcelNrs), a parcels row for each
+    ''' parcel (one shipment, else one each) and rows for the checked services (those of the first
+    ''' parcel only on a shipment's first), then prints (mdlPrint). On an A4 layout and in the label
+    ''' list ("New") the labels wait for printing. In edit mode the shipment's changes are stored.
+    ''' </summary>
+    Private Sub printLabel()
+        If EditMode Then
+            storePData()
+            For Each p In PDatas
+                dbExec("UPDATE parcels SET info=?, weight=?, cod=?, codref=?, clientref=? WHERE parcelnr=?", p.Content, MyCDbl_ForSql(p.Weight), MyCDbl_ForSql(p.Cod), p.to_addr.CodRef, p.to_addr.Reference, p.ParcelNr)
+            Next
+            Close()
+            Exit Sub
+        End If
+        For Each cmb In {cmbSender, cmbConsig, cmbParcelRange}
+            If cmb.SelectedIndex = -1 Then SetErrColor(cmb, True) : Exit Sub
+        Next
+        If Not CheckCod() Then Exit Sub
+        If Not CheckZipLength(ToCtrCode, ConsigAddress.Zip) Then
+            Dim zip As String = ShowZipForm(Me, ConsigAddress.Address, ConsigAddress.City, ConsigAddress.Zip, ToCtrCode)
+            If zip = "" Then Exit Sub
+            ConsigAddress.Zip = zip
+        End If
+        REFServices.CheckMatrix()
+        Dim svcs = REFServices.AllService
+        If Not String.IsNullOrEmpty(ekaerValue) Then svcs(SvcID.EKR).Checked = True : svcs(SvcID.EKR).Info = ekaerValue
+        Dim count As Integer = Val(txtCount.Text)
+        Dim cod As Double = Val(MyCDbl_ForSql(txtCod.Text))
+        Dim nrs As String() = GetParcelNrs(cmbParcelRange.SelectedValue, FromCtrCode, ToCtrCode, cod, count, svcs(SvcID.PSS).Checked OrElse svcs(SvcID.PRS).Checked)
+        If IsNothing(nrs) Then
+            MessageBox.Show(Me, GetMsg("NoFreeParcelNr"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        Dim firsts As New List(Of String)
+        Dim ok As Boolean = True
+        For i As Integer = 0 To count - 1
+            Dim first As Boolean = i = 0 OrElse Not chbOneCons.Checked
+            If first Then firsts.Add(nrs(i))
+            Dim prms As New List(Of Object) From {firsts.Last, If(first, 1, i + 1), If(chbOneCons.Checked, count, 1)}
+            prms.AddRange(addrValues(SenderAddress))
+            prms.AddRange(addrValues(ConsigAddress))
+            prms.AddRange({SenderAddress.Email, ConsigAddress.MatchCode, ConsigAddress.Email, ConsigAddress.SMS, If(chbEmail.Checked, 1, 0), If(first, cod, 0), lblCodCurr.Text,
+                          txtCodRef.Text, txtClientRef.Text, content.Text, MyCDbl_ForSql(weight.Text), dtpPrintDate.Value.Date.Add(Now.TimeOfDay).ToString(Date_Format), nrs(i)})
+            ok = ok AndAlso dbExec("UPDATE parcels SET firstpnr=?, nr=?, pcount=?, " & String.Format(ADDR_COLS, "from_") & ", " & String.Format(ADDR_COLS, "to_") &
+                                   ", from_email=?, to_matchcode=?, email=?, smsnr=?, sendemail=?, cod=?, curr=?, codref=?, clientref=?, info=?, weight=?, imported=? WHERE parcelnr=?", prms.ToArray) = 1
+            For Each s In svcs.Where(Function(v) v.Value.Checked AndAlso (first OrElse Not v.Value.OnlyFirst))
+                ok = ok AndAlso dbExec("INSERT INTO services (parcelnr, serviceid, info) VALUES (?, ?, ?)", nrs(i), s.Key, s.Value.Info) = 1
+            Next
+        Next
+        If Not ok Then
+            DeleteAndFreeParcelNr(Nothing, String.Join(" ", nrs), "frmCreate: the parcel data could not be stored")
+            MessageBox.Show(Me, GetMsg("NoParcelData"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        firstPnr = firsts(0)
+        If Not A4Printing AndAlso CStr(Tag) <> "New" Then PrintLabels(Nothing, firsts, Nothing, Me)
+        Dim lbls As Integer() = svcs.Where(Function(v) v.Value.Checked AndAlso labelPicIsAvailable(SelLang, v.Key)).Select(Function(v) v.Key).ToArray
+        If Not noLabelMsg AndAlso lbls.Length > 0 Then
+            Using frm As New frmServLabels With {.LblLng = SelLang, .PictNrs = lbls}
+                frm.ShowDialog(Me)
+            End Using
+            noLabelMsg = Val(GetXmlAttr("Services", "NoLabelMsg", "", "")) <> 0
+        End If
+        ResetForm()
+        setTooltipOnPrintA4Button()
+    End Sub
+
 #Region "Properties"
 
     Public ReadOnly Property SenderID As Integer?
@@ -654,6 +864,21 @@ Partial Public Class frmCreate
             Return _DropOffPoint
         End Get
     End Property
+
+    ''' <summary>
+    ''' The point of a parcel shop delivery, chosen in DropOff.FrmSelect among those of the
+    ''' consignee's country (those taking COD for a COD parcel); its ID, Nothing when none is chosen.
+    ''' </summary>
+    Friend Function SelectDropOffPoint() As String
+        Using frm As New DropOff.FrmSelect(ToCtrCode, ConsigAddress.Contact, ConsigAddress.Phone, ConsigAddress.Email, Val(MyCDbl_ForSql(txtCod.Text)) <> 0)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Return Nothing
+            _DropOffPoint = frm.Selected
+            ConsigAddress.Contact = frm.RecipientName
+            ConsigAddress.Phone = frm.RecipientPhone
+            ConsigAddress.Email = frm.RecipientEmail
+            Return frm.Selected.ID
+        End Using
+    End Function
 
 #End Region
 
@@ -868,6 +1093,36 @@ Partial Public Class frmCreate
         showAddrChangeForm(False, True)
     End Sub
 
+    ''' <summary>
+    ''' The sender's or the consignee's address in frmAddrChange: the chosen one while its button is
+    ''' in modify mode or for CS1 (the phone is required then), else a new one in the sender's
+    ''' country. The result is chosen; one stored in the address book comes with the lists anew.
+    ''' </summary>
+    Friend Sub showAddrChangeForm(forCS1 As Boolean, isSender As Boolean)
+        Dim cmb As ComboBox = If(isSender, cmbSender, cmbConsig)
+        Dim modify As Boolean = cmb.SelectedIndex > -1 AndAlso (forCS1 OrElse If(isSender, btnNewSender_ModifyMode, btnChange_ModifyMode))
+        Dim cd As ClientData = If(modify, If(isSender, SenderAddress, ConsigAddress), New ClientData With {.Country = If(SenderAddress.Country, Countries.This.DefaultCountry?.CtrCode)})
+        Dim saved As Boolean
+        Using frm As New frmAddrChange With {.ClData = cd, .forCS1 = forCS1, .IsSender = isSender}
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            cd = frm.ClData
+            saved = frm.SaveToDB
+        End Using
+        cd.IsoCode = UCase(Mid(cd.Country, 1, 2))
+        If saved Then
+            Dim other As String = If(isSender, ConsigAddress.CID, SenderAddress.CID)
+            PopulateCMBs()
+            SelectCmbItemByClData(cmbSender, cmbSender.Tag, If(isSender, cd.CID, other))
+            SelectCmbItemByClData(cmbConsig, cmbConsig.Tag, If(isSender, other, cd.CID))
+        ElseIf modify Then
+            cmb.Tag(cmb.SelectedIndex) = cd
+            Combos_SelectedIndexChanged(cmb, Nothing)
+        Else
+            cmb.Tag = If(CType(cmb.Tag, ClientData()), {}).Concat({cd}).ToArray
+            cmb.SelectedIndex = cmb.Items.Add(clientText(cd))
+        End If
+    End Sub
+
     Private Sub btnPrintA4_Click(sender As Object, e As EventArgs) Handles btnPrintA4.Click
         ' Without a positioner, A4 printing starts at position 1.
         If Not IsNothing(positioner) Then
@@ -880,6 +1135,14 @@ Partial Public Class frmCreate
         PrintLabels(Nothing, Nothing, Nothing, Nothing, False, Nothing, True)
         Me.Enabled = True
         setTooltipOnPrintA4Button()
+    End Sub
+
+    ''' <summary>
+    ''' The A4 button tells how many labels it prints: the live parcels not printed yet.
+    ''' </summary>
+    Private Sub setTooltipOnPrintA4Button()
+        Dim dt As DataTable = dbQuery("SELECT COUNT(*) FROM parcels WHERE (printed IS NULL OR printed='') AND (deleted IS NULL OR deleted='')")
+        ToolTip1.SetToolTip(btnPrintA4, String.Format(GetMsg("A4LabelCount"), If(IsNothing(dt), 0, dt.Rows(0)(0))))
     End Sub
 
     Private Sub lblPP4x4_1_Click(sender As Object, e As EventArgs) Handles lblPP2x2_1.Click,
@@ -901,6 +1164,12 @@ Partial Public Class frmCreate
 
     Private Sub pctSetPrinter_Click(sender As Object, e As EventArgs) Handles pctSetPrinter.Click
         showPrinterSettings()
+    End Sub
+
+    Private Sub showPrinterSettings()
+        Using frm As New frmPrintingTestPage
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub chbLateDelivery_VisibleChanged(sender As Object, e As EventArgs) Handles chbLateDelivery.VisibleChanged
@@ -965,12 +1234,50 @@ Partial Public Class frmCreate
         ' At least one COD payment method always stays checked. Unchecking card checks cash, and
         ' the reverse below does the same.
         If Not chbCodByCard.Checked Then chbCodByCash.Checked = True
-        If REFServices.Visible Then REFServices.CheckMatrix()
+        If REFServices?.Visible Then REFServices.CheckMatrix()
     End Sub
 
     Private Sub chbCodByCash_CheckedChanged(sender As Object, e As EventArgs) Handles chbCodByCash.CheckedChanged
         If Not chbCodByCash.Checked Then chbCodByCard.Checked = True
-        If REFServices.Visible Then REFServices.CheckMatrix()
+        If REFServices?.Visible Then REFServices.CheckMatrix()
+    End Sub
+
+    Private Sub txtCod_TextChanged(sender As Object, e As EventArgs)
+        REFServices.AllService(SvcID.COD).Checked = Val(MyCDbl_ForSql(txtCod.Text)) <> 0
+        REFServices.CheckMatrix()
+    End Sub
+
+    Private Sub txtCod_LostFocus(sender As Object, e As EventArgs)
+        CheckCod()
+    End Sub
+
+    ''' <summary>
+    ''' The COD amount by the rule of the consignee's country (services.xml COD), rounded by RoundCod:
+    ''' 1234 becomes 1235 where the step is 5. An amount that is no number, above the country's
+    ''' maximum or to a country without COD turns the box red with the reason as its tip: False.
+    ''' </summary>
+    Private Function CheckCod() As Boolean
+        Dim err As String = Nothing
+        Dim cod As Double
+        Dim codItem As Services.CODItem = Services.ServicesUtil.Instance.GetCODRecord(ToCtrCode)
+        If txtCod.Text.Trim = "" Then
+        ElseIf Not Double.TryParse(txtCod.Text.Replace(",", "."), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, cod) Then
+            err = GetMsg("OnlyNumber")
+        ElseIf cod = 0 Then
+        ElseIf IsNothing(codItem) Then
+            err = GetMsg("NoCODAllowed")
+        ElseIf cod > codItem.Max Then
+            err = GetMsg("MaxCod").Replace("#MaxValue#", codItem.Max)
+        ElseIf RoundCod(cod, codItem) <> cod Then
+            txtCod.Text = RoundCod(cod, codItem).ToString(Globalization.CultureInfo.InvariantCulture)
+        End If
+        If IsNothing(err) Then txtCod.BackColor = ForeColor Else SetErrColor(txtCod, True)
+        ToolTip1.SetToolTip(txtCod, err)
+        Return IsNothing(err)
+    End Function
+
+    Private Sub weight_LostFocus(sender As Object, e As EventArgs)
+        weight.Text = MyCDbl_ForSql(weight.Text)
     End Sub
 
     Private Sub btnPNRangeOrder_Click(sender As Object, e As EventArgs) Handles btnPNRangeOrder.Click

@@ -40,6 +40,23 @@ Public Class frmSMSNumberInput
     Private _SMSNumber As SMSNumber
 
     ''' <summary>
+    ''' The number from the area code, the operator and the local part; one that does not parse for
+    ''' the country turns the box red and the dialog stays open.
+    ''' </summary>
+    Private Sub okBtn_Click(sender As Object, e As EventArgs)
+        Dim sms As SMSNumber = Nothing
+        Dim ok As Boolean = Not IsNothing(CR) AndAlso BRIRODOR.Services.SMSNumber.TryParse(CR.CtrCode, lblCountryCallNum.Text & cmbSMS.Text & txtSMS.Text, sms)
+        SetErrColor(txtSMS, Not ok)
+        If Not ok Then Exit Sub
+        _SMSNumber = sms
+        DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub cancelBtn_Click(sender As Object, e As EventArgs)
+        DialogResult = DialogResult.Cancel
+    End Sub
+
+    ''' <summary>
     ''' Länderrecord für das die SMS sein soll
     ''' </summary>
     Private Property CR() As CountryRecord

@@ -1454,9 +1454,9 @@ Public Partial Module mdlMain
         Return True
     End Function
 
-    Private Const ADDR_COLS = "{0}name=?, {0}address=?, {0}housenumber=?, {0}housenumberinfo=?, {0}zip=?, {0}city=?, {0}country=?, {0}contact=?, {0}phone=?"
+    Friend Const ADDR_COLS = "{0}name=?, {0}address=?, {0}housenumber=?, {0}housenumberinfo=?, {0}zip=?, {0}city=?, {0}country=?, {0}contact=?, {0}phone=?"
 
-    Private Function addrValues(a As ClientData) As Object()
+    Friend Function addrValues(a As ClientData) As Object()
         Return {a.Name, a.Address, If(IsNumeric(a.HouseNumber), CObj(a.HouseNumber), DBNull.Value), a.HouseNumberInfo, a.Zip, a.City, a.Country, a.Contact, a.Phone}
     End Function
 

@@ -448,7 +448,7 @@ Partial Module mdlPrint
       DrawOnPrinter(layout, g, Trim(a.Contact & " " & a.Phone), node & "Contact")
    End Sub
 
-   Private Function toParcelData(r As DataRow) As ParcelData
+   Friend Function toParcelData(r As DataRow) As ParcelData
       Dim f = Function(c As String) Convert.ToString(r(c))
       Dim addr = Function(pre As String) New ClientData With {.Name = f(pre & "name"), .Address = f(pre & "address"), .HouseNumber = f(pre & "housenumber"),
          .HouseNumberInfo = f(pre & "housenumberinfo"), .Zip = f(pre & "zip"), .City = f(pre & "city"), .Country = f(pre & "country"),

@@ -62,7 +62,7 @@ namespace BRIRODOR.Tests
         }
 
         /// <summary>The text of the first PDF written since then that holds expected; fails after 60 s.</summary>
-        static string WaitPdfText(DateTime since, string expected)
+        internal static string WaitPdfText(DateTime since, string expected)
         {
             string dir = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF");
             for (int i = 0; i < 120; i++, Thread.Sleep(500))

@@ -1,0 +1,104 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using Xunit;
+
+namespace BRIRODOR.Tests
+{
+    /// <summary>
+    /// Labels made in frmCreate as a user makes them, and the dialogs it opens, each body on a fresh
+    /// database in a process started from the program folder.
+    /// </summary>
+    public class CreateTests
+    {
+        static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
+
+        static string pnr(long nr) => mdlMain.ParcelNrFormat(nr + mdlMain.CreateCtrlNum(nr.ToString()));
+
+        /// <summary>frmCreate on an address book of a default sender and a consignee, and a range of the sender's client number; the consignee chosen.</summary>
+        static frmCreate open(string consigZip)
+        {
+            mdlMain.ExecOnDB("INSERT INTO clients (name, zip, city, address, country, issender, defsender, pnrangeid) VALUES ('Sender Kft.','1011','Budapest','Fo utca','HU-Hungary',1,1,'360000001')", false);
+            mdlMain.ExecOnDB("INSERT INTO clients (name, zip, city, address, housenumber, country) VALUES ('Consignee Kft.','" + consigZip + "','Szeged','Kossuth utca','5','HU-Hungary')", false);
+            mdlMain.ExecOnDB("INSERT INTO pnrange (clientnr, fromnr, tonr, nextnr) VALUES ('360000001', 1000000000, 1000000099, 1000000000)", false);
+            var f = new frmCreate();
+            f.Show();
+            Application.DoEvents();
+            f.cmbConsig.SelectedIndex = 0;
+            return f;
+        }
+
+        [Fact]
+        public void Labels_TakeNumbersFromTheRange_StoreParcelsAndServices_AndPrint() => AppFolder.InProgram<CreateTests>(nameof(LabelsBody));
+
+        public static void LabelsBody()
+        {
+            using (new TestDb())
+            using (frmCreate f = open("6720"))
+            {
+                // COD and SMS notice (SM1, for the first parcel only).
+                DateTime since = DateTime.Now.AddSeconds(-1);
+                f.txtCod.Text = "1500";
+                var services = (frmServices)typeof(frmCreate).GetField("REFServices", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f);
+                services.pnlServices.Controls.Cast<CheckBox>().Single(c => (int)c.Tag == 18).Checked = true;
+                f.print.PerformClick();
+                string first = pnr(1000000000);
+                Assert.Equal("1|1|Consignee Kft.|1500.00|HUF", cell("SELECT CONCAT_WS('|', nr, pcount, to_name, cod, curr) FROM parcels WHERE parcelnr='" + first + "' AND firstpnr=parcelnr"));
+                Assert.Equal("1,18", cell("SELECT GROUP_CONCAT(serviceid ORDER BY serviceid) FROM services WHERE parcelnr='" + first + "'"));
+                Assert.Contains("1500.00 HUF", PrintTests.WaitPdfText(since, first));
+
+                // Three parcels in one shipment; the services stay, SM1 goes on the first parcel only.
+                since = DateTime.Now.AddSeconds(-1);
+                f.cmbConsig.SelectedIndex = 0;
+                f.txtCount.Text = "3";
+                f.chbOneCons.Checked = true;
+                f.print.PerformClick();
+                string second = pnr(1000000001);
+                Assert.Equal("1,2,3", cell("SELECT GROUP_CONCAT(nr ORDER BY nr) FROM parcels WHERE pcount=3 AND cod=0 AND firstpnr='" + second + "'"));
+                Assert.Equal(second + ":18", cell("SELECT GROUP_CONCAT(CONCAT(parcelnr, ':', serviceid)) FROM services WHERE parcelnr<>'" + first + "'"));
+                Assert.Contains("3/3", PrintTests.WaitPdfText(since, pnr(1000000003)));
+                Assert.Equal("0", cell("SELECT COUNT(*) FROM parcels WHERE printed IS NULL"));
+            }
+        }
+
+        [Fact]
+        public void InvalidEntries_CodIsRoundedOrRefused_AShortZipIsAskedFor() => AppFolder.InProgram<CreateTests>(nameof(InvalidBody));
+
+        public static void InvalidBody()
+        {
+            using (new TestDb())
+            using (frmCreate f = open("672"))
+            {
+                f.txtCod.Text = "1234";
+                typeof(frmCreate).GetMethod("txtCod_LostFocus", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, EventArgs.Empty });
+                Assert.Equal("1235", f.txtCod.Text);
+
+                // Above the country's maximum: nothing is stored.
+                f.txtCod.Text = "600000";
+                f.print.PerformClick();
+                Assert.Equal(Color.FromArgb(255, 0, 0), f.txtCod.BackColor);
+                Assert.Equal("0", cell("SELECT COUNT(*) FROM parcels"));
+
+                // A three-digit zip opens frmChangeZip, which keeps a wrong one and takes a right one.
+                f.txtCod.Text = "";
+                var typed = new Queue<string>(new[] { "67", "6721" });
+                var timer = new Timer { Interval = 300 };
+                timer.Tick += (s, e) =>
+                {
+                    var zip = Application.OpenForms.OfType<frmChangeZip>().FirstOrDefault();
+                    if (zip == null || typed.Count == 0) return;
+                    zip.txtZip.Text = typed.Dequeue();
+                    zip.btnOK.PerformClick();
+                };
+                timer.Start();
+                f.print.PerformClick();
+                timer.Stop();
+                Assert.Empty(typed);
+                Assert.Equal("6721", cell("SELECT to_zip FROM parcels"));
+            }
+        }
+    }
+}
