@@ -357,12 +357,38 @@ Public Class frmMain
         Set_lnkDotNetInstall_Visible()
     End Sub
 
+    Private Sub tmrDataTransfer_Tick(sender As Object, e As EventArgs) Handles tmrDataTransfer.Tick
+        ' One automatic transfer at a time, off the UI thread.
+        If DTThread IsNot Nothing AndAlso DTThread.IsAlive Then Exit Sub
+        DTThread = New Threading.Thread(AddressOf AutoDataTransfer)
+        DTThread.Start()
+    End Sub
+
+    ' Data menu: send the data now (pctSendData too).
+    Private Sub mnuAplExport_Click(sender As Object, e As EventArgs) Handles mnuAplExport.Click
+        StartDataTransfer(True, Me)
+        pctWarning.Visible = DataSendingNeeded()
+    End Sub
+
+    Private Sub pctWarning_Click(sender As Object, e As EventArgs) Handles pctWarning.Click
+        Using dlg As New FrmDisableBck
+            If dlg.ShowDialog(Me) = DialogResult.OK Then mnuAplExport_Click(Nothing, Nothing)
+        End Using
+    End Sub
+
     'Adatok felvitele
     Private Sub custData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles custData.Click
         Dim dlg As New frmCustomerData
         dlg.ShowDialog(Me)
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
         dlg.Dispose()
+    End Sub
+
+    'Deletes the master data (the address book)
+    Private Sub emtyDBItems_Click(sender As Object, e As EventArgs) Handles emtyDBItems.Click
+        Using dlg As New frmEmptyDb
+            dlg.ShowDialog(Me)
+        End Using
     End Sub
 
     'Kilépés
@@ -696,6 +722,21 @@ Public Class frmMain
     End Sub
 
     Private Delegate Sub updater_UpdateDone_del(ByVal newApplicationAvailable As Boolean)
+    ''' <summary>
+    ''' A downloaded update is offered on lnkNewUpdate; a check from the menu also tells that there is none.
+    ''' </summary>
+    Private Sub updater_UpdateDone(ByVal newApplicationAvailable As Boolean)
+        If lnkNewUpdate.InvokeRequired Then
+            lnkNewUpdate.Invoke(New updater_UpdateDone_del(AddressOf updater_UpdateDone), newApplicationAvailable)
+        Else
+            If newApplicationAvailable Then
+                lnkNewUpdate.Show()
+            ElseIf showInfoIfNoUpdate Then
+                MsgBox(GetMsg("NoNewVersion"), MsgBoxStyle.Information)
+            End If
+            showInfoIfNoUpdate = False
+        End If
+    End Sub
 
     Private Delegate Sub updater_ForcedUpdate_del(ByVal reason As ForcedUpdateReason)
     ''' <summary>

@@ -9,8 +9,8 @@ using Xunit;
 namespace BRIRODOR.Tests
 {
     /// <summary>
-    /// Labels made in frmCreate as a user makes them, and the dialogs it opens, each body on a fresh
-    /// database in a process started from the program folder.
+    /// Labels made in frmCreate as a user makes them, each body on a fresh database in a copy of the
+    /// program folder beside the web service stand-in (printed labels are sent on).
     /// </summary>
     public class CreateTests
     {
@@ -32,7 +32,10 @@ namespace BRIRODOR.Tests
         }
 
         [Fact]
-        public void Labels_TakeNumbersFromTheRange_StoreParcelsAndServices_AndPrint() => AppFolder.InProgram<CreateTests>(nameof(LabelsBody));
+        public void Labels_TakeNumbersFromTheRange_StoreParcelsAndServices_AndPrint()
+        {
+            using (var s = new StandIn()) s.Run<CreateTests>(nameof(LabelsBody));
+        }
 
         public static void LabelsBody()
         {
@@ -65,7 +68,10 @@ namespace BRIRODOR.Tests
         }
 
         [Fact]
-        public void InvalidEntries_CodIsRoundedOrRefused_AShortZipIsAskedFor() => AppFolder.InProgram<CreateTests>(nameof(InvalidBody));
+        public void InvalidEntries_CodIsRoundedOrRefused_AShortZipIsAskedFor()
+        {
+            using (var s = new StandIn()) s.Run<CreateTests>(nameof(InvalidBody));
+        }
 
         public static void InvalidBody()
         {

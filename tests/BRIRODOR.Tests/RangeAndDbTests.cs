@@ -1,7 +1,4 @@
 using System;
-using System.Diagnostics;
-using System.IO;
-using System.Net.Sockets;
 using System.Windows.Forms;
 using Xunit;
 
@@ -15,29 +12,19 @@ namespace BRIRODOR.Tests
         static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
 
         [Fact]
-        public void RangeOrder_StoresTheRangeTheServiceHandsOut() => AppFolder.InProgram<RangeAndDbTests>(nameof(RangeOrderBody));
+        public void RangeOrder_StoresTheRangeTheServiceHandsOut()
+        {
+            using (var s = new StandIn()) s.Run<RangeAndDbTests>(nameof(RangeOrderBody));
+        }
 
         public static void RangeOrderBody()
         {
-            var l = new TcpListener(System.Net.IPAddress.Loopback, 0);
-            l.Start();
-            int port = ((System.Net.IPEndPoint)l.LocalEndpoint).Port;
-            l.Stop();
-            string script = Path.Combine(Path.GetDirectoryName(AppFolder.Dir), "stubs", "webservice", "webservice.py");
-            using (var ws = Process.Start(new ProcessStartInfo("python3", "\"" + script + "\" " + port + " \"" + AppFolder.NewTempDir() + "\"") { UseShellExecute = false }))
             using (new TestDb())
+            using (var f = new frmPNRangeOrder("360000001", false))
             {
-                mdlXml.SetXmlAttr("WebService", "Host", "http://127.0.0.1:" + port);
-                for (int i = 0; i < 50; i++)
-                    try { new TcpClient("127.0.0.1", port).Close(); break; }
-                    catch (SocketException) { System.Threading.Thread.Sleep(200); }
-                using (var f = new frmPNRangeOrder("360000001", false))
-                {
-                    f.Show();
-                    Application.DoEvents();
-                    f.btnOk.PerformClick();
-                }
-                ws.Kill();
+                f.Show();
+                Application.DoEvents();
+                f.btnOk.PerformClick();
                 Assert.Equal("360000001|20000000001|20000001000|20000000001|0", cell("SELECT CONCAT_WS('|', clientnr, fromnr, tonr, nextnr, export) FROM pnrange"));
             }
         }
