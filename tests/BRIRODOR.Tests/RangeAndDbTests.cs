@@ -1,0 +1,62 @@
+using System;
+using System.Windows.Forms;
+using Xunit;
+
+namespace BRIRODOR.Tests
+{
+    /// <summary>
+    /// The database dialogs that frmCreate opens: ordering a parcel-number range, choosing the database.
+    /// </summary>
+    public class RangeAndDbTests
+    {
+        static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
+
+        [Fact]
+        public void RangeOrder_StoresTheRangeTheServiceHandsOut()
+        {
+            using (var s = new StandIn()) s.Run<RangeAndDbTests>(nameof(RangeOrderBody));
+        }
+
+        public static void RangeOrderBody()
+        {
+            using (new TestDb())
+            using (var f = new frmPNRangeOrder("360000001", false))
+            {
+                f.Show();
+                Application.DoEvents();
+                f.btnOk.PerformClick();
+                Assert.Equal("360000001|20000000001|20000001000|20000000001|0", cell("SELECT CONCAT_WS('|', clientnr, fromnr, tonr, nextnr, export) FROM pnrange"));
+            }
+        }
+
+        [Fact]
+        public void SelectDB_SwitchesTheProgramToTheChosenDatabase() => AppFolder.InProgram<RangeAndDbTests>(nameof(SelectDBBody));
+
+        public static void SelectDBBody()
+        {
+            using (var db = new TestDb())
+            {
+                string other = db.Name + "b";
+                mdlMain.ExecOnDB("CREATE DATABASE " + other, false);
+                try
+                {
+                    using (var f = new frmSelectDB())
+                    {
+                        f.Show();
+                        Application.DoEvents();
+                        Assert.Equal(db.Name, f.lstDBs.SelectedItem);
+                        f.lstDBs.SelectedItem = other;
+                        f.okBtn.PerformClick();
+                    }
+                    Assert.Equal(other, mdlXml.GetXmlAttr("Database", "Name"));
+                    Assert.Equal(other, cell("SELECT DATABASE()"));
+                }
+                finally
+                {
+                    mdlXml.SetXmlAttr("Database", "Name", db.Name);
+                    mdlMain.ExecOnDB("DROP DATABASE IF EXISTS " + other, false);
+                }
+            }
+        }
+    }
+}
