@@ -27,6 +27,21 @@ Partial Public Class FrmListForPrint2
         AddHandler mnuSelectX.Click, AddressOf btnSelectX_Click
     End Sub
 
+    ''' <summary>
+    ''' The search box, the print position dialog (PrinterSettings/@SelectPrintPos "0" hides it)
+    ''' and the list. An empty ToolStripTextBox gets no width under Mono, hence its minimum size.
+    ''' </summary>
+    Private Sub FrmListForPrint2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        txtFilter.Control.MinimumSize = New Size(150, 0)
+        dgvList.AutoGenerateColumns = False
+        filterFields = {"firstpnr", "from_name", "to_name", "to_matchcode", "to_zip", "to_city", "to_address", "codref", "clientref", "info"}
+        queryJoinChar = "|"
+        searchInitText = GetMsg("SearchInitText")
+        showPrintPosForm = GetXmlAttr("PrinterSettings", "SelectPrintPos", "", "1") <> "0"
+        initFiltering()
+        FillList(False)
+    End Sub
+
     Public Sub UpdateList()
         FillList(True)
     End Sub
@@ -35,7 +50,7 @@ Partial Public Class FrmListForPrint2
     ''' Releases every lock this form holds and re-enables the owner. Owner must be a frmMain for
     ''' the cast below.
     ''' </summary>
-    Private Sub FrmListForPrint2_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+    Private Sub FrmListForPrint2_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
         ParcelLocker.UnlockAll()
         EnableCtrls(Owner, True)
 
@@ -49,6 +64,43 @@ Partial Public Class FrmListForPrint2
 
         setDefaultSearchText(True)
     End Sub
+
+    ''' <summary>
+    ''' The invoicing (client) names of the parcel-number ranges; the first, empty item shows all.
+    ''' The box is shown only when there is more than one name.
+    ''' </summary>
+    Private Sub populateSendersCombo()
+        Dim dt As DataTable = dbQuery("SELECT DISTINCT clientname FROM pnrange WHERE clientname<>'' ORDER BY clientname")
+        cmbInvoicing.Items.Clear()
+        cmbInvoicing.Items.Add("")
+        If Not IsNothing(dt) Then cmbInvoicing.Items.AddRange(dt.Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray)
+        cmbInvoicing.SelectedIndex = 0
+        cmbInvoicing.Visible = cmbInvoicing.Items.Count > 2
+    End Sub
+
+    ''' <summary>
+    ''' The live shipments not printed yet, one row per shipment (its first parcel), with the
+    ''' grid's columns and filterexpr for the search; only the shipment firstPnr when given.
+    ''' </summary>
+    Private Function getSourceData(firstPnr As String) As DataView
+        Dim where As String = " WHERE p.parcelnr=p.firstpnr AND (p.printed IS NULL OR p.printed='') AND (p.deleted IS NULL OR p.deleted='')" & If(IsNothing(firstPnr), "", " AND p.firstpnr=?")
+        Dim prms As Object() = If(IsNothing(firstPnr), {}, {firstPnr})
+        Dim dt As DataTable = dbQuery("SELECT p.firstpnr, p.imported AS imported1, p.from_name, p.to_name, p.to_matchcode, p.to_zip, p.to_city, p.to_address, " &
+            "p.to_country, p.pcount, p.cod AS cod1, p.codref, p.clientref, p.weight AS weight1, p.info, " &
+            "(SELECT MAX(r.clientname) FROM pnrange r WHERE r.clientnr=p.clientnr) AS clname FROM parcels p" & where, prms)
+        If IsNothing(dt) Then Return Nothing
+        Dim svcs As SafeDictionary(Of String, String) = GetListOfServices(dbQuery("SELECT p.firstpnr, s.serviceid, s.info FROM services s JOIN parcels p ON p.parcelnr=s.parcelnr" & where, prms))
+        dt.Columns.Add("sel", GetType(Boolean))
+        dt.Columns.Add("svc")
+        dt.Columns.Add("filterexpr")
+        For Each r As DataRow In dt.Rows
+            r("sel") = False
+            r("svc") = svcs(Convert.ToString(r("firstpnr")))
+            r("filterexpr") = getFilterExpr(r)
+        Next
+        sourceData = dt.DefaultView
+        Return sourceData
+    End Function
 
     Private Delegate Sub fillList_Del(restoreSelection As Boolean)
 
@@ -131,6 +183,14 @@ Partial Public Class FrmListForPrint2
 
     End Function
 
+    ''' <summary>
+    ''' The number of listed and of ticked shipments in the status bar.
+    ''' </summary>
+    Private Sub refreshCount()
+        refreshPanel_Safe(pnlInfo, String.Format(GetMsg("FoundItems"), dgvList.Rows.Count))
+        refreshPanel_Safe(pnlSelected, String.Format(GetMsg("SelectedItems"), getSelectedItems().Count))
+    End Sub
+
     Private Delegate Sub refreshPanel_Del(sBarPanel As StatusBarPanel, expression As String)
 
     ''' <summary>
@@ -146,10 +206,11 @@ Partial Public Class FrmListForPrint2
     End Sub
 
     ''' <summary>
-    ''' The sel cell can be DBNull, which must be checked before the comparison with 1.
+    ''' The sel cell can be DBNull, which must be checked before it is read as a tick. It holds a
+    ''' Boolean: Mono's check box cells show and toggle only those.
     ''' </summary>
     Private Function rowIsSelected(r As DataGridViewRow) As Boolean
-        Return r.Cells(0).Value IsNot DBNull.Value AndAlso r.Cells(0).Value = 1
+        Return r.Cells(0).Value IsNot DBNull.Value AndAlso CBool(r.Cells(0).Value)
     End Function
 
     Private Sub mnuAddLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddLabel.Click, mnuAddLabel.Click
@@ -181,7 +242,7 @@ Partial Public Class FrmListForPrint2
         Dim curValue As Object = dgvList.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
         Dim pclId As String = dgvList.Rows(e.RowIndex).Cells(1).Value
 
-        If curValue IsNot DBNull.Value AndAlso curValue = 1 Then
+        If curValue IsNot DBNull.Value AndAlso CBool(curValue) Then
             If Not ParcelLocker.LockPclid(dgvList.Rows(e.RowIndex).Cells(1).Value) Then
                 dgvList.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 0
             Else
@@ -194,6 +255,35 @@ Partial Public Class FrmListForPrint2
         End If
 
         ParcelLocker.ShowLockedParcels()
+    End Sub
+
+    ''' <summary>
+    ''' Ticks (and locks) the first N rows, N asked for.
+    ''' </summary>
+    Private Sub btnSelectX_Click(sender As Object, e As EventArgs)
+        If IsNothing(dgvList.DataSource) Then Exit Sub
+        Dim n As Integer = Val(GetInputVal(GetMsg("HowMuchLabelSelect"), Me))
+        dgvList.EndEdit()
+        For i As Integer = 0 To Math.Min(n, dgvList.Rows.Count) - 1
+            If Not rowIsSelected(dgvList.Rows(i)) AndAlso ParcelLocker.LockPclid(dgvList.Rows(i).Cells(1).Value) Then dgvList.Rows(i).Cells(0).Value = 1
+        Next
+        refreshCount()
+        ParcelLocker.ShowLockedParcels()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the ticked shipments, after a confirmation, and frees their parcel numbers.
+    ''' </summary>
+    Private Sub btnDeleteLabels_Click(sender As Object, e As EventArgs)
+        If IsNothing(dgvList.DataSource) Then Exit Sub
+        dgvList.EndEdit()
+        Dim pclIds As List(Of String) = getSelectedItems()
+        If pclIds.Count = 0 OrElse MessageBox.Show(Me, String.Format(GetMsg("DeleteSelectedLabels"), pclIds.Count), GetMsg("DeleteConf"),
+                                                   MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.Yes Then Exit Sub
+        For Each pclId As String In pclIds
+            DeleteAndFreeParcelNr(pclId, "", "FrmListForPrint2")
+        Next
+        FillList(False)
     End Sub
 
     Private Sub btnClearSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearSelection.Click, mnuClearSelection.Click
@@ -224,7 +314,7 @@ Partial Public Class FrmListForPrint2
 
         ' Only unticked rows are considered. Rows whose lock fails stay unticked.
         For i As Integer = 0 To dgvList.Rows.Count - 1
-            If dgvList.Rows(i).Cells(0).Value Is DBNull.Value OrElse dgvList.Rows(i).Cells(0).Value = 0 Then
+            If dgvList.Rows(i).Cells(0).Value Is DBNull.Value OrElse Not CBool(dgvList.Rows(i).Cells(0).Value) Then
                 If ParcelLocker.LockPclid(dgvList.Rows(i).Cells(1).Value) Then
                     dgvList.Rows(i).Cells(0).Value = 1
                 End If
@@ -245,7 +335,7 @@ Partial Public Class FrmListForPrint2
 
         ' Inverts each row. A tick is kept only where the lock succeeds.
         For i As Integer = 0 To dgvList.Rows.Count - 1
-            If dgvList.Rows(i).Cells(0).Value IsNot DBNull.Value AndAlso dgvList.Rows(i).Cells(0).Value = 1 Then
+            If dgvList.Rows(i).Cells(0).Value IsNot DBNull.Value AndAlso CBool(dgvList.Rows(i).Cells(0).Value) Then
                 dgvList.Rows(i).Cells(0).Value = 0
                 ParcelLocker.Unlock(dgvList.Rows(i).Cells(1).Value)
             Else
@@ -341,6 +431,33 @@ Partial Public Class FrmListForPrint2
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Prints N labels of each ticked shipment, N asked for: the shipment and N - 1 copies of it
+    ''' with new parcel numbers (duplicateParcel).
+    ''' </summary>
+    Private Sub btnMultiple_Click(sender As Object, e As EventArgs)
+        If IsNothing(dgvList.DataSource) Then Exit Sub
+        dgvList.EndEdit()
+        Dim pclIds As List(Of String) = getSelectedItems()
+        If pclIds.Count = 0 Then Exit Sub
+        Dim n As Integer = Val(GetInputVal(GetMsg("HowManyCopies"), Me))
+        If n < 1 Then Exit Sub
+        Dim parcels As DataTable = dbQuery("SELECT parcelnr FROM parcels WHERE firstpnr IN (" & String.Join(",", pclIds.Select(Function(p) "?")) & ") ORDER BY parcelnr", pclIds.ToArray)
+        If IsNothing(parcels) Then Exit Sub
+        Dim originals As List(Of String) = parcels.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList
+        Dim toPrint As New List(Of String)(originals)
+        For i As Integer = 2 To n
+            Dim copies As List(Of String) = Nothing
+            If Not duplicateParcel(originals, False, copies) Then Exit For
+            toPrint.AddRange(copies)
+        Next
+        selectPrintPos()
+        Enabled = False
+        mdlPrint.PrintLabels(Nothing, Nothing, toPrint, Me, True, Nothing, True)
+        Enabled = True
+        FillList(False)
+    End Sub
+
     Private Sub btnReprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReprint.Click, mnuReprint.Click
         selectPrintPos()
 
@@ -357,6 +474,16 @@ Partial Public Class FrmListForPrint2
 
     Private Sub btnPrinterSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrinterSettings.Click, mnuPrinterSettings.Click
         setPrinter()
+    End Sub
+
+    ''' <summary>
+    ''' The printer settings and test page, as in the main menu; the layout may change with them.
+    ''' </summary>
+    Private Sub setPrinter()
+        Using frm As New frmPrintingTestPage
+            frm.ShowDialog(Me)
+        End Using
+        _A4LayoutType = Print.LayoutType.None
     End Sub
 
     Private Sub SBar1_PanelClick(ByVal sender As Object, ByVal e As System.Windows.Forms.StatusBarPanelClickEventArgs) Handles SBar1.PanelClick

@@ -16,6 +16,91 @@ Public Class frmCreateReport
         AddHandler lblFont.Click, AddressOf lblFont_Click
     End Sub
 
+    ''' <summary>
+    ''' Both field lists offer every field of Reports\R_Config.xml; each list's Tag is a list of the
+    ''' bare field names beside its shown texts. The widths are measured in lblFont.Tag.
+    ''' </summary>
+    Private Sub frmLabelImport_Load(sender As Object, e As EventArgs)
+        lblFont.Tag = New Font("Arial", 8)
+        Dim fields As XmlNodeList = GetXmlNodeList("Fields/*", OpenXmlFile(Application.StartupPath & "\Reports\R_Config.xml", True))
+        For Each lst As ListBox In {lstForSelect, lstSelected, lstForSelect1, lstSelected1}
+            lst.Tag = New ListBox
+            If Not IsNothing(fields) AndAlso (lst Is lstForSelect OrElse lst Is lstForSelect1) Then
+                For Each f As XmlNode In fields
+                    lst.Items.Add(f.Name)
+                    lst.Tag.Items.Add(f.Name)
+                Next
+            End If
+        Next
+        UpdateFields()
+        btnNext.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Intro, columns, sort order, then the report is saved as the next free Reports\ReportN.xml
+    ''' and the finish page shown; Next there closes the wizard.
+    ''' </summary>
+    Private Sub btnNext_Click(sender As Object, e As EventArgs)
+        Select Case ActForm
+            Case 0
+                pnlIntro.Hide()
+                pnlSelect.Show()
+                btnPrev.Show()
+                ActWidthUsage()
+            Case 1
+                pnlSelect.Hide()
+                pnlSort.Show()
+            Case 2
+                saveReport(CreateNewXmlDoc())
+                pnlSort.Hide()
+                pnlFinish.Show()
+                btnPrev.Hide()
+                btnCancel.Hide()
+            Case Else
+                DialogResult = DialogResult.OK
+                Close()
+        End Select
+        ActForm += 1
+    End Sub
+
+    Private Sub saveReport(filePath As String)
+        Dim doc As XmlDocument = OpenXmlFile(filePath)
+        Dim fnt As Font = lblFont.Tag
+        SetXmlAttr("General", "Name", Trim(txtName.Text), doc)
+        SetXmlAttr("General", "Landscape", If(radLandScape.Checked, "1", "0"), doc)
+        SetXmlAttr("General", "OnlyToFile", If(chbOnlyToFile.Checked, "1", "0"), doc)
+        SetXmlAttr("General", "SumPrint", If(chbSumPrint.Checked, "1", "0"), doc)
+        SetXmlAttr("General", "FontName", fnt.Name, doc)
+        SetXmlAttr("General", "FontSize", fnt.SizeInPoints.ToString(Globalization.CultureInfo.InvariantCulture), doc)
+        SetXmlAttr("Sql", "OrderBy", String.Join(",", CType(lstSelected1.Tag, ListBox).Items.Cast(Of String)), doc)
+        For i As Integer = 0 To lstSelected.Items.Count - 1
+            Dim f As XmlElement = doc.CreateElement("Field")
+            f.SetAttribute("Name", lstSelected.Tag.Items(i))
+            f.SetAttribute("Width", GetWidth(lstSelected.Items(i)))
+            doc.DocumentElement("Fields").AppendChild(f)
+        Next
+        doc.Save(filePath)
+    End Sub
+
+    ''' <summary>
+    ''' A double click moves the item to the other list, as the arrow beside it does.
+    ''' </summary>
+    Private Sub lsts_DoubleClick(sender As Object, e As EventArgs)
+        pctLeftRight_Click(If(sender Is lstForSelect, pctRight, If(sender Is lstSelected, pctLeft, If(sender Is lstForSelect1, pctRight1, pctLeft1))), e)
+    End Sub
+
+    ''' <summary>
+    ''' The report's font; the column widths are measured in it again.
+    ''' </summary>
+    Private Sub lblFont_Click(sender As Object, e As EventArgs)
+        Using dlg As New FontDialog With {.Font = lblFont.Tag}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            lblFont.Tag = dlg.Font
+        End Using
+        UpdateFields()
+        ActWidthUsage()
+    End Sub
+
     Public Sub UpdateFields()
         Dim ProgMap As XmlDocument
         ProgMap = OpenXmlFile(Application.StartupPath & "\Reports\R_Config.xml", True)

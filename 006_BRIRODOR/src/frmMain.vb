@@ -422,6 +422,15 @@ Public Class frmMain
         createDialog.Show()
     End Sub
 
+    ''' <summary>
+    ''' A new label list (report definition), also from pctPrintList.
+    ''' </summary>
+    Private Sub createListItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles createListItem.Click
+        Using dlg As New frmCreateReport
+            dlg.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub mnuUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
@@ -547,6 +556,23 @@ Public Class frmMain
         refListForPrint2.Show()
     End Sub
 
+    ''' <summary>
+    ''' Deletes the parcel whose number is asked for (the whole shipment when it is its first) and
+    ''' frees the numbers.
+    ''' </summary>
+    Private Sub mnuLabelErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLabelErase.Click
+        Dim nr As String = GetInputVal(GetMsg("EnterParcelNr"), Me)
+        If String.IsNullOrEmpty(nr) Then Exit Sub
+        nr = ParcelNrFormat(nr)
+        Dim dt As DataTable = dbQuery("SELECT parcelnr FROM parcels WHERE parcelnr=? AND (deleted IS NULL OR deleted='')", nr)
+        If IsNothing(dt) OrElse dt.Rows.Count = 0 Then
+            MessageBox.Show(Me, GetMsg("NoParcelData"), GetMsg("InfoTitle"))
+        Else
+            DeleteAndFreeParcelNr(nr, nr, "mnuLabelErase")
+        End If
+        pctWarning.Visible = DataSendingNeeded()
+    End Sub
+
     'Kliens emailekkel kapcsolatos beállítások
     Private Sub mnuSendClientEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSendClientEmail.Click
         Dim dlg As New frmSendClientEmail
@@ -578,11 +604,37 @@ Public Class frmMain
         End With
     End Sub
 
+    ''' <summary>
+    ''' The acceptance list of the day: the label list Report0 of the parcels printed today.
+    ''' </summary>
+    Private Sub mnuDataAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataAccept.Click
+        mdlPrint.PrintDoc = mdlXml.OpenXmlFile(Application.StartupPath & "\Reports\Report0.xml")
+        mdlPrint.FromDate = Today
+        mdlPrint.ToDate = Today
+        mdlPrint.dateType = "Printed"
+        mdlPrint.PrintReport(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The number of parcels printed today.
+    ''' </summary>
+    Private Sub mnuParcelCount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuParcelCount.Click
+        Dim dt As DataTable = dbQuery("SELECT COUNT(*) FROM parcels WHERE printed LIKE ? AND (deleted IS NULL OR deleted='')", Today.ToString("yyyy.MM.dd") & "%")
+        If IsNothing(dt) Then Exit Sub
+        MessageBox.Show(Me, String.Format(GetMsg("ParcelCountToday"), dt.Rows(0)(0)), GetMsg("InfoTitle"))
+    End Sub
+
     'Adatok generálása ctrl+c-ből.
     Private Sub mnuCtrlScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCtrlScan.Click
         Using dlg As New frmCtrlScan
             dlg.ShowDialog(Me)
         End Using
+    End Sub
+
+    Private Sub tmrCtrlProcess_Tick(sender As Object, e As EventArgs) Handles tmrCtrlProcess.Tick
+        tmrCtrlProcess.Stop()
+        frmCtrlScan.ProcessClipboard(Me)
+        tmrCtrlProcess.Start()
     End Sub
 
     'Tooltipek kirajzolását elindító eljárás.
@@ -642,6 +694,27 @@ Public Class frmMain
         If e.KeyCode = Keys.Enter Then
             processScan()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Scan and print: the parcel data of the scanned code from the customer database
+    ''' (config.ext.xml ScanAndPrintSettings; errors come through PS_ErrorMsg), checked
+    ''' (FrmCheckData where needed), saved with new parcel numbers, printed, and its parcel number
+    ''' written back to the customer database.
+    ''' </summary>
+    Private Sub processScan()
+        lblSPStatus.Text = ""
+        Dim pData As DataTypes.ParcelData = GetPrintData.GetData(txtSPValue.Text, chbSP_RegCOD.Checked)
+        txtSPValue.Clear()
+        If IsNothing(pData) Then Exit Sub
+        Dim saved As List(Of DataTypes.ParcelData) = Nothing
+        Dim errType As SavePrintData.ErrType
+        If Not SavePrintData.Save(pData, False, saved, errType) Then
+            PS_ErrorMsg(Nothing, New GetPrintData.ErrorOccurredEventHandler_Argument With {.Message = String.Format(GetMsg("SavePrintDataError"), errType),
+                                                                                          .Type = GetPrintData.ErrorOccurredEventHandler_Argument.MessageType.Error})
+            Exit Sub
+        End If
+        If PrintLabels(Nothing, New List(Of String) From {saved(0).ConsignmentID}, Nothing, Me, True) Then SaveFeedback.Save(saved(0).ConsignmentID, pData.ClientRef)
     End Sub
 
     Private Sub pctSendData_Click(sender As Object, e As EventArgs) Handles pctSendData.Click

@@ -1,0 +1,51 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using System.Xml;
+using Xunit;
+
+namespace BRIRODOR.Tests
+{
+    /// <summary>The wizard that defines a new label list (Reports\ReportN.xml).</summary>
+    public class LabelListDefinitionTests
+    {
+        static void Call(object target, string method, params object[] args) =>
+            target.GetType().GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(target, args);
+
+        /// <summary>Double-clicks the field in a list of the wizard, which moves it to the list beside.</summary>
+        static void Pick(frmCreateReport f, ListBox list, string field)
+        {
+            list.SelectedIndex = ((ListBox)list.Tag).Items.IndexOf(field);
+            Call(f, "lsts_DoubleClick", list, null);
+        }
+
+        [Fact]
+        public void NewLabelList_IsSavedAsTheNextReportFile() => AppFolder.InProgram<LabelListDefinitionTests>(nameof(NewReportBody));
+
+        public static void NewReportBody()
+        {
+            var f = new frmCreateReport();
+            f.Show();
+            Application.DoEvents();
+            f.txtName.Text = "Test list";
+            Call(f, "btnNext_Click", null, null);
+            Pick(f, f.lstForSelect, "ParcelNr");
+            Pick(f, f.lstForSelect, "COD");
+            Call(f, "btnNext_Click", null, null);
+            Pick(f, f.lstForSelect1, "Consignee");
+            Call(f, "btnNext_Click", null, null);
+
+            string file = Directory.GetFiles(Path.Combine(Application.StartupPath, "Reports"), "Report*.xml").Single(x => mdlXml.GetXmlAttr("General", "Name", x, "") == "Test list");
+            try
+            {
+                XmlDocument doc = mdlXml.OpenXmlFile(file);
+                Assert.Equal(new[] { "ParcelNr", "COD" }, doc.SelectNodes("report/Fields/Field/@Name").Cast<XmlNode>().Select(a => a.Value));
+                Assert.True(int.Parse(doc.SelectSingleNode("report/Fields/Field/@Width").Value) > 10);
+                Assert.Equal("Consignee", mdlXml.GetXmlAttr("Sql", "OrderBy", doc));
+            }
+            finally { File.Delete(file); }
+        }
+    }
+}
