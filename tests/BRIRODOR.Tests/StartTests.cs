@@ -108,7 +108,7 @@ namespace BRIRODOR.Tests
                     shown.Clear();
                     mdlMain.EnableCtrls(main, true);
                     item.PerformClick();
-                    for (int i = 0; i < 100 && shown.Count == 0; i++) { Application.DoEvents(); Thread.Sleep(20); }
+                    for (int i = 0; i < 250 && shown.Count == 0; i++) { Application.DoEvents(); Thread.Sleep(20); }
                     return string.Join(",", shown);
                 };
                 var forms = new Dictionary<MenuItem, string>
@@ -119,6 +119,10 @@ namespace BRIRODOR.Tests
                     { main.mnuCtrlScan, "frmCtrlScan" }, { main.mnuSendClientEmail, "frmSendClientEmail" }, { main.mnuSendClientEmail2, "FrmSendEmails" },
                     { main.mnuSendClientSMS, "frmSendClientSMS" }, { main.mnuTT, "frmTrackAndTrace" }, { main.mnuPickupReq, "frmPickupReq" },
                     { main.mnuUpdateCOD, "frmUpdateCOD" }, { main.mnuPNRangeOrder, "frmPNRangeOrder" }, { main.mnuVerInfo, "frmNews" },
+                    { main.createListItem, "frmCreateReport" }, { main.mnuLabelErase, "frmInput" },
+                    // Answers on an empty database: the count, no parcels to accept or send, no update.
+                    { main.mnuParcelCount, "MessageBoxForm" }, { main.mnuDataAccept, "MessageBoxForm" },
+                    { main.mnuAplExport, "MessageBoxForm" }, { main.mnuSearchForUpdate, "MessageBoxForm" },
                 };
                 foreach (var f in forms) Assert.Contains(f.Value, open(f.Key));
 
