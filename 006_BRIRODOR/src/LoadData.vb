@@ -14,6 +14,75 @@ Public Class LoadData
     End Sub
 
     ''' <summary>
+    ''' The source rows: the records of a delimited text file (blank lines left out), or every row
+    ''' of the table of an ODBC database (General.Type DB).
+    ''' </summary>
+    Public Function GetData() As DataTable
+        If importSettings.General.Type = "DB" Then
+            Dim dt As New DataTable("data")
+            Using con As New Odbc.OdbcConnection(GetConString()), da As New Odbc.OdbcDataAdapter("SELECT * FROM " & importSettings.General.Table, con)
+                da.Fill(dt)
+            End Using
+            Return dt
+        End If
+        Return convertCSV2DataTable(IO.File.ReadAllLines(fName, importSettings.General.CodePage).Where(AddressOf recordContainsData).ToArray)
+    End Function
+
+    ''' <summary>
+    ''' An ODBC connection string in Fpath (e.g. "Driver={MariaDB Unicode};Server=...;Database=...")
+    ''' is used with the user name and password; a database file gets the Access driver's.
+    ''' </summary>
+    Friend Function GetConString() As String
+        With importSettings.General
+            If Not .Fpath.Contains("=") Then Return getConStringForMdb()
+            Return .Fpath & If(.Username = "", "", ";UID=" & .Username & ";PWD=" & .Password)
+        End With
+    End Function
+
+    Private Function fieldValue(r As DataRow, fd As PclImportData.FieldData) As String
+        If fd.Link <> "" AndAlso r.Table.Columns.Contains(fd.Link) Then Return removeSpecChars(r(fd.Link))
+        Return fd.DefText
+    End Function
+
+    ''' <summary>
+    ''' One parcel record a row: each field from its column (Link) or its fixed text (DefText). The
+    ''' client number falls back to General.ClientNr, the import date to now; the count is read by
+    ''' ParsePclCountInfo.
+    ''' </summary>
+    Public Function GetPDatas(data As DataTable) As ParcelData()
+        Dim res As New List(Of ParcelData)
+        For Each r As DataRow In data.Rows
+            Dim p As New ParcelData
+            For Each part In New Dictionary(Of String, Object) From {{"S", importSettings.Sender}, {"C", importSettings.Consignee}, {"", importSettings.Parcel}}
+                For Each f In part.Value.GetType.GetFields
+                    SetField(p, part.Key & f.Name, fieldValue(r, f.GetValue(part.Value)))
+                Next
+            Next
+            ParsePclCountInfo(fieldValue(r, importSettings.Parcel.Count), p)
+            If p.ClientNr = "" Then p.ClientNr = importSettings.General.ClientNr
+            Dim d As Date
+            p.Imported = If(Date.TryParseExact(p.Imported, Date_Format, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) OrElse Date.TryParse(p.Imported, d), d, Now).ToString(Date_Format)
+            res.Add(p)
+        Next
+        Return res.ToArray
+    End Function
+
+    ''' <summary>
+    ''' One address a row for the client database, mapped by the Consignee part.
+    ''' </summary>
+    Public Function GetCDatas(data As DataTable) As ClientData()
+        Dim res As New List(Of ClientData)
+        For Each r As DataRow In data.Rows
+            Dim c As ValueType = New ClientData
+            For Each f In importSettings.Consignee.GetType.GetFields
+                PclImportData.FieldOf(c, f.Name)?.SetValue(c, fieldValue(r, f.GetValue(importSettings.Consignee)))
+            Next
+            res.Add(CType(c, ClientData))
+        Next
+        Return res.ToArray
+    End Function
+
+    ''' <summary>
     ''' False when nothing but quotes, apostrophes, separators and whitespace is left, so a line
     ''' such as ";;'';" counts as empty.
     ''' </summary>

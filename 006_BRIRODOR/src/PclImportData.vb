@@ -1,4 +1,6 @@
 Imports System.Text
+Imports System.Xml
+Imports BRIRODOR.Utility
 ''' <summary>
 ''' Settings for one import source, grouped by purpose. Sender, Consignee and Parcel map each output
 ''' field to a FieldData.
@@ -11,6 +13,117 @@ Public Class PclImportData
     Public Sender As AddressData_Type
     Public Consignee As AddressData_Type
     Public Parcel As Parcel_Type
+
+    Private Const FLAGS = Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase
+
+    ''' <summary>
+    ''' Every part and every field mapping is there, empty.
+    ''' </summary>
+    Public Sub New()
+        For Each f In GetType(PclImportData).GetFields
+            Dim part As Object = Activator.CreateInstance(f.FieldType)
+            For Each fd In f.FieldType.GetFields.Where(Function(x) x.FieldType Is GetType(FieldData))
+                fd.SetValue(part, New FieldData("", ""))
+            Next
+            f.SetValue(Me, part)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The field of a part by name, case ignored (Nothing when the part has none).
+    ''' </summary>
+    Public Shared Function FieldOf(part As Object, name As String) As Reflection.FieldInfo
+        Return part.GetType.GetField(name, FLAGS)
+    End Function
+
+    ''' <summary>
+    ''' The names of the saved settings of one kind (WType PDI: parcels, CDI: client data) in the
+    ''' settings file (IWTempl.xml of the program folder).
+    ''' </summary>
+    Public Shared Function GetNames(settingsFile As String, wType As String) As String()
+        Dim doc As XmlDocument = OpenXmlFile(settingsFile, False)
+        If IsNothing(doc) Then Return New String() {}
+        Return doc.DocumentElement.SelectNodes("Settings").Cast(Of XmlElement).Where(Function(n) n.GetAttribute("WType") = wType).Select(Function(n) n.GetAttribute("Name")).ToArray
+    End Function
+
+    Private Shared Function findNode(doc As XmlDocument, name As String) As XmlElement
+        Return doc?.DocumentElement.SelectNodes("Settings").Cast(Of XmlElement).FirstOrDefault(Function(n) n.GetAttribute("Name") = name)
+    End Function
+
+    ''' <summary>
+    ''' A saved setting: each part is an element of Settings (AutoImport inside General), its
+    ''' values are attributes, and each field mapping an element with Link and DefText. Nothing
+    ''' when there is no setting of that name.
+    ''' </summary>
+    Public Shared Function Load(settingsFile As String, name As String) As PclImportData
+        Dim node As XmlElement = findNode(OpenXmlFile(settingsFile, False), name)
+        If IsNothing(node) Then Return Nothing
+        Dim res As New PclImportData
+        For Each f In GetType(PclImportData).GetFields
+            Dim el = TryCast(node.SelectSingleNode(If(f.Name = "AutoImport", "General/AutoImport", f.Name)), XmlElement)
+            If IsNothing(el) Then Continue For
+            Dim part As Object = f.GetValue(res)
+            For Each pf In part.GetType.GetFields
+                Dim v As String = el.GetAttribute(pf.Name)
+                If pf.FieldType Is GetType(FieldData) Then
+                    Dim m = TryCast(el.SelectSingleNode(pf.Name), XmlElement)
+                    If Not IsNothing(m) Then pf.SetValue(part, New FieldData(m.GetAttribute("Link"), m.GetAttribute("DefText")))
+                ElseIf pf.FieldType Is GetType(Boolean) Then
+                    pf.SetValue(part, v = "1")
+                ElseIf pf.FieldType Is GetType(Encoding) Then
+                    pf.SetValue(part, If(v = "", Encoding.UTF8, Encoding.GetEncoding(v)))
+                Else
+                    pf.SetValue(part, If(pf.Name = "Password" AndAlso v <> "", CryptoUtil.Decrypt(v), v))
+                End If
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Saves the setting under the name (replacing one of the same name) in the form Load reads;
+    ''' passwords are stored encrypted.
+    ''' </summary>
+    Public Sub Save(settingsFile As String, name As String, wType As String)
+        Dim doc As XmlDocument = OpenXmlFile(settingsFile, False)
+        If IsNothing(doc) Then
+            doc = New XmlDocument
+            doc.LoadXml("<?xml version=""1.0"" encoding=""utf-8""?><IWTempl/>")
+        End If
+        Dim old As XmlElement = findNode(doc, name)
+        If Not IsNothing(old) Then doc.DocumentElement.RemoveChild(old)
+        Dim node As XmlElement = doc.DocumentElement.AppendChild(doc.CreateElement("Settings"))
+        node.SetAttribute("Name", name)
+        node.SetAttribute("WType", wType)
+        For Each f In GetType(PclImportData).GetFields
+            Dim el As XmlElement = doc.CreateElement(f.Name)
+            CType(If(f.Name = "AutoImport", node("General"), node), XmlElement).AppendChild(el)
+            Dim part As Object = f.GetValue(Me)
+            For Each pf In part.GetType.GetFields
+                Dim v As Object = pf.GetValue(part)
+                If TypeOf v Is FieldData Then
+                    Dim m As XmlElement = el.AppendChild(doc.CreateElement(pf.Name))
+                    m.SetAttribute("Link", v.Link)
+                    m.SetAttribute("DefText", v.DefText)
+                ElseIf TypeOf v Is Boolean Then
+                    el.SetAttribute(pf.Name, If(v, "1", "0"))
+                ElseIf TypeOf v Is Encoding Then
+                    el.SetAttribute(pf.Name, v.WebName)
+                Else
+                    el.SetAttribute(pf.Name, If(pf.Name = "Password" AndAlso v <> "", CryptoUtil.Encrypt(v), v))
+                End If
+            Next
+        Next
+        doc.Save(settingsFile)
+    End Sub
+
+    Public Shared Sub Delete(settingsFile As String, name As String)
+        Dim doc As XmlDocument = OpenXmlFile(settingsFile, False)
+        Dim node As XmlElement = findNode(doc, name)
+        If IsNothing(node) Then Exit Sub
+        doc.DocumentElement.RemoveChild(node)
+        doc.Save(settingsFile)
+    End Sub
 
     ''' <summary>
     ''' SplitChar is passed to Char.Parse when a text file is read, so it must hold exactly one

@@ -36,6 +36,24 @@ Public Class frmDataCtrl
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the parcel in the boxes (txtP + field key) and marks the boxes of the faulty fields.
+    ''' </summary>
+    Friend Sub SetData(p As ParcelData, errKeys As IEnumerable(Of String))
+        ClearColor()
+        For Each box In FieldBoxes(Me)
+            box.Text = GetField(p, box.Name.Substring(4))
+            If errKeys.Contains(box.Name.Substring(4)) Then box.BackColor = Color.FromArgb(255, 0, 0)
+        Next
+        lblCurr.Text = p.Curr
+    End Sub
+
+    Friend Sub GetData(ByRef p As ParcelData)
+        For Each box In FieldBoxes(Me)
+            SetField(p, box.Name.Substring(4), box.Text)
+        Next
+    End Sub
+
     Private Sub frmLabelImport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         vsbPreview.Maximum = ((pnlProcIn.Height - pnlProcess.Height) / 10) + 10
 

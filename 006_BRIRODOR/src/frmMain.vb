@@ -372,6 +372,24 @@ Public Class frmMain
         End Using
     End Sub
 
+    'Adatok importálása
+    Private Sub importItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles importItem.Click
+        Using dlg As New frmDataImport
+            dlg.ShowDialog(Me)
+        End Using
+        If Not IsNothing(refListForPrint2) AndAlso refListForPrint2.Visible Then refListForPrint2.UpdateList()
+    End Sub
+
+    'Csomagadatok exportálása CSV fájlba (kódlap: CsvExport/@CodePage)
+    Private Sub exportItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exportItem.Click
+        Dim fName As String = GetFileFromDlg("Save", "parcels.csv", "CSV (*.csv)|*.csv", "csv")
+        If fName = "" Then Exit Sub
+        Dim data As DataTable = GetDBData("SELECT * FROM parcels WHERE deleted IS NULL OR deleted='' ORDER BY parcelnr")
+        If IsNothing(data) Then Exit Sub
+        TryKill(fName)
+        DataTableToCsv(data, fName)
+    End Sub
+
     'Kilépés
     Private Sub exitItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exitItem.Click
         Me.Close()
