@@ -192,7 +192,7 @@ Partial Public Class frmDataImport
             If .Type = "DB" Then lnkPathDB.Text = .Fpath
             txtUser.Text = .Username
             txtPassword.Text = .Password
-            FillComboFromArray({ .Table}, cmbTable)
+            FillComboFromArray(If(.Table = "", New String() {}, { .Table}), cmbTable)
             cmbTable.SelectedIndex = If(.Table = "", -1, 0)
             cmbCodePage.SelectedIndex = cmbCodePage.Items.Cast(Of String).ToList.FindIndex(Function(n) System.Text.Encoding.GetEncoding(n).CodePage = .CodePage.CodePage)
             txtSplitChar.Text = .SplitChar

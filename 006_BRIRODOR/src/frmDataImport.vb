@@ -189,6 +189,7 @@ Partial Public Class frmDataImport
             pnls(i).Visible = (i = s)
         Next
         btnPrev.Enabled = s <> StepID.Intro
+        If s <> StepID.Type Then previewFrm?.Close()
         btnSkip.Visible = s = StepID.Process OrElse s = StepID.ClientDataCtrl
         NumericUpDown1.Visible = btnSkip.Visible
         NumericUpDown2.Visible = btnSkip.Visible
@@ -235,6 +236,9 @@ Partial Public Class frmDataImport
         cmbType.SelectedIndex = 0
         radTypeTXTM.Checked = True
         If txtSplitChar.Text = "" Then txtSplitChar.Text = ";"
+        cmbTable.Items.Clear()
+        txtSample_Fix.Font = New Font(FontFamily.GenericMonospace, txtSample_Fix.Font.Size)
+        autoImportFolder_TextChanged(Nothing, Nothing)
         lstSettings_SelectedIndexChanged(Nothing, Nothing)
         showStep(StepID.Intro)
     End Sub
@@ -464,6 +468,7 @@ Partial Public Class frmDataImport
         If NumericUpDown2.Value < NumericUpDown1.Value Then
             If sender Is NumericUpDown2 Then NumericUpDown1.Value = NumericUpDown2.Value Else NumericUpDown2.Value = NumericUpDown1.Value
         End If
+        vsbPreview.LargeChange = 1
         vsbPreview.Minimum = CInt(NumericUpDown1.Value) - 1
         vsbPreview.Maximum = CInt(NumericUpDown2.Value) - 1
         vsbPreview.Value = vsbPreview.Minimum

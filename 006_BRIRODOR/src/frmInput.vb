@@ -3,6 +3,10 @@
 ''' </summary>
 Public Class frmInput
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub frmInput_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
