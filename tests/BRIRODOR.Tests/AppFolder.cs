@@ -31,21 +31,23 @@ namespace BRIRODOR.Tests
             return dir;
         }
 
-        /// <summary>Runs the public static method body of type T in a process started from the program folder; fails with its error.</summary>
-        public static void InProgram<T>(string body, int timeoutMs = 120000)
+        /// <summary>Runs the public static method body of type T in a process started from the program folder (or dir); fails with its error.</summary>
+        public static void InProgram<T>(string body, int timeoutMs = 120000, string dir = null)
         {
             string self = new Uri(typeof(AppFolder).Assembly.CodeBase).LocalPath;
-            string link = Path.Combine(Dir, "BRIRODOR.Tests.exe");
+            string link = Path.Combine(dir ?? Dir, "BRIRODOR.Tests.exe");
             using (var ln = Process.Start(new ProcessStartInfo("ln", "-sf \"" + self + "\" \"" + link + "\"") { UseShellExecute = false }))
                 ln.WaitForExit();
             var psi = new ProcessStartInfo("mono", "\"" + link + "\" " + typeof(T).FullName + " " + body)
             {
                 UseShellExecute = false,
                 RedirectStandardError = true,
-                WorkingDirectory = Dir,
+                WorkingDirectory = dir ?? Dir,
             };
             psi.EnvironmentVariables["MONO_IOMAP"] = "all";
             psi.EnvironmentVariables["BRIRODOR_TESTS_DIR"] = Path.GetDirectoryName(self);
+            // Where Mono finds what the exe's own attributes name (Application.ProductVersion reads them).
+            psi.EnvironmentVariables["MONO_PATH"] = Path.GetDirectoryName(self);
             using (var p = Process.Start(psi))
             {
                 string err = p.StandardError.ReadToEndAsync().Result;
