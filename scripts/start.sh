@@ -8,5 +8,5 @@ bash scripts/services.sh
 dotnet build BRIRODOR.sln -v q -nologo
 export MONO_IOMAP=all
 cd bin
-if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" mono BRIRODOR.exe "$@"; fi
+if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" mono BRIRODOR.exe "$@"; fi
 exec mono BRIRODOR.exe "$@"
