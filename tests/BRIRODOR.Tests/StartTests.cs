@@ -119,9 +119,9 @@ namespace BRIRODOR.Tests
                     { main.mnuCtrlScan, "frmCtrlScan" }, { main.mnuSendClientEmail, "frmSendClientEmail" }, { main.mnuSendClientEmail2, "FrmSendEmails" },
                     { main.mnuSendClientSMS, "frmSendClientSMS" }, { main.mnuTT, "frmTrackAndTrace" }, { main.mnuPickupReq, "frmPickupReq" },
                     { main.mnuUpdateCOD, "frmUpdateCOD" }, { main.mnuPNRangeOrder, "frmPNRangeOrder" }, { main.mnuVerInfo, "frmNews" },
-                    { main.createListItem, "frmCreateReport" }, { main.mnuLabelErase, "frmInput" },
-                    // Answers on an empty database: the count, no parcels to accept or send, no update.
-                    { main.mnuParcelCount, "MessageBoxForm" }, { main.mnuDataAccept, "MessageBoxForm" },
+                    { main.createListItem, "frmCreateReport" }, { main.mnuLabelErase, "frmInput" }, { main.importItem, "frmDataImport" },
+                    // The export's save dialog; answers on an empty database: the count, no parcels to accept or send, no update.
+                    { main.exportItem, "DialogForm" }, { main.mnuParcelCount, "MessageBoxForm" }, { main.mnuDataAccept, "MessageBoxForm" },
                     { main.mnuAplExport, "MessageBoxForm" }, { main.mnuSearchForUpdate, "MessageBoxForm" },
                 };
                 foreach (var f in forms) Assert.Contains(f.Value, open(f.Key));
