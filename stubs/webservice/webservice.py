@@ -17,7 +17,7 @@ from urllib.parse import parse_qs, unquote
 PORT = int(sys.argv[1]) if len(sys.argv) > 1 else 8089
 STATE = sys.argv[2] if len(sys.argv) > 2 else '/tmp/brirodor-webservice'
 SEED = os.path.join(os.path.dirname(os.path.abspath(__file__)), 'data')
-FIRST_PNR, RANGE_SIZE = 20000000001, 1000
+FIRST_PNR, RANGE_SIZE = 2000000001, 1000
 lock = threading.Lock()
 
 

@@ -25,7 +25,7 @@ namespace BRIRODOR.Tests
                 f.Show();
                 Application.DoEvents();
                 f.btnOk.PerformClick();
-                Assert.Equal("360000001|20000000001|20000001000|20000000001|0", cell("SELECT CONCAT_WS('|', clientnr, fromnr, tonr, nextnr, export) FROM pnrange"));
+                Assert.Equal("360000001|2000000001|2000001000|2000000001|0", cell("SELECT CONCAT_WS('|', clientnr, fromnr, tonr, nextnr, export) FROM pnrange"));
             }
         }
 
