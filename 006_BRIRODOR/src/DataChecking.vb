@@ -206,12 +206,3 @@ Partial Module DataChecking
     End Function
 
 End Module
-
-Partial Module mdlDataStructures
-    Partial Public Structure ParcelData
-        ''' <summary>
-        ''' The services of an imported parcel as the import gives them, e.g. "FDS(a@b.hu)SM2(+3630...)".
-        ''' </summary>
-        Public Services As String
-    End Structure
-End Module

@@ -47,6 +47,10 @@ Public Module mdlDataStructures
         Public DontMultiply As Boolean
         Public from_addr As ClientData
         Public to_addr As ClientData
+        ''' <summary>
+        ''' The services of an imported parcel as the import gives them, e.g. "FDS(a@b.hu)SM2(+3630...)".
+        ''' </summary>
+        Public Services As String
     End Structure
 
 End Module

@@ -50,9 +50,9 @@ namespace BRIRODOR.Tests
             psi.EnvironmentVariables["MONO_PATH"] = Path.GetDirectoryName(self);
             using (var p = Process.Start(psi))
             {
-                string err = p.StandardError.ReadToEndAsync().Result;
+                var err = p.StandardError.ReadToEndAsync();
                 if (!p.WaitForExit(timeoutMs)) { p.Kill(); throw new TimeoutException(body); }
-                Assert.True(p.ExitCode == 0, body + " failed in the program folder:\n" + err);
+                Assert.True(p.ExitCode == 0, body + " failed in the program folder:\n" + (err.Wait(5000) ? err.Result : ""));
             }
         }
 
