@@ -842,6 +842,7 @@ Partial Public Class frmCreate
             noLabelMsg = Val(GetXmlAttr("Services", "NoLabelMsg", "", "")) <> 0
         End If
         ResetForm()
+        cmbParcelRange_SelectedIndexChanged(Me, Nothing)
         setTooltipOnPrintA4Button()
     End Sub
 
