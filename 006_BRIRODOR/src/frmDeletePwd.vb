@@ -15,25 +15,16 @@ Public Class frmDeletePwd
         Close()
     End Sub
 
-    ''' <summary>
-    ''' The deletion password (settings row 'delpwd'), "" when none is set.
-    ''' </summary>
-    Friend Shared Function StoredPwd() As String
-        Dim dt As DataTable = dbQuery("SELECT value FROM settings WHERE name='delpwd'")
-        If IsNothing(dt) OrElse dt.Rows.Count = 0 Then Return ""
-        Return NZ(dt.Rows(0)(0))
-    End Function
-
     Private Sub frmDeletePwd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Without a password there is no old one to give.
-        oldPwd.Enabled = StoredPwd() <> ""
+        oldPwd.Enabled = DeletionPwd() <> ""
     End Sub
 
     ''' <summary>
     ''' Sets the new password after the old one; an empty new password removes it.
     ''' </summary>
     Private Sub okBtn_Click(sender As Object, e As EventArgs)
-        If oldPwd.Text <> StoredPwd() Then
+        If oldPwd.Text <> DeletionPwd() Then
             MessageBox.Show(GetMsg("WrongPassword"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             oldPwd.SelectAll()
             Exit Sub

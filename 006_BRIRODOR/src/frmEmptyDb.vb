@@ -53,7 +53,7 @@ Public Class frmEmptyDb
     ''' password (if one is set) is given.
     ''' </summary>
     Private Sub okBtn_Click(sender As Object, e As EventArgs)
-        Dim pwd As String = frmDeletePwd.StoredPwd()
+        Dim pwd As String = DeletionPwd()
         If pwd <> "" AndAlso oldPwd.Text <> pwd Then
             MessageBox.Show(GetMsg("WrongPassword"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             oldPwd.SelectAll()

@@ -71,16 +71,14 @@ Public Class frmMain
 
     ''' <summary>
     ''' Starts the background work: the import folders are watched, the online state is tested,
-    ''' holidays, updates and tours are fetched, the first tooltip fades in and the timers run.
+    ''' the holiday calendars load, the first tooltip fades in and the timers run.
     ''' </summary>
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LastResItemNr = GetLastResItemNr("ToolTip_" & UCase(SelLang) & "_")
         Set_lnkDotNetInstall_Visible()
         FileSystemWatcher.Instance.Init()
         tmrOnline_Tick(Nothing, Nothing)
-        ' The holiday calendars and the tours database are loaded now, not an hour later.
         DB.Holidays.AsyncInit()
-        tmrUpdateApp_Tick(Nothing, Nothing)
         pctTooltip_Click(Nothing, Nothing)
         For Each tmr As Windows.Forms.Timer In {tmrDataTransfer, tmrUpdateSt, tmrDataImport, tmrUpdateApp, tmrCheckClient, tmrCtrlProcess}
             tmr.Enabled = True

@@ -25,12 +25,7 @@ Public Class frmTrackAndTrace
     End Sub
 
     Private Sub lnkTT_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkTT.LinkClicked
-        ' Mono on Linux does not hand a web address to the browser by itself.
-        If Environment.OSVersion.Platform = PlatformID.Unix Then
-            Process.Start("xdg-open", """" & lnkTT.Text & """")
-        Else
-            Process.Start(lnkTT.Text)
-        End If
+        OpenWithSystem(lnkTT.Text)
     End Sub
 
     Private Sub frmTrackAndTrace_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

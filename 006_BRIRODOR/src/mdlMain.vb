@@ -4,7 +4,7 @@ Imports BRIRODOR.Services
 Imports BRIRODOR.Utility
 Imports System.Data.Odbc
 
-Public Partial Module mdlMain
+Partial Module mdlMain
 
     ''' <summary>
     ''' The resource assembly is loaded from the program folder when the module is first used. If it
@@ -881,6 +881,26 @@ Public Partial Module mdlMain
         End If
     End Function
 
+    ''' <param name="parcelNrs">parcel numbers to duplicate and print</param>
+    ''' <returns>success</returns>
+    Public Function PrintSRSLabel(parcelNrs As List(Of String)) As Boolean
+        Dim parcelNrDuplsPlaceholder As List(Of String)
+        If duplicateParcel(parcelNrs, True, parcelNrDuplsPlaceholder) Then
+            Dim MyPDatas As ParcelData() = Nothing
+            Return PrintLabels(MyPDatas, Nothing, parcelNrDuplsPlaceholder, Nothing, False, Nothing, True)
+        End If
+        Return False
+    End Function
+
+    Public Function PrintSRSLabel(pData As List(Of ParcelData)) As Boolean
+        Dim parcelNrDuplsPlaceholder As List(Of String)
+        If duplicateParcelDataForShopReturn(pData, parcelNrDuplsPlaceholder) Then
+            Dim MyPDatas As ParcelData() = Nothing
+            Return PrintLabels(MyPDatas, Nothing, parcelNrDuplsPlaceholder, Nothing, False, Nothing, True)
+        End If
+        Return False
+    End Function
+
     Public Function GetListOfServices(svcData As DataTable) As SafeDictionary(Of String, String)
         If IsNothing(svcData) Then
             Return New SafeDictionary(Of String, String)
@@ -1480,13 +1500,22 @@ Public Partial Module mdlMain
     End Function
 
     ''' <summary>
+    ''' The deletion password (settings row 'delpwd'): "" when none is set, Nothing when the database fails.
+    ''' </summary>
+    Friend Function DeletionPwd() As String
+        Dim dt As DataTable = dbQuery("SELECT value FROM settings WHERE name='delpwd'")
+        If IsNothing(dt) Then Return Nothing
+        Return If(dt.Rows.Count = 0, "", NZ(dt.Rows(0)(0)))
+    End Function
+
+    ''' <summary>
     ''' Deletes every parcel-number range (maintenance). Where a deletion password is set (settings
     ''' row 'delpwd'), pwd must match it.
     ''' </summary>
     Public Function deleteParcelNumberRanges(pwd As String) As Boolean
-        Dim dt As DataTable = dbQuery("SELECT value FROM settings WHERE name='delpwd'")
-        If IsNothing(dt) Then Return False
-        If dt.Rows.Count > 0 AndAlso NZ(dt.Rows(0)(0)) <> "" AndAlso NZ(dt.Rows(0)(0)) <> pwd Then
+        Dim stored As String = DeletionPwd()
+        If IsNothing(stored) Then Return False
+        If stored <> "" AndAlso stored <> pwd Then
             MessageBox.Show(GetMsg("WrongPassword"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
@@ -1576,11 +1605,17 @@ Public Partial Module mdlMain
 
     ''' <summary>
     ''' Opens the page LinkFormat names for the client's region: {0} is the default country, {1}
-    ''' Param. Mono on Linux hands it to the desktop's opener (see ShowHelp).
+    ''' Param.
     ''' </summary>
     Public Sub LinkToClientRegion(LinkFormat As String, Param As String)
-        Dim url As String = String.Format(LinkFormat, Countries.This.DefaultCountry.CtrCode, Param)
-        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & url & """") Else Process.Start(url)
+        OpenWithSystem(String.Format(LinkFormat, Countries.This.DefaultCountry.CtrCode, Param))
+    End Sub
+
+    ''' <summary>
+    ''' Hands a document or web address to the system's opener; Mono on Linux does not do it by itself.
+    ''' </summary>
+    Public Sub OpenWithSystem(target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & target & """") Else Process.Start(target)
     End Sub
 #End Region
 
@@ -1606,12 +1641,7 @@ Public Partial Module mdlMain
     Public Sub ShowHelp(anchor As String)
         Dim url As String = New Uri(IO.Path.Combine(Application.StartupPath, "Help.htm")).AbsoluteUri & anchor
         Try
-            ' Mono on Linux does not hand a document to the desktop's opener by itself.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """" & url & """")
-            Else
-                Process.Start(url)
-            End If
+            OpenWithSystem(url)
         Catch ex As Exception
             WriteLog("ShowHelp - " & ex.Message)
         End Try
