@@ -1,6 +1,8 @@
 using System;
 using System.Diagnostics;
 using System.IO;
+using System.Net;
+using System.Net.Sockets;
 using System.Reflection;
 using System.Threading;
 using Xunit;
@@ -22,6 +24,15 @@ namespace BRIRODOR.Tests
                 if (File.Exists(Path.Combine(d.FullName, "bin", "update.exe")))
                     return Path.Combine(d.FullName, "bin");
             throw new DirectoryNotFoundException("bin/update.exe not found above the test folder");
+        }
+
+        public static int FreePort()
+        {
+            var l = new TcpListener(IPAddress.Loopback, 0);
+            l.Start();
+            int port = ((IPEndPoint)l.LocalEndpoint).Port;
+            l.Stop();
+            return port;
         }
 
         public static string NewTempDir()

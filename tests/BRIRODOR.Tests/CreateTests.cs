@@ -5,6 +5,7 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Xunit;
+using static BRIRODOR.Tests.TestDb;
 
 namespace BRIRODOR.Tests
 {
@@ -14,10 +15,6 @@ namespace BRIRODOR.Tests
     /// </summary>
     public class CreateTests
     {
-        static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
-
-        static string pnr(long nr) => mdlMain.ParcelNrFormat(nr + mdlMain.CreateCtrlNum(nr.ToString()));
-
         /// <summary>frmCreate on an address book of a default sender and a consignee, and a range of the sender's client number; the consignee chosen.</summary>
         static frmCreate open(string consigZip)
         {
@@ -48,9 +45,9 @@ namespace BRIRODOR.Tests
                 var services = (frmServices)typeof(frmCreate).GetField("REFServices", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f);
                 services.pnlServices.Controls.Cast<CheckBox>().Single(c => (int)c.Tag == 18).Checked = true;
                 f.print.PerformClick();
-                string first = pnr(1000000000);
-                Assert.Equal("1|1|Consignee Kft.|1500.00|HUF", cell("SELECT CONCAT_WS('|', nr, pcount, to_name, cod, curr) FROM parcels WHERE parcelnr='" + first + "' AND firstpnr=parcelnr"));
-                Assert.Equal("1,18", cell("SELECT GROUP_CONCAT(serviceid ORDER BY serviceid) FROM services WHERE parcelnr='" + first + "'"));
+                string first = Pnr(1000000000);
+                Assert.Equal("1|1|Consignee Kft.|1500.00|HUF", Cell("SELECT CONCAT_WS('|', nr, pcount, to_name, cod, curr) FROM parcels WHERE parcelnr='" + first + "' AND firstpnr=parcelnr"));
+                Assert.Equal("1,18", Cell("SELECT GROUP_CONCAT(serviceid ORDER BY serviceid) FROM services WHERE parcelnr='" + first + "'"));
                 Assert.Contains("1500.00 HUF", PrintTests.WaitPdfText(since, first));
 
                 // Three parcels in one shipment; the services stay, SM1 goes on the first parcel only.
@@ -59,11 +56,11 @@ namespace BRIRODOR.Tests
                 f.txtCount.Text = "3";
                 f.chbOneCons.Checked = true;
                 f.print.PerformClick();
-                string second = pnr(1000000001);
-                Assert.Equal("1,2,3", cell("SELECT GROUP_CONCAT(nr ORDER BY nr) FROM parcels WHERE pcount=3 AND cod=0 AND firstpnr='" + second + "'"));
-                Assert.Equal(second + ":18", cell("SELECT GROUP_CONCAT(CONCAT(parcelnr, ':', serviceid)) FROM services WHERE parcelnr<>'" + first + "'"));
-                Assert.Contains("3/3", PrintTests.WaitPdfText(since, pnr(1000000003)));
-                Assert.Equal("0", cell("SELECT COUNT(*) FROM parcels WHERE printed IS NULL"));
+                string second = Pnr(1000000001);
+                Assert.Equal("1,2,3", Cell("SELECT GROUP_CONCAT(nr ORDER BY nr) FROM parcels WHERE pcount=3 AND cod=0 AND firstpnr='" + second + "'"));
+                Assert.Equal(second + ":18", Cell("SELECT GROUP_CONCAT(CONCAT(parcelnr, ':', serviceid)) FROM services WHERE parcelnr<>'" + first + "'"));
+                Assert.Contains("3/3", PrintTests.WaitPdfText(since, Pnr(1000000003)));
+                Assert.Equal("0", Cell("SELECT COUNT(*) FROM parcels WHERE printed IS NULL"));
             }
         }
 
@@ -86,7 +83,7 @@ namespace BRIRODOR.Tests
                 f.txtCod.Text = "600000";
                 f.print.PerformClick();
                 Assert.Equal(Color.FromArgb(255, 0, 0), f.txtCod.BackColor);
-                Assert.Equal("0", cell("SELECT COUNT(*) FROM parcels"));
+                Assert.Equal("0", Cell("SELECT COUNT(*) FROM parcels"));
 
                 // A three-digit zip opens frmChangeZip, which keeps a wrong one and takes a right one.
                 f.txtCod.Text = "";
@@ -103,7 +100,7 @@ namespace BRIRODOR.Tests
                 f.print.PerformClick();
                 timer.Stop();
                 Assert.Empty(typed);
-                Assert.Equal("6721", cell("SELECT to_zip FROM parcels"));
+                Assert.Equal("6721", Cell("SELECT to_zip FROM parcels"));
             }
         }
     }

@@ -1,7 +1,7 @@
 using System;
-using System.Linq;
 using System.Windows.Forms;
 using Xunit;
+using static BRIRODOR.Tests.TestDb;
 
 namespace BRIRODOR.Tests
 {
@@ -11,22 +11,7 @@ namespace BRIRODOR.Tests
     /// </summary>
     public class DataDialogTests
     {
-        static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
-
         static T shown<T>(T f) where T : Form { f.Show(); Application.DoEvents(); return f; }
-
-        /// <summary>Runs act, closing each message box it opens (under Mono a form); returns how many opened.</summary>
-        static int answering(Action act)
-        {
-            int seen = 0;
-            using (var t = new Timer { Interval = 100 })
-            {
-                t.Tick += (s, e) => Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList().ForEach(f => { seen++; f.Close(); });
-                t.Start();
-                act();
-            }
-            return seen;
-        }
 
         [Fact] public void CustomerData_AddsAndChangesAClient_TheDefaultSenderIsFound() => AppFolder.InProgram<DataDialogTests>(nameof(CustomerBody));
         public static void CustomerBody()
@@ -43,12 +28,12 @@ namespace BRIRODOR.Tests
                 f.chbSender.Checked = f.chbDefSender.Checked = true;
                 f.btnSave.PerformClick();
                 Assert.Equal("Sender Kft. - Budapest", f.lstClients.Text);
-                Assert.Equal(cell("SELECT cid FROM clients"), mdlMain.GetDefSender());
-                Assert.Equal("HU-Hungary", cell("SELECT country FROM clients"));
+                Assert.Equal(Cell("SELECT cid FROM clients"), mdlMain.GetDefSender());
+                Assert.Equal("HU-Hungary", Cell("SELECT country FROM clients"));
 
                 f.txtCity.Text = "Szeged";
                 f.btnSave.PerformClick();
-                Assert.Equal("Szeged", cell("SELECT city FROM clients"));
+                Assert.Equal("Szeged", Cell("SELECT city FROM clients"));
 
                 // A new client without a name is not stored.
                 f.btnNew.PerformClick();
@@ -56,7 +41,7 @@ namespace BRIRODOR.Tests
                 Assert.Equal(-1, f.cmbCountry.SelectedIndex);
                 f.txtCity.Text = "Pecs";
                 f.btnSave.PerformClick();
-                Assert.Equal("1", cell("SELECT COUNT(*) FROM clients"));
+                Assert.Equal("1", Cell("SELECT COUNT(*) FROM clients"));
             }
         }
 
@@ -91,11 +76,11 @@ namespace BRIRODOR.Tests
                 mdlMain.ExecOnDB("INSERT INTO clients (name) VALUES ('A')");
                 mdlMain.ExecOnDB("INSERT INTO settings (name, value) VALUES ('delpwd', 'secret')");
                 f.oldPwd.Text = "wrong";
-                Assert.Equal(1, answering(f.okBtn.PerformClick));
-                Assert.Equal("1", cell("SELECT COUNT(*) FROM clients"));
+                Assert.Equal(1, Ui.Answering(f.okBtn.PerformClick).Count);
+                Assert.Equal("1", Cell("SELECT COUNT(*) FROM clients"));
                 f.oldPwd.Text = "secret";
-                Assert.Equal(0, answering(f.okBtn.PerformClick));
-                Assert.Equal("0", cell("SELECT COUNT(*) FROM clients"));
+                Assert.Equal(0, Ui.Answering(f.okBtn.PerformClick).Count);
+                Assert.Equal("0", Cell("SELECT COUNT(*) FROM clients"));
             }
         }
 
@@ -111,10 +96,10 @@ namespace BRIRODOR.Tests
                         if (f.oldPwd.Enabled) f.oldPwd.Text = oldPwd;
                         f.newPwd.Text = newPwd;
                         f.newPwdAgain.Text = again;
-                        return answering(f.okBtn.PerformClick);
+                        return Ui.Answering(f.okBtn.PerformClick).Count;
                     }
                 };
-                Func<string> stored = () => cell("SELECT COUNT(*) FROM settings WHERE name='delpwd'") == "0" ? null : cell("SELECT value FROM settings WHERE name='delpwd'");
+                Func<string> stored = () => Cell("SELECT COUNT(*) FROM settings WHERE name='delpwd'") == "0" ? null : Cell("SELECT value FROM settings WHERE name='delpwd'");
                 Assert.Equal(0, ok("", "a", "a"));
                 Assert.Equal("a", stored());
                 Assert.Equal(1, ok("x", "b", "b"));
@@ -134,10 +119,10 @@ namespace BRIRODOR.Tests
             {
                 mdlMain.ExecOnDB("INSERT INTO pnrange (clientnr, fromnr, tonr, nextnr) VALUES ('360000001', 1, 9, 1)");
                 mdlMain.ExecOnDB("INSERT INTO settings (name, value) VALUES ('delpwd', 'pw')");
-                Assert.Equal(1, answering(() => Assert.False(mdlMain.deleteParcelNumberRanges("x"))));
-                Assert.Equal("1", cell("SELECT COUNT(*) FROM pnrange"));
+                Assert.Equal(1, Ui.Answering(() => Assert.False(mdlMain.deleteParcelNumberRanges("x"))).Count);
+                Assert.Equal("1", Cell("SELECT COUNT(*) FROM pnrange"));
                 Assert.True(mdlMain.deleteParcelNumberRanges("pw"));
-                Assert.Equal("0", cell("SELECT COUNT(*) FROM pnrange"));
+                Assert.Equal("0", Cell("SELECT COUNT(*) FROM pnrange"));
             }
         }
     }

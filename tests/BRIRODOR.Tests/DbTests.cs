@@ -6,6 +6,7 @@ using System.Linq;
 using System.Xml.Linq;
 using BRIRODOR.DataSending;
 using Xunit;
+using static BRIRODOR.Tests.TestDb;
 
 namespace BRIRODOR.Tests
 {
@@ -15,12 +16,8 @@ namespace BRIRODOR.Tests
     /// </summary>
     public class DbTests
     {
-        static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
-
         static void range(long from, long to, int export = 0) =>
             Assert.Equal(1, mdlMain.ExecOnDB($"INSERT INTO pnrange (clientnr, iclientnr, fromnr, tonr, nextnr, export) VALUES ('360000001', '210000009', {from}, {to}, {from}, {export})", false));
-
-        static string pnr(long nr) => mdlMain.ParcelNrFormat(nr + mdlMain.CreateCtrlNum(nr.ToString()));
 
         [Fact] public void ParcelNumbers_ComeFromTheClientsRangeAndAreFreedAgain() => AppFolder.InProgram<DbTests>(nameof(ParcelNumbersBody));
         public static void ParcelNumbersBody()
@@ -29,22 +26,22 @@ namespace BRIRODOR.Tests
             {
                 range(1000000000, 1000000002);
                 string[] nrs = mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false);
-                Assert.Equal(new[] { pnr(1000000000), pnr(1000000001) }, nrs);
-                Assert.Equal("2", cell("SELECT COUNT(*) FROM parcels WHERE clientnr='360000001'"));
+                Assert.Equal(new[] { Pnr(1000000000), Pnr(1000000001) }, nrs);
+                Assert.Equal("2", Cell("SELECT COUNT(*) FROM parcels WHERE clientnr='360000001'"));
 
                 // Too few numbers left: none is kept. No export range: none at all.
                 Assert.Null(mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false));
-                Assert.Equal("1000000002", cell("SELECT nextnr FROM pnrange"));
+                Assert.Equal("1000000002", Cell("SELECT nextnr FROM pnrange"));
                 Assert.Null(mdlMain.GetParcelNrs("360000001", "HU", "SK", 0, 1, false));
 
                 // Freeing the last number hands it out again.
                 Assert.True(mdlMain.DeleteAndFreeParcelNr(null, nrs[1], "test"));
-                Assert.Equal(new[] { nrs[1], pnr(1000000002) }, mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false));
+                Assert.Equal(new[] { nrs[1], Pnr(1000000002) }, mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false));
 
                 // COD to the country of the range's partner number stores that number.
                 range(2000000000, 2000000009, 1);
                 string cod = mdlMain.GetParcelNrs("360000001", "HU", "SK", 10, 1, false)[0];
-                Assert.Equal("210000009", cell($"SELECT iclientnr FROM parcels WHERE parcelnr='{cod}'"));
+                Assert.Equal("210000009", Cell($"SELECT iclientnr FROM parcels WHERE parcelnr='{cod}'"));
             }
         }
 
@@ -99,7 +96,7 @@ namespace BRIRODOR.Tests
                 DataRow r = mdlMain.GetDBData($"SELECT * FROM parcels WHERE parcelnr='{copies.Single()}'", false).Rows[0];
                 Assert.Equal(new object[] { "Buyer", "Gyor", "Shop", copies[0], "360000001", 0m, DBNull.Value },
                              new[] { r["from_name"], r["from_city"], r["to_name"], r["firstpnr"], r["clientnr"], r["cod"], r["email"] });
-                Assert.Equal("0", cell($"SELECT COUNT(*) FROM services WHERE parcelnr='{copies[0]}'"));
+                Assert.Equal("0", Cell($"SELECT COUNT(*) FROM services WHERE parcelnr='{copies[0]}'"));
 
                 var p = new mdlDataStructures.ParcelData
                 {
@@ -128,9 +125,9 @@ namespace BRIRODOR.Tests
 
                 ParcelLocker.Unlock("3");
                 ParcelLocker.Unlock("2");
-                Assert.Equal("1,2", cell("SELECT GROUP_CONCAT(pclid ORDER BY pclid) FROM locks"));
+                Assert.Equal("1,2", Cell("SELECT GROUP_CONCAT(pclid ORDER BY pclid) FROM locks"));
                 ParcelLocker.UnlockAll();
-                Assert.Equal("2", cell("SELECT GROUP_CONCAT(pclid) FROM locks"));
+                Assert.Equal("2", Cell("SELECT GROUP_CONCAT(pclid) FROM locks"));
             }
         }
 
@@ -161,7 +158,7 @@ namespace BRIRODOR.Tests
                 Assert.Equal(360000001, shipment.SenderID);
 
                 Assert.True(Engine.This.SetDatasentFlag('S', shipment.PclIDs));
-                Assert.StartsWith("S" + DateTime.Now.ToString("yyyy.MM.dd"), cell("SELECT MIN(datasent) FROM parcels"));
+                Assert.StartsWith("S" + DateTime.Now.ToString("yyyy.MM.dd"), Cell("SELECT MIN(datasent) FROM parcels"));
                 Assert.False(mdlMain.DataSendingNeeded());
                 Assert.Null(new ParcelDataCollector(ParcelDataCollector.CollectionType.Regular).GetData());
             }

@@ -3,9 +3,6 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
-using System.Reflection;
 using System.Text;
 using System.Text.RegularExpressions;
 using System.Windows.Forms;
@@ -93,7 +90,7 @@ namespace BRIRODOR.Tests
     {
         public const string User = "shop", Password = "secret";
         readonly string dir = AppFolder.NewTempDir();
-        public readonly int Smtp = freePort(), Pop3 = freePort();
+        public readonly int Smtp = AppFolder.FreePort(), Pop3 = AppFolder.FreePort();
 
         public MailServers() => Assert.Equal(0, run($"{Smtp} {Pop3} {User} {Password}"));
 
@@ -117,41 +114,6 @@ namespace BRIRODOR.Tests
                 p.WaitForExit();
                 return p.ExitCode;
             }
-        }
-
-        static int freePort()
-        {
-            var l = new TcpListener(IPAddress.Loopback, 0);
-            l.Start();
-            int port = ((IPEndPoint)l.LocalEndpoint).Port;
-            l.Stop();
-            return port;
-        }
-    }
-
-    static class Ui
-    {
-        public static void Click(Form f, string handler) =>
-            f.GetType().GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, EventArgs.Empty });
-
-        /// <summary>Runs a, answering each message box with its default button and cancelling other dialogs; gives their titles.</summary>
-        public static List<string> Answering(Action a)
-        {
-            var titles = new List<string>();
-            using (var t = new Timer { Interval = 200 })
-            {
-                t.Tick += (s, e) =>
-                {
-                    foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
-                    {
-                        titles.Add(f.Text);
-                        if (f.GetType().Name == "MessageBoxForm") f.AcceptButton.PerformClick(); else f.Close();
-                    }
-                };
-                t.Start();
-                a();
-            }
-            return titles;
         }
     }
 }

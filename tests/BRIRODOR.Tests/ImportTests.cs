@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.Data;
-using System.Diagnostics;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -48,23 +47,13 @@ namespace BRIRODOR.Tests
             {
                 while (true)
                 {
-                    foreach (string w in run("xdotool", "search --name \"^(" + titles + ")$\"").Split('\n').Where(w => w.Trim() != ""))
-                        run("xdotool", "key --window " + w.Trim() + " Return");
+                    foreach (string w in AppFolder.xdotool("search --name \"^(" + titles + ")$\"").Split('\n').Where(w => w.Trim() != ""))
+                        AppFolder.xdotool("key --window " + w.Trim() + " Return");
                     Thread.Sleep(300);
                 }
             }) { IsBackground = true };
             t.Start();
             return t;
-        }
-
-        static string run(string exe, string args)
-        {
-            using (var p = Process.Start(new ProcessStartInfo(exe, args) { UseShellExecute = false, RedirectStandardOutput = true, RedirectStandardError = true }))
-            {
-                string o = p.StandardOutput.ReadToEnd();
-                p.WaitForExit();
-                return o;
-            }
         }
 
         /// <summary>Next until the wizard closes (the last Next imports).</summary>

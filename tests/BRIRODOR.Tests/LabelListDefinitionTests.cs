@@ -1,7 +1,6 @@
 using System;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using System.Xml;
 using Xunit;
@@ -11,14 +10,11 @@ namespace BRIRODOR.Tests
     /// <summary>The wizard that defines a new label list (Reports\ReportN.xml).</summary>
     public class LabelListDefinitionTests
     {
-        static void Call(object target, string method, params object[] args) =>
-            target.GetType().GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(target, args);
-
         /// <summary>Double-clicks the field in a list of the wizard, which moves it to the list beside.</summary>
         static void Pick(frmCreateReport f, ListBox list, string field)
         {
             list.SelectedIndex = ((ListBox)list.Tag).Items.IndexOf(field);
-            Call(f, "lsts_DoubleClick", list, null);
+            Ui.Call(f, "lsts_DoubleClick", list, null);
         }
 
         [Fact]
@@ -30,12 +26,12 @@ namespace BRIRODOR.Tests
             f.Show();
             Application.DoEvents();
             f.txtName.Text = "Test list";
-            Call(f, "btnNext_Click", null, null);
+            Ui.Call(f, "btnNext_Click", null, null);
             Pick(f, f.lstForSelect, "ParcelNr");
             Pick(f, f.lstForSelect, "COD");
-            Call(f, "btnNext_Click", null, null);
+            Ui.Call(f, "btnNext_Click", null, null);
             Pick(f, f.lstForSelect1, "Consignee");
-            Call(f, "btnNext_Click", null, null);
+            Ui.Call(f, "btnNext_Click", null, null);
 
             string file = Directory.GetFiles(Path.Combine(Application.StartupPath, "Reports"), "Report*.xml").Single(x => mdlXml.GetXmlAttr("General", "Name", x, "") == "Test list");
             try

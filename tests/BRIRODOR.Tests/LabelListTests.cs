@@ -19,8 +19,6 @@ namespace BRIRODOR.Tests
         const BindingFlags Any = BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.Static;
         const string ClientNr = "360000001";
 
-        static void Call(object target, string method, params object[] args) => target.GetType().GetMethod(method, Any).Invoke(target, args);
-
         static string Pdf(DateTime since, string expected) => (string)typeof(PrintTests).GetMethod("WaitPdfText", Any).Invoke(null, new object[] { since, expected });
 
         static DataTable Query(string sql, params object[] prms) => mdlMain.dbQuery(sql, prms);
@@ -62,17 +60,17 @@ namespace BRIRODOR.Tests
                 Parcel("20200000022", "Beta Bt.", "R2", null);
                 Parcel("20200000033", "Gamma Zrt.", "R3", "2026.01.02-11:00:00");
                 var main = new frmMain();
-                Call(main, "mnuListForPrint_Click", null, null);
+                Ui.Call(main, "mnuListForPrint_Click", null, null);
                 var f = main.OwnedForms.OfType<FrmListForPrint2>().Single();
                 Application.DoEvents();
                 Assert.Equal(2, f.dgvList.Rows.Count);
                 int row = f.dgvList.Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells[1].Value == "20200000022").Index;
                 f.dgvList.Rows[row].Cells[0].Value = 1;
-                Call(f, "dgvList_CellContentClick", null, new DataGridViewCellEventArgs(0, row));
+                Ui.Call(f, "dgvList_CellContentClick", null, new DataGridViewCellEventArgs(0, row));
                 Assert.Equal(1, Query("SELECT * FROM locks WHERE pclid='20200000022'").Rows.Count);
 
                 DateTime since = DateTime.Now.AddSeconds(-1);
-                Call(f, "btnPrintSelected_Click", null, null);
+                Ui.Call(f, "btnPrintSelected_Click", null, null);
                 Assert.Contains("Beta Bt.", Pdf(since, "20200000022"));
                 Assert.Equal("20200000011", f.dgvList.Rows.Cast<DataGridViewRow>().Single().Cells[1].Value);
                 Assert.Equal(0, Query("SELECT * FROM locks").Rows.Count);
@@ -92,12 +90,12 @@ namespace BRIRODOR.Tests
                 var f = new frmScanAndPrint();
                 f.Show();
                 f.txtClientRef.Text = "ORD-8";
-                Call(f, "btnPrint_Click", null, null);
+                Ui.Call(f, "btnPrint_Click", null, null);
                 Assert.Equal("ORD-8: " + mdlMain.GetMsg("NoParcelData"), f.lblStatus.Text);
 
                 DateTime since = DateTime.Now.AddSeconds(-1);
                 f.txtClientRef.Text = "ORD-7";
-                Call(f, "btnPrint_Click", null, null);
+                Ui.Call(f, "btnPrint_Click", null, null);
                 Assert.Contains("Alpha Kft.", Pdf(since, "20200000011"));
                 Assert.NotEqual("", mdlMain.NZ(Query("SELECT printed FROM parcels").Rows[0][0]));
             }
@@ -118,7 +116,7 @@ namespace BRIRODOR.Tests
                 f.dtpFrom.Value = new DateTime(2026, 1, 10);
                 f.dtpTo.Value = new DateTime(2026, 1, 12);
                 DateTime since = DateTime.Now.AddSeconds(-1);
-                Call(f, "btnPrint_Click", null, null);
+                Ui.Call(f, "btnPrint_Click", null, null);
 
                 string pdf = Pdf(since, "Label list / COD list");
                 Assert.Contains("20200000011", pdf);
@@ -139,7 +137,7 @@ namespace BRIRODOR.Tests
                 f.Show();
                 f.chbEnabled.Checked = true;
                 f.txtFields.Text = "TO_NAME,TO_ADDRESS,TO_ZIP,TO_CITY,TO_COUNTRY,CLIENT_REF";
-                Call(f, "btnOK_Click", null, null);
+                Ui.Call(f, "btnOK_Click", null, null);
                 Clipboard.SetText("Alpha Kft.\tFo utca 1\t6720\tSzeged\tHU\tC1\r\nBeta Bt.\tKossuth utca 2\t1011\tBudapest\tHU\tC2\r\n");
                 DateTime since = DateTime.Now.AddSeconds(-1);
                 frmCtrlScan.ProcessClipboard(null);
@@ -187,12 +185,12 @@ namespace BRIRODOR.Tests
 
                     var main = new frmMain();
                     main.txtSPValue.Text = "ORD-9";
-                    Call(main, "processScan");
+                    Ui.Call(main, "processScan");
                     Assert.Equal(0, Query("SELECT * FROM parcels").Rows.Count);
 
                     DateTime since = DateTime.Now.AddSeconds(-1);
                     main.txtSPValue.Text = "ORD-1";
-                    Call(main, "processScan");
+                    Ui.Call(main, "processScan");
                     string pnr = (string)Query("SELECT parcelnr FROM parcels WHERE clientref='ORD-1'").Rows.Cast<DataRow>().Single()[0];
                     Assert.Contains("Delta Kft.", Pdf(since, pnr));
                     Assert.Equal(pnr, Query("SELECT pclid FROM " + cust + ".orders").Rows[0][0]);
@@ -213,7 +211,7 @@ namespace BRIRODOR.Tests
                 mdlMain.dbExec("UPDATE parcels SET firstpnr=?", nrs[0]);
                 var main = new frmMain();
                 Answering("frmInput", f => { ((frmInput)f).txtValue.Text = nrs[0]; ((frmInput)f).btnOK.PerformClick(); },
-                          () => Call(main, "mnuLabelErase_Click", null, null));
+                          () => Ui.Call(main, "mnuLabelErase_Click", null, null));
 
                 Assert.Equal(0, Query("SELECT * FROM parcels").Rows.Count);
                 Assert.Equal(nrs[0], mdlMain.GetParcelNrs(ClientNr, "HU", "HU", 0, 1, false)[0]);

@@ -1,6 +1,7 @@
 using System;
 using System.Windows.Forms;
 using Xunit;
+using static BRIRODOR.Tests.TestDb;
 
 namespace BRIRODOR.Tests
 {
@@ -9,8 +10,6 @@ namespace BRIRODOR.Tests
     /// </summary>
     public class RangeAndDbTests
     {
-        static string cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
-
         [Fact]
         public void RangeOrder_StoresTheRangeTheServiceHandsOut()
         {
@@ -25,7 +24,7 @@ namespace BRIRODOR.Tests
                 f.Show();
                 Application.DoEvents();
                 f.btnOk.PerformClick();
-                Assert.Equal("360000001|2000000001|2000001000|2000000001|0", cell("SELECT CONCAT_WS('|', clientnr, fromnr, tonr, nextnr, export) FROM pnrange"));
+                Assert.Equal("360000001|2000000001|2000001000|2000000001|0", Cell("SELECT CONCAT_WS('|', clientnr, fromnr, tonr, nextnr, export) FROM pnrange"));
             }
         }
 
@@ -49,7 +48,7 @@ namespace BRIRODOR.Tests
                         f.okBtn.PerformClick();
                     }
                     Assert.Equal(other, mdlXml.GetXmlAttr("Database", "Name"));
-                    Assert.Equal(other, cell("SELECT DATABASE()"));
+                    Assert.Equal(other, Cell("SELECT DATABASE()"));
                 }
                 finally
                 {

@@ -26,6 +26,12 @@ namespace BRIRODOR.Tests
             cfg.Save(Path.Combine(home, "BRIRODOR Connect", "config.xml"));
         }
 
+        /// <summary>The first cell of a query's result, as text.</summary>
+        public static string Cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
+
+        /// <summary>The parcel number of range number nr: zero-padded, with its check digit.</summary>
+        public static string Pnr(long nr) => mdlMain.ParcelNrFormat(nr + mdlMain.CreateCtrlNum(nr.ToString()));
+
         public void Dispose()
         {
             mdlMain.ExecOnDB("DROP DATABASE IF EXISTS " + Name, false);

@@ -1,13 +1,12 @@
 using System;
 using System.IO;
 using Xunit;
+using static BRIRODOR.Tests.TestDb;
 
 namespace BRIRODOR.Tests
 {
     public class TransferTests
     {
-        internal static string Cell(string sql) => Convert.ToString(mdlMain.GetDBData(sql, false).Rows[0][0]);
-
         internal static string Sent(string file) => File.ReadAllText(Path.Combine(StandIn.BodyState, file));
 
         /// <summary>Two printed parcels of one HU shipment of client 360000001.</summary>

@@ -2,7 +2,6 @@ using System;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
-using System.Net;
 using System.Net.Sockets;
 using System.Threading;
 using System.Windows.Forms;
@@ -26,10 +25,7 @@ namespace BRIRODOR.Tests
 
         public StandIn()
         {
-            var l = new TcpListener(IPAddress.Loopback, 0);
-            l.Start();
-            int port = ((IPEndPoint)l.LocalEndpoint).Port;
-            l.Stop();
+            int port = AppFolder.FreePort();
             string script = Path.Combine(AppFolder.Dir, "..", "stubs", "webservice", "webservice.py");
             ws = Process.Start(new ProcessStartInfo("sh", $"-c 'exec python3 \"{script}\" {port} \"{State}\" >/dev/null 2>&1'") { UseShellExecute = false });
             // The program's own files: not the folders and the test link that other tests' runs change meanwhile.

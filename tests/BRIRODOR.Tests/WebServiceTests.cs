@@ -2,6 +2,7 @@ using System.IO;
 using System.Windows.Forms;
 using BRIRODOR.WSC;
 using Xunit;
+using static BRIRODOR.Tests.TestDb;
 using static BRIRODOR.Tests.TransferTests;
 
 namespace BRIRODOR.Tests
