@@ -135,6 +135,9 @@ def service(f):
         return ok({'fromnr': fr, 'tonr': fr + RANGE_SIZE - 1, 'senderid': sid, 'matchcode': c[1],
                    'b2c': int(c[4] or 0), 'pds': int(c[5] or 0)})
     if (mod, act) == ('codChangeRequest', 'modifyCOD'):
+        # Only for a parcel whose data the service received.
+        if num(str(req.get('pclid'))) not in {r[0] for r in rows('parcels.txt')}:
+            return {'status': False, 'errorcode': 3, 'errordesc': 'No data received for parcel %s' % req.get('pclid'), 'data': None}
         append('cod.txt', json.dumps(dict(req, ctrcode=ctr, time=stamp())))
         return ok(None)
     if (mod, act) == ('cities', 'getToursDB'):

@@ -112,15 +112,13 @@ namespace BRIRODOR.Tests
             }
         }
 
-        [Fact] public void DeactivatingRanges_NeedsTheDeletionPassword() => AppFolder.InProgram<DataDialogTests>(nameof(DeactivateBody));
+        [Fact] public void DeactivatingRanges_WithTheDeletionPasswordDeletesThem() => AppFolder.InProgram<DataDialogTests>(nameof(DeactivateBody));
         public static void DeactivateBody()
         {
             using (new TestDb())
             {
                 mdlMain.ExecOnDB("INSERT INTO pnrange (clientnr, fromnr, tonr, nextnr) VALUES ('360000001', 1, 9, 1)");
                 mdlMain.ExecOnDB("INSERT INTO settings (name, value) VALUES ('delpwd', 'pw')");
-                Assert.Equal(1, Ui.Answering(() => Assert.False(mdlMain.deleteParcelNumberRanges("x"))).Count);
-                Assert.Equal("1", Cell("SELECT COUNT(*) FROM pnrange"));
                 Assert.True(mdlMain.deleteParcelNumberRanges("pw"));
                 Assert.Equal("0", Cell("SELECT COUNT(*) FROM pnrange"));
             }

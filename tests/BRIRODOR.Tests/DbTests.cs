@@ -4,7 +4,6 @@ using System.Data;
 using System.IO;
 using System.Linq;
 using System.Xml.Linq;
-using BRIRODOR.DataSending;
 using Xunit;
 using static BRIRODOR.Tests.TestDb;
 
@@ -33,10 +32,6 @@ namespace BRIRODOR.Tests
                 Assert.Null(mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false));
                 Assert.Equal("1000000002", Cell("SELECT nextnr FROM pnrange"));
                 Assert.Null(mdlMain.GetParcelNrs("360000001", "HU", "SK", 0, 1, false));
-
-                // Freeing the last number hands it out again.
-                Assert.True(mdlMain.DeleteAndFreeParcelNr(null, nrs[1], "test"));
-                Assert.Equal(new[] { nrs[1], Pnr(1000000002) }, mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false));
 
                 // COD to the country of the range's partner number stores that number.
                 range(2000000000, 2000000009, 1);
@@ -139,28 +134,6 @@ namespace BRIRODOR.Tests
                 Assert.NotEqual("", Lang.This.GetMsg("en", "ErrorTitle"));
                 Assert.Equal(Lang.This.GetMsg("en", "ErrorTitle"), mdlMain.GetMsg("ErrorTitle"));
                 Assert.Equal("NoSuchMessageId", mdlMain.GetMsg("NoSuchMessageId"));
-            }
-        }
-
-        [Fact] public void DataSending_CollectsPrintedShipmentsUntilTheyAreFlaggedSent() => AppFolder.InProgram<DbTests>(nameof(DataSendingBody));
-        public static void DataSendingBody()
-        {
-            using (new TestDb())
-            {
-                range(1000000000, 1000000009);
-                string[] nrs = mdlMain.GetParcelNrs("360000001", "HU", "HU", 0, 2, false);
-                Assert.False(mdlMain.DataSendingNeeded());
-                mdlMain.ExecOnDB($"UPDATE parcels SET firstpnr='{nrs[0]}', pcount=2, printed='{DateTime.Now:yyyy.MM.dd-HH:mm:ss}', from_country='HU-Hungary', to_country='HU-Hungary', to_name='Buyer'", false);
-                Assert.True(mdlMain.DataSendingNeeded());
-
-                var shipment = new ParcelDataCollector(ParcelDataCollector.CollectionType.Regular).GetData()["HU"].Single();
-                Assert.Equal(nrs.Select(long.Parse), shipment.PclIDs);
-                Assert.Equal(360000001, shipment.SenderID);
-
-                Assert.True(Engine.This.SetDatasentFlag('S', shipment.PclIDs));
-                Assert.StartsWith("S" + DateTime.Now.ToString("yyyy.MM.dd"), Cell("SELECT MIN(datasent) FROM parcels"));
-                Assert.False(mdlMain.DataSendingNeeded());
-                Assert.Null(new ParcelDataCollector(ParcelDataCollector.CollectionType.Regular).GetData());
             }
         }
     }

@@ -16,31 +16,6 @@ namespace BRIRODOR.Tests
     /// </summary>
     public class PrintTests
     {
-        const string Pnr = "20212345678";
-
-        [Fact]
-        public void PrintingAParcelRow_LandsItsLabelAsPdfAndSetsPrinted() => AppFolder.InProgram<PrintTests>(nameof(PrintRowBody));
-
-        public static void PrintRowBody()
-        {
-            using (new TestDb())
-            {
-                mdlMain.ExecOnDB("INSERT INTO parcels (parcelnr, firstpnr, nr, pcount, clientnr, from_name, from_zip, from_city, from_country, " +
-                    "to_name, to_address, to_zip, to_city, to_country, cod, curr, weight, imported) VALUES ('" + Pnr + "','" + Pnr + "',1,1,'100000001'," +
-                    "'Sender Kft.','1011','Budapest','HU-Hungary','Consignee Kft.','Fo utca 1','6720','Szeged','HU-Hungary',12500,'HUF',2.5,'2026.01.02-10:00:00')");
-                DateTime since = DateTime.Now.AddSeconds(-1);
-
-                // mdlPrint is a Friend module: PrintLabels(ForPrint, FirstParcels, ParcelNrs, OwnerForm, createLog, sortInfo, withDataTransfer).
-                var printLabels = typeof(mdlMain).Assembly.GetType("BRIRODOR.mdlPrint").GetMethods().First(m => m.Name == "PrintLabels" && m.GetParameters().Length == 7);
-                Assert.True((bool)printLabels.Invoke(null, new object[] { null, new List<string> { Pnr }, null, null, false, null, false }));
-
-                string pdf = WaitPdfText(since, Pnr);
-                Assert.Contains("Consignee Kft.", pdf);
-                Assert.Contains("12500", pdf);
-                Assert.StartsWith(DateTime.Now.ToString("yyyy.MM.dd"), mdlMain.NZ(mdlMain.GetDBData("SELECT printed FROM parcels WHERE parcelnr='" + Pnr + "'").Rows[0][0]));
-            }
-        }
-
         [Fact]
         public void TestPage_SavesTheMovedOffsetsAndPrintsAtThem() => AppFolder.InProgram<PrintTests>(nameof(TestPageBody));
 

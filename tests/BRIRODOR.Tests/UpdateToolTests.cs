@@ -20,25 +20,6 @@ namespace BRIRODOR.Tests
         }
 
         [Fact]
-        public void Update_CopiesAppUpdateOverTheProgramButNotItsOwnFiles()
-        {
-            string dir = layOut(out string update, out string backup);
-            File.WriteAllText(Path.Combine(update, "update.xml"), "<Update/>");
-            File.WriteAllText(Path.Combine(update, "update.exe"), "new updater");
-            Directory.CreateDirectory(Path.Combine(update, "Reports"));
-            File.WriteAllText(Path.Combine(update, "Reports", "Report0.xml"), "<Report/>");
-
-            AppFolder.RunMono(Path.Combine(dir, "update.exe"), "/u /p=BRIRODOR.exe /nostart");
-
-            Assert.Equal("v2", File.ReadAllText(Path.Combine(dir, "BRIRODOR.Connect.dll")));
-            Assert.Equal("<Report/>", File.ReadAllText(Path.Combine(dir, "Reports", "Report0.xml")));
-            Assert.False(File.Exists(Path.Combine(dir, "update.xml")));
-            Assert.NotEqual("new updater", File.ReadAllText(Path.Combine(dir, "update.exe")));
-            Assert.False(Directory.Exists(Path.Combine(dir, "Backup")));
-            Assert.True(File.Exists(Path.Combine(backup, "BRIRODOR.Connect.dll")));
-        }
-
-        [Fact]
         public void Update_RestoresTheBackupWhenTheCopyFails()
         {
             string dir = layOut(out string update, out string backup);

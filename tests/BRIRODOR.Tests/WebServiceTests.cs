@@ -33,7 +33,7 @@ namespace BRIRODOR.Tests
             }
         }
 
-        [Fact] public void CodChange_IsRecordedByTheService() => run(nameof(CodChangeBody));
+        [Fact] public void CodChange_IsRecordedByTheService_OnlyForASentParcel() => run(nameof(CodChangeBody));
         public static void CodChangeBody()
         {
             using (new TestDb())
@@ -44,6 +44,10 @@ namespace BRIRODOR.Tests
                 f.txtParcelNum.Text = nr;
                 f.txtCod.Text = "1500,5";
                 f.txtEmail.Text = "shop@example.com";
+                // Refused while the service has not received the parcel's data, with its error text.
+                Assert.Equal(new[] { "Error" }, Ui.Answering(f.btnOk.PerformClick));
+                Assert.NotEqual(DialogResult.OK, f.DialogResult);
+                Assert.True(mdlDataTransfer.StartDataTransfer(false));
                 f.btnOk.PerformClick();
                 Assert.Equal(DialogResult.OK, f.DialogResult);
                 Assert.Contains($"\"pclid\": {nr.TrimStart('0')}, \"senderids\": [360000001], \"email\": \"shop@example.com\", \"codamount\": 1500.5, \"ctrcode\": \"HU\"", Sent("cod.txt"));
