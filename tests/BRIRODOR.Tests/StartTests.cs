@@ -144,7 +144,7 @@ namespace BRIRODOR.Tests
             }
         }
 
-        /// <summary>The language menu: frmSelLang saves the choice, and the main window applies it.</summary>
+        /// <summary>The language menu: frmSelLang saves the choice, and the main window and the messages show it.</summary>
         [Fact] public void Language_ChangedFromTheMainWindow() => AppFolder.InProgram<StartTests>(nameof(LanguageBody));
         public static void LanguageBody()
         {
@@ -162,9 +162,12 @@ namespace BRIRODOR.Tests
                     dlg.btnOK.PerformClick();
                 };
                 pick.Start();
+                Assert.Equal("Language...", main.setLangItem.Text);
                 main.setLangItem.PerformClick();
                 Assert.Equal("HU", mdlXml.GetXmlAttr("Settings", "Language", "", ""));
                 Assert.Equal("hu", Thread.CurrentThread.CurrentUICulture.Name);
+                Assert.Equal("Nyelv...", main.setLangItem.Text);
+                Assert.Equal("A két új jelszó nem egyezik.", mdlMain.GetMsg("PasswordsDiffer"));
                 Assert.True(main.Visible);
                 pump();
                 main.Close();
