@@ -23,6 +23,7 @@ Partial Public Class FrmListForPrint2
         AddHandler btnDeleteLabels.Click, AddressOf btnDeleteLabels_Click
         AddHandler mnuDeleteLabels.Click, AddressOf btnDeleteLabels_Click
         AddHandler btnMultiple.Click, AddressOf btnMultiple_Click
+        AddHandler mnuMultiple.Click, AddressOf btnMultiple_Click
         AddHandler btnSelectX.Click, AddressOf btnSelectX_Click
         AddHandler mnuSelectX.Click, AddressOf btnSelectX_Click
     End Sub

@@ -103,7 +103,7 @@ Public Class frmAddrChange
         tb.Focus()
         IsOK = False
       Else
-        tb.BackColor = ForeColor
+        tb.BackColor = Drawing.Color.White
       End If
     Next
     If Trim(txtZip.Text) <> "" Then
@@ -112,7 +112,7 @@ Public Class frmAddrChange
         txtZip.Focus()
         IsOK = False
       Else
-        txtZip.BackColor = ForeColor
+        txtZip.BackColor = Drawing.Color.White
       End If
     End If
 
@@ -136,7 +136,7 @@ Public Class frmAddrChange
       End If
     Else
       SMSNumber = ""
-      txtSMS.BackColor = ForeColor
+      txtSMS.BackColor = Drawing.Color.White
     End If
 
     ' The phone is mandatory when forCS1 is set.
@@ -146,7 +146,7 @@ Public Class frmAddrChange
       txtEmail.BackColor = Drawing.Color.Red
       IsOK = False
     Else
-      txtEmail.BackColor = ForeColor
+      txtEmail.BackColor = Drawing.Color.White
     End If
 
     If IsOK Then

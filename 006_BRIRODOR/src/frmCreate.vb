@@ -528,6 +528,7 @@ Partial Public Class frmCreate
 
         If sender Is cmbConsig Then
             setBtnChangeMode(True)
+            cmbConsig.BackColor = Color.White
         ElseIf sender Is cmbSender Then
             setBtnChangeMode(True, True)
         End If

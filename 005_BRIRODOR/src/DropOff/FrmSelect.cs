@@ -297,7 +297,7 @@ namespace BRIRODOR.DropOff
             {
                 DropoffPoint point = DropoffPoints.This.GetData(ctrCode)
                     .Where(i => !hasCOD || i.IsCODHandler)
-                    .FirstOrDefault(i => i.ID == Convert.ToString(dgvData.Rows[e.RowIndex].Cells[0].Value));
+                    .FirstOrDefault(i => i.ID == Convert.ToString(dgvData.Rows[e.RowIndex].Cells[colID.Index].Value));
 
                 if (point != null)
                 {
@@ -317,7 +317,7 @@ namespace BRIRODOR.DropOff
             {
                 this.Selected = DropoffPoints.This.GetData(ctrCode)
                     .Where(i => !hasCOD || i.IsCODHandler)
-                    .FirstOrDefault(i => i.ID == Convert.ToString(dgvData.CurrentRow.Cells[0].Value));
+                    .FirstOrDefault(i => i.ID == Convert.ToString(dgvData.CurrentRow.Cells[colID.Index].Value));
             }
             btnOK.Enabled = this.Selected != null;
         }

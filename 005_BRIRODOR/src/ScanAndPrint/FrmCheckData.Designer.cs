@@ -299,9 +299,8 @@ namespace BRIRODOR.ScanAndPrint
             this.txtCHouseNumberInfo.BackColor = System.Drawing.Color.FromArgb(255, 204, 0);
             this.txtCHouseNumberInfo.BackColor_Error = System.Drawing.Color.Red;
             this.txtCHouseNumberInfo.BackColor_Normal = System.Drawing.Color.FromArgb(255, 204, 0);
-            this.txtCHouseNumberInfo.EmptyNotAllowed = true;
             this.txtCHouseNumberInfo.ErrorProvider = this.epGeneral;
-            this.txtCHouseNumberInfo.FieldID = "TO_ADDRESS";
+            this.txtCHouseNumberInfo.FieldID = "TO_HOUSENUMBERINFO";
             this.txtCHouseNumberInfo.ForeColor = System.Drawing.Color.FromArgb(6, 26, 177);
             this.txtCHouseNumberInfo.InternalErrorMessage = null;
             this.txtCHouseNumberInfo.IsValid = true;
@@ -321,7 +320,7 @@ namespace BRIRODOR.ScanAndPrint
             this.txtCHouseNumber.BackColor_Normal = System.Drawing.Color.FromArgb(255, 204, 0);
             this.txtCHouseNumber.EmptyNotAllowed = true;
             this.txtCHouseNumber.ErrorProvider = this.epGeneral;
-            this.txtCHouseNumber.FieldID = "TO_ADDRESS";
+            this.txtCHouseNumber.FieldID = "TO_HOUSENUMBER";
             this.txtCHouseNumber.ForeColor = System.Drawing.Color.FromArgb(6, 26, 177);
             this.txtCHouseNumber.InternalErrorMessage = null;
             this.txtCHouseNumber.IsValid = true;
@@ -525,9 +524,8 @@ namespace BRIRODOR.ScanAndPrint
             this.txtSHouseNumberInfo.BackColor = System.Drawing.Color.FromArgb(255, 204, 0);
             this.txtSHouseNumberInfo.BackColor_Error = System.Drawing.Color.Red;
             this.txtSHouseNumberInfo.BackColor_Normal = System.Drawing.Color.FromArgb(255, 204, 0);
-            this.txtSHouseNumberInfo.EmptyNotAllowed = true;
             this.txtSHouseNumberInfo.ErrorProvider = this.epGeneral;
-            this.txtSHouseNumberInfo.FieldID = "FROM_ADDRESS";
+            this.txtSHouseNumberInfo.FieldID = "FROM_HOUSENUMBERINFO";
             this.txtSHouseNumberInfo.ForeColor = System.Drawing.Color.FromArgb(6, 26, 177);
             this.txtSHouseNumberInfo.InternalErrorMessage = null;
             this.txtSHouseNumberInfo.IsValid = true;
@@ -547,7 +545,7 @@ namespace BRIRODOR.ScanAndPrint
             this.txtSHouseNumber.BackColor_Normal = System.Drawing.Color.FromArgb(255, 204, 0);
             this.txtSHouseNumber.EmptyNotAllowed = true;
             this.txtSHouseNumber.ErrorProvider = this.epGeneral;
-            this.txtSHouseNumber.FieldID = "FROM_ADDRESS";
+            this.txtSHouseNumber.FieldID = "FROM_HOUSENUMBER";
             this.txtSHouseNumber.ForeColor = System.Drawing.Color.FromArgb(6, 26, 177);
             this.txtSHouseNumber.InternalErrorMessage = null;
             this.txtSHouseNumber.IsValid = true;

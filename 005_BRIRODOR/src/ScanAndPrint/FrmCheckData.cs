@@ -97,8 +97,8 @@ namespace BRIRODOR.ScanAndPrint
             {
                 foreach (ErrTextBox errTxt in this.errTextBoxes)
                 {                    
-                    // Several boxes share a FieldID (for example, TO_ADDRESS). They are written in
-                    // list order, so the last box with that FieldID sets the column.
+                    // Each box has its own FieldID and writes that column; a FieldID the row
+                    // lacks is skipped.
                     if (this.dataSource.Table.Columns.Contains(errTxt.FieldID))
                     {
                         this.dataSource[errTxt.FieldID] = errTxt.Value;
