@@ -65,7 +65,55 @@ namespace BRIRODOR.Tests
         }
 
         [Fact]
-        public void InvalidEntries_CodIsRoundedOrRefused_AShortZipIsAskedFor()
+        public void ParcelShopDelivery_ThePointChosenIsStoredWithTheParcel()
+        {
+            using (var s = new StandIn()) s.Run<CreateTests>(nameof(DropOffBody));
+        }
+
+        public static void DropOffBody()
+        {
+            using (new TestDb())
+            using (frmCreate f = open("6720"))
+            {
+                var services = (frmServices)typeof(frmCreate).GetField("REFServices", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f);
+                Ui.Answering("FrmSelect", d =>
+                {
+                    Ui.Find<TextBox>(d, "txtName").Text = "Kiss Anna";
+                    Ui.Find<TextBox>(d, "txtPhone").Text = "+36301234567";
+                    Ui.Find<TextBox>(d, "txtEmail").Text = "kiss@example.com";
+                    Ui.Find<Button>(d, "btnOK").PerformClick();
+                    if (d.Visible) d.Close();
+                }, () => services.pnlServices.Controls.Cast<CheckBox>().Single(c => (int)c.Tag == 28).Checked = true);
+                f.print.PerformClick();
+                Assert.Equal("28:HU-1011-SHOP01", Cell("SELECT CONCAT(serviceid, ':', info) FROM services"));
+            }
+        }
+
+        [Fact]
+        public void AddressDialog_TheZipLookupFillsTheAddress_ValidFieldsStayWhiteBesideAnEmptyOne() => AppFolder.InProgram<CreateTests>(nameof(AddressBody));
+
+        public static void AddressBody()
+        {
+            using (new TestDb())
+            using (var f = new frmAddrChange { ClData = new mdlDataStructures.ClientData { Name = "", Zip = "6720", City = "Szeged", Address = "Kossuth utca 5", Country = "HU-Hungary" } })
+            {
+                f.Show();
+                Ui.Answering("FrmSelectZC", z =>
+                {
+                    var search = Ui.Find<ComboBox>(z, "cmbSearch");
+                    search.SelectedIndex = search.Items.Cast<string>().ToList().FindIndex(i => i.Contains("Nádor utca"));
+                    Ui.Call(z, "cmbs_KeyUp", search, new KeyEventArgs(Keys.Return));
+                    Ui.Find<Button>(z, "btnOK").PerformClick();
+                }, f.btnSelectZipCode.PerformClick);
+                Assert.Equal("1051 Budapest Nádor utca", f.txtZip.Text + " " + f.txtCity.Text + " " + f.txtAddress.Text);
+                f.btnOk.PerformClick();
+                Assert.Equal(Color.Red, f.txtName.BackColor);
+                Assert.Equal(Color.White, f.txtZip.BackColor);
+            }
+        }
+
+        [Fact]
+        public void InvalidEntries_NoConsigneeIsMarkedTillChosen_CodIsRoundedOrRefused_AShortZipIsAskedFor()
         {
             using (var s = new StandIn()) s.Run<CreateTests>(nameof(InvalidBody));
         }
@@ -75,6 +123,12 @@ namespace BRIRODOR.Tests
             using (new TestDb())
             using (frmCreate f = open("672"))
             {
+                f.cmbConsig.SelectedIndex = -1;
+                f.print.PerformClick();
+                Assert.Equal(Color.FromArgb(255, 0, 0), f.cmbConsig.BackColor);
+                f.cmbConsig.SelectedIndex = 0;
+                Assert.Equal(Color.White, f.cmbConsig.BackColor);
+
                 f.txtCod.Text = "1234";
                 typeof(frmCreate).GetMethod("txtCod_LostFocus", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, EventArgs.Empty });
                 Assert.Equal("1235", f.txtCod.Text);

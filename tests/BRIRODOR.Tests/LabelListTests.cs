@@ -36,26 +36,14 @@ namespace BRIRODOR.Tests
             mdlMain.dbExec("INSERT INTO clients (name, address, zip, city, country, issender, defsender, pnrangeid) VALUES ('Sender Kft.', 'Fo ter 1', '1011', 'Budapest', 'HU-Hungary', 1, 1, '1')");
         }
 
-        /// <summary>Runs action while a timer answers the first form of that type name to open.</summary>
-        static void Answering(string formType, Action<Form> answer, Action action)
-        {
-            var t = new Timer { Interval = 100 };
-            t.Tick += (s, e) =>
-            {
-                Form f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.GetType().Name == formType);
-                if (f != null) { t.Stop(); answer(f); }
-            };
-            t.Start();
-            try { action(); } finally { t.Dispose(); }
-        }
-
         [Fact]
-        public void List_ShowsTheUnprintedShipments_PrintsTheTickedOne() => AppFolder.InProgram<LabelListTests>(nameof(ListBody));
+        public void List_ShowsTheUnprintedShipments_PrintsTheTickedOne_OrCopiesOfIt() => AppFolder.InProgram<LabelListTests>(nameof(ListBody));
 
         public static void ListBody()
         {
             using (new TestDb())
             {
+                RangeAndSender();
                 Parcel("20200000011", "Alpha Kft.", "R1", null);
                 Parcel("20200000022", "Beta Bt.", "R2", null);
                 Parcel("20200000033", "Gamma Zrt.", "R3", "2026.01.02-11:00:00");
@@ -74,6 +62,13 @@ namespace BRIRODOR.Tests
                 Assert.Contains("Beta Bt.", Pdf(since, "20200000022"));
                 Assert.Equal("20200000011", f.dgvList.Rows.Cast<DataGridViewRow>().Single().Cells[1].Value);
                 Assert.Equal(0, Query("SELECT * FROM locks").Rows.Count);
+
+                // Print > several copies: the shipment and a copy of it under a new number of the range.
+                f.dgvList.Rows[0].Cells[0].Value = 1;
+                since = DateTime.Now.AddSeconds(-1);
+                Ui.Answering("frmInput", i => { ((frmInput)i).txtValue.Text = "2"; ((frmInput)i).btnOK.PerformClick(); }, f.mnuMultiple.PerformClick);
+                Assert.Contains("Alpha Kft.", Pdf(since, TestDb.Pnr(2000000)));
+                Assert.Equal(2, Query("SELECT * FROM parcels WHERE to_name='Alpha Kft.' AND printed IS NOT NULL").Rows.Count);
                 f.Close();
                 main.Dispose();
             }
@@ -150,7 +145,7 @@ namespace BRIRODOR.Tests
         }
 
         [Fact]
-        public void ScanAndPrint_OfAKnownReference_PrintsAndWritesBack_AnUnknownOneSavesNothing() => AppFolder.InProgram<LabelListTests>(nameof(ScanAndPrintBody));
+        public void ScanAndPrint_OfAKnownReference_PrintsAndWritesBack_AnUnknownOneSavesNothing_ACheckedOneKeepsItsCorrections() => AppFolder.InProgram<LabelListTests>(nameof(ScanAndPrintBody));
 
         public static void ScanAndPrintBody()
         {
@@ -161,7 +156,7 @@ namespace BRIRODOR.Tests
                 try
                 {
                     mdlMain.dbExec("CREATE TABLE " + cust + ".orders (ref VARCHAR(20), name VARCHAR(50), street VARCHAR(50), zip VARCHAR(10), city VARCHAR(50), pclid VARCHAR(20))");
-                    mdlMain.dbExec("INSERT INTO " + cust + ".orders (ref, name, street, zip, city) VALUES ('ORD-1', 'Delta Kft.', 'Fo utca 1', '6720', 'Szeged')");
+                    mdlMain.dbExec("INSERT INTO " + cust + ".orders (ref, name, street, zip, city) VALUES ('ORD-1', 'Delta Kft.', 'Fo utca 1', '6720', 'Szeged'), ('ORD-2', 'Epsilon Bt.', 'Fo utca', '6720', '')");
                     RangeAndSender();
                     AppSettings.This.LoadSettings();
                     AppSettings.ScanAndPrintSettings_Type s = AppSettings.This.ScanAndPrintSettings;
@@ -194,6 +189,21 @@ namespace BRIRODOR.Tests
                     string pnr = (string)Query("SELECT parcelnr FROM parcels WHERE clientref='ORD-1'").Rows.Cast<DataRow>().Single()[0];
                     Assert.Contains("Delta Kft.", Pdf(since, pnr));
                     Assert.Equal(pnr, Query("SELECT pclid FROM " + cust + ".orders").Rows[0][0]);
+
+                    // A missing city opens the check form; the street and house numbers corrected there are stored.
+                    main.txtSPValue.Text = "ORD-2";
+                    since = DateTime.Now.AddSeconds(-1);
+                    Ui.Answering("FrmCheckData", c =>
+                    {
+                        Ui.Find<TextBox>(c, "txtCCity").Text = "Szeged";
+                        Ui.Find<TextBox>(c, "txtCAddress").Text = "Kossuth utca";
+                        Ui.Find<TextBox>(c, "txtCHouseNumber").Text = "7";
+                        Ui.Find<TextBox>(c, "txtSHouseNumber").Text = "1";
+                        Ui.Find<Button>(c, "btnOK").PerformClick();
+                        if (c.Visible) c.Close();
+                    }, () => Ui.Call(main, "processScan"));
+                    Assert.Contains("Kossuth utca 7", Pdf(since, "Epsilon Bt."));
+                    Assert.Equal("Kossuth utca|7|1", TestDb.Cell("SELECT CONCAT_WS('|', to_address, to_housenumber, from_housenumber) FROM parcels WHERE clientref='ORD-2'"));
                 }
                 finally { mdlMain.dbExec("DROP DATABASE " + cust); }
             }
@@ -210,8 +220,8 @@ namespace BRIRODOR.Tests
                 string[] nrs = mdlMain.GetParcelNrs(ClientNr, "HU", "HU", 0, 2, false);
                 mdlMain.dbExec("UPDATE parcels SET firstpnr=?", nrs[0]);
                 var main = new frmMain();
-                Answering("frmInput", f => { ((frmInput)f).txtValue.Text = nrs[0]; ((frmInput)f).btnOK.PerformClick(); },
-                          () => Ui.Call(main, "mnuLabelErase_Click", null, null));
+                Ui.Answering("frmInput", f => { ((frmInput)f).txtValue.Text = nrs[0]; ((frmInput)f).btnOK.PerformClick(); },
+                             () => Ui.Call(main, "mnuLabelErase_Click", null, null));
 
                 Assert.Equal(0, Query("SELECT * FROM parcels").Rows.Count);
                 Assert.Equal(nrs[0], mdlMain.GetParcelNrs(ClientNr, "HU", "HU", 0, 1, false)[0]);
