@@ -32,7 +32,7 @@ namespace UpdateTool
                 // The process name is the part before the first dot, so "My.App.exe" waits on
                 // "My"; the DLL list is taken before copying, so only DLLs already in the install
                 // folder are checked for locks.
-                if (waitforInitialExe(exeFile.Split('.')[0], dllFiles))
+                if (waitforInitialExe(exeFile.Split('.')[0], Path.Combine(Application.StartupPath, exeFile), dllFiles))
                 {
                     bool copyOK = copyDirectory(UPDATE_DIR, Application.StartupPath);
                     // If the update copy fails part-way, the backup is copied over it; the backup
@@ -55,17 +55,27 @@ namespace UpdateTool
             }
         }
 
-        static bool waitforInitialExe(string exeFile, string[] usedDlls)
+        static bool waitforInitialExe(string exeFile, string exePath, string[] usedDlls)
         {
-            Process[] procs;
+            bool running;
             DateTime exeWaitStart = DateTime.Now;
-            while (((procs = Process.GetProcessesByName(exeFile)).Length > 0
+            while (((running = Process.GetProcessesByName(exeFile).Length > 0 || monoRuns(exePath))
                 || usedDlls.Any(usedDll => isFileLocked(usedDll)))
                 && exeWaitStart.AddSeconds(EXEWAIT_TIMEOUT) > DateTime.Now)
                 Thread.Sleep(500);
             // The loop also ends on timeout, so this checks only that no process remains; DLLs
             // still locked after the wait do not block the copy.
-            return procs.Length == 0;
+            return !running;
+        }
+
+        // Under Mono the program runs as a mono process, whose /proc/<pid>/maps names the exe it runs.
+        static bool monoRuns(string exePath)
+        {
+            return Directory.Exists("/proc") && Process.GetProcesses().Any(p =>
+            {
+                try { return File.ReadAllText("/proc/" + p.Id + "/maps").Contains(" " + exePath + "\n"); }
+                catch (Exception) { return false; }
+            });
         }
 
         static bool isFileLocked(string file)

@@ -75,6 +75,9 @@ Public Class frmMain
     ''' </summary>
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LastResItemNr = GetLastResItemNr("ToolTip_" & UCase(SelLang) & "_")
+        lblVer.Text = String.Format(lblVer.Text, GetType(frmMain).Assembly.GetName().Version)
+        ' The login keeps the user who logged in as Login/@LastUser.
+        lblWelcomeUser.Text = String.Format(lblWelcomeUser.Text, GetXmlAttr("Login", "LastUser"))
         Set_lnkDotNetInstall_Visible()
         FileSystemWatcher.Instance.Init()
         tmrOnline_Tick(Nothing, Nothing)
@@ -889,8 +892,8 @@ Public Class frmMain
     ''' A downloaded update is offered on lnkNewUpdate; a check from the menu also tells that there is none.
     ''' </summary>
     Private Sub updater_UpdateDone(ByVal newApplicationAvailable As Boolean)
-        If lnkNewUpdate.InvokeRequired Then
-            lnkNewUpdate.Invoke(New updater_UpdateDone_del(AddressOf updater_UpdateDone), newApplicationAvailable)
+        If Me.InvokeRequired Then
+            Me.Invoke(New updater_UpdateDone_del(AddressOf updater_UpdateDone), newApplicationAvailable)
         Else
             If newApplicationAvailable Then
                 lnkNewUpdate.Show()
@@ -906,11 +909,11 @@ Public Class frmMain
     ''' A forced update starts a countdown instead of updating at once. tmrForcedUpdate ticks every
     ''' 500 ms and adds one Step until the bar is full. With the default Maximum 100 and Step 10,
     ''' that is 10 ticks, about 5 seconds. The updater can raise this from another thread, so it is
-    ''' marshalled through lnkNewUpdate.
+    ''' marshalled through the form: lnkNewUpdate starts hidden, without a handle of its own.
     ''' </summary>
     Private Sub updater_ForcedUpdate(reason As ForcedUpdateReason)
-        If lnkNewUpdate.InvokeRequired Then
-            lnkNewUpdate.Invoke(New updater_ForcedUpdate_del(AddressOf updater_ForcedUpdate), reason)
+        If Me.InvokeRequired Then
+            Me.Invoke(New updater_ForcedUpdate_del(AddressOf updater_ForcedUpdate), reason)
         Else
             pbarForcedUpdate.Visible = True
             tmrForcedUpdate.Enabled = True
@@ -931,8 +934,8 @@ Public Class frmMain
 
     Private Delegate Sub updater_ErrorOccured_del(ByVal sender As Updater, ByVal ex As Exception)
     Private Sub updater_ErrorOccured(ByVal sender As Updater, ByVal ex As Exception)
-        If lnkNewUpdate.InvokeRequired Then
-            lnkNewUpdate.Invoke(New updater_ErrorOccured_del(AddressOf updater_ErrorOccured), sender, ex)
+        If Me.InvokeRequired Then
+            Me.Invoke(New updater_ErrorOccured_del(AddressOf updater_ErrorOccured), sender, ex)
         Else
             ' The full exception is logged. The link shows only the message, and clicking it
             ' starts the update.

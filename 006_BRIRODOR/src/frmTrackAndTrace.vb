@@ -28,6 +28,11 @@ Public Class frmTrackAndTrace
         OpenWithSystem(lnkTT.Text)
     End Sub
 
+    ' The form is shown modelessly, where a button's DialogResult does not close it.
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Close()
+    End Sub
+
     Private Sub frmTrackAndTrace_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         EnableCtrls(Owner, True)
     End Sub

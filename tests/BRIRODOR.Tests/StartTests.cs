@@ -89,8 +89,11 @@ namespace BRIRODOR.Tests
                 File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh\necho \"$1\" >> '" + links + "'\n");
                 Process.Start("chmod", "+x " + bin + "/xdg-open").WaitForExit();
                 Environment.SetEnvironmentVariable("PATH", bin + ":" + Environment.GetEnvironmentVariable("PATH"));
+                LoginUtility.Login("admin", "", false, false);
                 var main = new frmMain();
                 main.Show();
+                Assert.Equal("Welcome, admin!", main.lblWelcomeUser.Text);
+                Assert.Matches(@"^Version \d+\.\d+", main.lblVer.Text);
                 Assert.All(new[] { main.tmrDataTransfer, main.tmrUpdateSt, main.tmrDataImport, main.tmrUpdateApp, main.tmrCheckClient, main.tmrCtrlProcess }, t => Assert.True(t.Enabled));
                 var shown = new List<string>();
                 var closer = new System.Windows.Forms.Timer { Interval = 200 };
@@ -144,6 +147,25 @@ namespace BRIRODOR.Tests
             }
         }
 
+        /// <summary>E-services > Track and trace, opened beside the disabled main window: Close closes it and enables the main window again.</summary>
+        [Fact] public void TrackAndTrace_ClosesAndEnablesTheMainWindow() => AppFolder.InProgram<StartTests>(nameof(TrackAndTraceBody));
+        public static void TrackAndTraceBody()
+        {
+            using (new TestDb("EN"))
+            {
+                var main = new frmMain();
+                main.Show();
+                main.mnuTT.PerformClick();
+                frmTrackAndTrace tt = main.OwnedForms.OfType<frmTrackAndTrace>().Single();
+                Assert.False(main.pctPrint.Enabled);
+                tt.btnClose.PerformClick();
+                Assert.True(tt.IsDisposed);
+                Assert.True(main.pctPrint.Enabled);
+                pump();
+                main.Close();
+            }
+        }
+
         /// <summary>The language menu: frmSelLang saves the choice, and the main window applies it.</summary>
         [Fact] public void Language_ChangedFromTheMainWindow() => AppFolder.InProgram<StartTests>(nameof(LanguageBody));
         public static void LanguageBody()
@@ -172,7 +194,7 @@ namespace BRIRODOR.Tests
         }
 
         /// <summary>Lets the tooltip fade (a thread that paints through the form) finish before the form closes.</summary>
-        static void pump() { for (int i = 0; i < 100; i++) { Application.DoEvents(); Thread.Sleep(20); } }
+        internal static void pump() { for (int i = 0; i < 100; i++) { Application.DoEvents(); Thread.Sleep(20); } }
 
         static Process start() =>
             Process.Start(new ProcessStartInfo("mono", "BRIRODOR.exe") { UseShellExecute = false, WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory });

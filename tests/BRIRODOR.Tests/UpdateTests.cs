@@ -105,6 +105,38 @@ namespace BRIRODOR.Tests
 
                 Updater.DoUpdate(false);
                 Assert.Equal("2.0", mdlXml.GetXmlAttr("Update/Files/Help.htm", "Version", "", ""));
+                // update.exe waits for the program it was started for: this process, which runs the program's code.
+                Thread.Sleep(3000);
+                Assert.NotEqual("new help", File.ReadAllText(Path.Combine(Application.StartupPath, "Help.htm")));
+            }
+        }
+
+        [Fact]
+        public void Update_FoundFromTheMainWindow_IsOfferedOnTheLinkAndCountedDown()
+        {
+            using (var s = new StandIn())
+            {
+                string live = Directory.CreateDirectory(Path.Combine(s.State, "update", "live")).FullName;
+                File.WriteAllText(Path.Combine(live, "update.xml"), "<Update Forced=\"Scheduled\"><Help.htm Version=\"2.0\"/></Update>");
+                File.WriteAllText(Path.Combine(live, "Help.htm"), "new help");
+                s.Run<UpdateTests>(nameof(MainWindowBody));
+            }
+        }
+        public static void MainWindowBody()
+        {
+            using (new TestDb("EN"))
+            {
+                var main = new frmMain();
+                main.Show();
+                main.mnuSearchForUpdate.PerformClick();
+                for (int i = 0; i < 1500 && main.pbarForcedUpdate.Value == 0; i++) { Application.DoEvents(); Thread.Sleep(20); }
+                // The countdown runs; at its end it would start update.exe and the program again.
+                main.tmrForcedUpdate.Stop();
+                Assert.True(main.pbarForcedUpdate.Visible && main.pbarForcedUpdate.Value > 0);
+                // The link is the main window's own: painted and clicked on its thread.
+                Assert.True(main.lnkNewUpdate.Visible && !main.lnkNewUpdate.InvokeRequired);
+                StartTests.pump();
+                main.Close();
             }
         }
 
