@@ -195,7 +195,8 @@ Partial Public Class frmDataImport
         NumericUpDown2.Visible = btnSkip.Visible
         btnNext.Text = If(s = StepID.Finish OrElse (s = StepID.Intro AndAlso chbQImport.Checked), GetMsg("ImportStart"), nextText)
         If s = StepID.Finish Then
-            grpAfterImport.Enabled = typeCode() <> "DB"
+            chbDelete.Enabled = typeCode() <> "DB"
+            chbMove.Enabled = chbDelete.Enabled
             lblSaveSettings.Enabled = typeCode() <> "FIX"
             chbPrintAfterImport.Enabled = Not CDI
             chbMove_CheckedChanged(Nothing, Nothing)
@@ -495,10 +496,11 @@ Partial Public Class frmDataImport
     ''' <summary>
     ''' Moving the file and deleting it exclude each other; a move needs the folder.
     ''' </summary>
-    Private Sub chbMove_CheckedChanged(sender As Object, e As EventArgs) Handles chbMove.CheckedChanged
-        txtSaveFolder.Enabled = chbMove.Checked
-        btnChangeFolder.Enabled = chbMove.Checked
-        chbFoldersByDate.Enabled = chbMove.Checked
+    Private Sub chbMove_CheckedChanged(sender As Object, e As EventArgs) Handles chbMove.CheckedChanged, chbDelete.CheckedChanged
+        If sender Is chbDelete AndAlso chbDelete.Checked Then chbMove.Checked = False
+        txtSaveFolder.Enabled = chbMove.Checked AndAlso chbMove.Enabled
+        btnChangeFolder.Enabled = txtSaveFolder.Enabled
+        chbFoldersByDate.Enabled = txtSaveFolder.Enabled
         If chbMove.Checked Then chbDelete.Checked = False
         refreshButtons()
     End Sub

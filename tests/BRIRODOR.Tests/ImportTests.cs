@@ -63,6 +63,50 @@ namespace BRIRODOR.Tests
             Assert.False(f.Visible);
         }
 
+        /// <summary>A fixed sender and the given consignee fields (columns or fixed text) in the mapping steps.</summary>
+        static void map(frmDataImport f, params string[] consignee)
+        {
+            var combos = new[] { f.cmbSName, f.cmbSAddress, f.cmbSZip, f.cmbSCity, f.cmbSCountry, f.cmbCName, f.cmbCAddress, f.cmbCZip, f.cmbCCity, f.cmbCCountry };
+            string[] texts = new[] { "Shop", "Fo ter 1", "1052", "Budapest", "HU" }.Concat(consignee).ToArray();
+            for (int i = 0; i < combos.Length; i++) combos[i].Text = texts[i];
+        }
+
+        /// <summary>Next up to the Finish step, whose group "after the import" is then shown.</summary>
+        static void toFinish(frmDataImport f)
+        {
+            for (int i = 0; i < 10 && !f.grpAfterImport.Visible; i++) f.btnNext.PerformClick();
+        }
+
+        /// <summary>Runs action, giving name to the question for the name of the saved settings.</summary>
+        static void naming(string name, Action action) =>
+            Ui.Answering("frmInput", i => { ((frmInput)i).txtValue.Text = name; ((frmInput)i).btnOK.PerformClick(); }, action);
+
+        /// <summary>
+        /// Runs setup, which saves the settings name of a watched folder; then drops the CSV into dir as in.csv
+        /// (written under another name first) and waits until finished. The settings are deleted and the watcher stops.
+        /// </summary>
+        static void watching(string name, string dir, Action setup, Func<bool> finished)
+        {
+            var watcher = DataImport.FileSystemWatcher.Instance;
+            try
+            {
+                watcher.FileAdded += (n, f) => new AutoImport().Start(f, n);
+                setup();
+                File.WriteAllText(Path.Combine(dir, "in.tmp"), Csv);
+                File.Move(Path.Combine(dir, "in.tmp"), Path.Combine(dir, "in.csv"));
+                for (int i = 0; i < 60 && !finished(); i++)
+                {
+                    Thread.Sleep(500);
+                    if (i % 4 == 3) watcher.ManualCheck();
+                }
+            }
+            finally
+            {
+                PclImportData.Delete(settingsFile, name);
+                watcher.Stop();
+            }
+        }
+
         [Fact] public void DelimitedFile_ImportedThroughTheWizardWithASavedTemplate() => AppFolder.InProgram<ImportTests>(nameof(DelimitedBody));
         public static void DelimitedBody()
         {
@@ -118,9 +162,7 @@ namespace BRIRODOR.Tests
                         typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f.txtSample_Fix, new object[] { EventArgs.Empty });
                     }
                     f.btnNext.PerformClick();
-                    foreach (var c in new[] { (f.cmbSName, "Shop"), (f.cmbSAddress, "Fo ter 1"), (f.cmbSZip, "1052"), (f.cmbSCity, "Budapest"), (f.cmbSCountry, "HU"),
-                                              (f.cmbCName, "NAME"), (f.cmbCAddress, "Main street 1"), (f.cmbCZip, "ZIP"), (f.cmbCCity, "CITY"), (f.cmbCCountry, "HU") })
-                        c.Item1.Text = c.Item2;
+                    map(f, "NAME", "Main street 1", "ZIP", "CITY", "HU");
                     finish(f);
                 }
                 DataRow[] r = parcels().Rows.Cast<DataRow>().ToArray();
@@ -164,27 +206,82 @@ namespace BRIRODOR.Tests
                 string dir = AppFolder.NewTempDir(), done = Path.Combine(dir, "done"), name = "test " + Guid.NewGuid();
                 var s = csvSettings("", done);
                 s.AutoImport.Enabled = true; s.AutoImport.Folder = dir; s.AutoImport.Pattern = "*.csv";
-                s.Save(settingsFile, name, "PDI");
-                var watcher = DataImport.FileSystemWatcher.Instance;
-                try
-                {
-                    watcher.FileAdded += (n, f) => new AutoImport().Start(f, n);
-                    watcher.Init();
-                    File.WriteAllText(Path.Combine(dir, "in.tmp"), Csv);
-                    File.Move(Path.Combine(dir, "in.tmp"), Path.Combine(dir, "in.csv"));
-                    for (int i = 0; i < 60 && !File.Exists(Path.Combine(done, "in.csv")); i++)
-                    {
-                        Thread.Sleep(500);
-                        if (i % 4 == 3) watcher.ManualCheck();
-                    }
-                }
-                finally
-                {
-                    PclImportData.Delete(settingsFile, name);
-                    watcher.Stop();
-                }
+                watching(name, dir, () => { s.Save(settingsFile, name, "PDI"); DataImport.FileSystemWatcher.Instance.Init(); }, () => File.Exists(Path.Combine(done, "in.csv")));
                 Assert.Equal(4, parcels().Rows.Count);
                 Assert.False(File.Exists(Path.Combine(dir, "in.csv")));
+            }
+        }
+
+        [Fact] public void DatabaseSource_SettingsSavedUnderAName_AreLoadedAndImportedAgain() => AppFolder.InProgram<ImportTests>(nameof(DatabaseBody));
+        public static void DatabaseBody()
+        {
+            using (var db = new TestDb())
+            {
+                range();
+                mdlMain.ExecOnDB("CREATE TABLE orders (Name varchar(50), Street varchar(50), Zip varchar(10), City varchar(50), Country varchar(20))", false);
+                mdlMain.ExecOnDB("INSERT INTO orders VALUES ('Anna Kiss', 'Fo utca 1', '1011', 'Budapest', 'HU')", false);
+                string name = "test " + Guid.NewGuid();
+                dismiss("Information");
+                try
+                {
+                    using (var f = new frmDataImport())
+                    {
+                        f.Show();
+                        f.btnNext.PerformClick();
+                        f.cmbType.SelectedIndex = 1;
+                        f.lnkPathDB.Tag = "Driver={MariaDB Unicode};Server=127.0.0.1;Port=3306;DATABASE=" + db.Name;
+                        f.txtUser.Text = "brirodor";
+                        f.txtPassword.Text = mdlMain.DBPWD;
+                        f.btnConnect.PerformClick();
+                        f.cmbTable.SelectedItem = "orders";
+                        f.btnNext.PerformClick();
+                        map(f, "Name", "Street", "Zip", "City", "Country");
+                        toFinish(f);
+                        // A database has no file to delete or move; its settings can be saved and its labels printed.
+                        Assert.Equal(new[] { false, false, true, true }, new[] { f.chbDelete.Enabled, f.chbMove.Enabled, f.lblSaveSettings.Enabled, f.chbPrintAfterImport.Enabled });
+                        naming(name, () => Ui.Call(f, "lblSaveSettings_Click", null, EventArgs.Empty));
+                    }
+                    using (var f = new frmDataImport())
+                    {
+                        f.Show();
+                        f.lstSettings.SelectedItem = name;
+                        finish(f);
+                    }
+                }
+                finally { PclImportData.Delete(settingsFile, name); }
+                Assert.Equal("Anna Kiss|1011|HU-Hungary", string.Join("|", parcels().Rows.Cast<DataRow>().Select(x => string.Join("|", x["to_name"], x["to_zip"], x["to_country"]))));
+            }
+        }
+
+        [Fact] public void AutomaticImportWithDelete_ImportsADroppedFileAndDeletesIt() => AppFolder.InProgram<ImportTests>(nameof(AutoDeleteBody));
+        public static void AutoDeleteBody()
+        {
+            using (new TestDb())
+            {
+                range();
+                string dir = AppFolder.NewTempDir(), sample = Path.Combine(AppFolder.NewTempDir(), "sample.csv"), name = "test " + Guid.NewGuid();
+                File.WriteAllText(sample, Csv);
+                watching(name, dir, () =>
+                {
+                    using (var f = new frmDataImport())
+                    {
+                        f.Show();
+                        f.btnNext.PerformClick();
+                        f.radTypeTXTA.Checked = true;
+                        f.txtAutoImportFolder.Text = dir;
+                        f.txtAutoImportPattern.Text = "*.csv";
+                        Ui.Call(f, "setSampleFile", sample);
+                        f.btnNext.PerformClick();
+                        map(f, "Name", "Street", "Zip", "City", "Country");
+                        toFinish(f);
+                        f.chbDelete.Checked = true;
+                        Assert.True(f.btnNext.Enabled);
+                        naming(name, f.btnNext.PerformClick);
+                        Assert.False(f.Visible);
+                    }
+                }, () => !File.Exists(Path.Combine(dir, "in.csv")));
+                Assert.Equal(3, parcels().Rows.Count);
+                Assert.Empty(Directory.GetFiles(dir));
             }
         }
 

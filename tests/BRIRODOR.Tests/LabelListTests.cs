@@ -36,19 +36,6 @@ namespace BRIRODOR.Tests
             mdlMain.dbExec("INSERT INTO clients (name, address, zip, city, country, issender, defsender, pnrangeid) VALUES ('Sender Kft.', 'Fo ter 1', '1011', 'Budapest', 'HU-Hungary', 1, 1, '1')");
         }
 
-        /// <summary>Runs action while a timer answers the first form of that type name to open.</summary>
-        static void Answering(string formType, Action<Form> answer, Action action)
-        {
-            var t = new Timer { Interval = 100 };
-            t.Tick += (s, e) =>
-            {
-                Form f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.GetType().Name == formType);
-                if (f != null) { t.Stop(); answer(f); }
-            };
-            t.Start();
-            try { action(); } finally { t.Dispose(); }
-        }
-
         [Fact]
         public void List_ShowsTheUnprintedShipments_PrintsTheTickedOne() => AppFolder.InProgram<LabelListTests>(nameof(ListBody));
 
@@ -210,7 +197,7 @@ namespace BRIRODOR.Tests
                 string[] nrs = mdlMain.GetParcelNrs(ClientNr, "HU", "HU", 0, 2, false);
                 mdlMain.dbExec("UPDATE parcels SET firstpnr=?", nrs[0]);
                 var main = new frmMain();
-                Answering("frmInput", f => { ((frmInput)f).txtValue.Text = nrs[0]; ((frmInput)f).btnOK.PerformClick(); },
+                Ui.Answering("frmInput", f => { ((frmInput)f).txtValue.Text = nrs[0]; ((frmInput)f).btnOK.PerformClick(); },
                           () => Ui.Call(main, "mnuLabelErase_Click", null, null));
 
                 Assert.Equal(0, Query("SELECT * FROM parcels").Rows.Count);

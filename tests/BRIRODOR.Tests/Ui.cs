@@ -34,5 +34,18 @@ namespace BRIRODOR.Tests
             }
             return titles;
         }
+
+        /// <summary>Runs action while a timer answers the first form of that type name to open.</summary>
+        public static void Answering(string formType, Action<Form> answer, Action action)
+        {
+            var t = new Timer { Interval = 100 };
+            t.Tick += (s, e) =>
+            {
+                Form f = Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.GetType().Name == formType);
+                if (f != null) { t.Stop(); answer(f); }
+            };
+            t.Start();
+            try { action(); } finally { t.Dispose(); }
+        }
     }
 }
