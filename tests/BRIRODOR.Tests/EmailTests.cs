@@ -53,17 +53,9 @@ namespace BRIRODOR.Tests
             using (var mail = new MailServers())
             using (new TestDb())
             {
-                string[] nrs = { "20212345678", "20212345689" };
-                foreach (string nr in nrs)
-                    mdlMain.ExecOnDB("INSERT INTO parcels (parcelnr, firstpnr, pcount, clientnr, from_name, from_country, to_name, to_country, cod, curr, email, sendemail, printed) " +
-                        $"VALUES ('{nr}', '{nr}', 1, '360000001', 'Shop', 'HU-Hungary', 'Buyer', 'HU-Hungary', 0, 'HUF', 'c{nr}@example.hu', 1, '2026.01.02-10:00:00')");
+                string[] nrs = parcels();
                 AppSettings.This.LoadDefaultSmtpSettings();
-                var p = AppSettings.This.SendEmails.SmtpSettings.First(s => s.ID == "Delivery");
-                p.Host = "127.0.0.1";
-                p.Port = mail.Smtp;
-                p.Sender_Address = "shop@example.hu";
-                p.Subject = "Parcel #ParcelNr#";
-                p.Body = "Follow it: #ParcelNr#";
+                var p = profile("Delivery", mail.Smtp);
                 p.POP3Auth = new AppSettings.POP3Auth { Enabled = true, Host = "127.0.0.1", Port = mail.Pop3, UserName = MailServers.User, Password = "wrong" };
                 using (var f = new FrmSendEmails())
                 {
@@ -76,11 +68,81 @@ namespace BRIRODOR.Tests
                 }
                 foreach (string nr in nrs)
                 {
-                    string m = mail.Received().Single(r => MailServers.Subject(r) == "Parcel " + nr);
+                    string m = mail.Received().Single(r => MailServers.Subject(r) == "Delivery " + nr);
                     Assert.Contains($"X-RcptTo: c{nr}@example.hu", m);
                     Assert.Contains($"<a href=\"https://online.parcel-carrier.example/tt?pclid={nr}&ctr=HU\">{nr}</a>", m);
                 }
                 Assert.Equal(0, mdlMain.GetDBData("SELECT * FROM parcels WHERE emailsent IS NULL").Rows.Count);
+            }
+        }
+
+        /// <summary>Two printed parcels that wait for their e-mail; gives their numbers.</summary>
+        static string[] parcels()
+        {
+            string[] nrs = { "20212345678", "20212345689" };
+            foreach (string nr in nrs)
+                mdlMain.ExecOnDB("INSERT INTO parcels (parcelnr, firstpnr, pcount, clientnr, from_name, from_country, to_name, to_country, cod, curr, email, sendemail, printed) " +
+                    $"VALUES ('{nr}', '{nr}', 1, '360000001', 'Shop', 'HU-Hungary', 'Buyer', 'HU-Hungary', 0, 'HUF', 'c{nr}@example.hu', 1, '2026.01.02-10:00:00')");
+            return nrs;
+        }
+
+        /// <summary>The default profile of that ID, sending to the given SMTP port with the subject "ID parcel number".</summary>
+        static AppSettings.SmtpSettings_Type profile(string id, int smtpPort)
+        {
+            var p = AppSettings.This.SendEmails.SmtpSettings.First(s => s.ID == id);
+            p.Host = "127.0.0.1";
+            p.Port = smtpPort;
+            p.Sender_Address = "shop@example.hu";
+            p.Subject = id + " #ParcelNr#";
+            p.Body = "Follow it: #ParcelNr#";
+            return p;
+        }
+
+        [Fact] public void ProfileChosenInARow_SendsThatRowWithIt() => AppFolder.InProgram<EmailTests>(nameof(RowProfileBody));
+        public static void RowProfileBody()
+        {
+            using (var mail = new MailServers())
+            using (new TestDb())
+            {
+                parcels();
+                AppSettings.This.LoadDefaultSmtpSettings();
+                profile("Delivery", mail.Smtp);
+                profile("Pickup", mail.Smtp);
+                using (var f = new FrmSendEmails())
+                {
+                    f.Show();
+                    var dgv = (DataGridView)f.Controls.Find("dgvList", true)[0];
+                    Ui.Click(f, "btnSelect_All_Click");
+                    dgv.CurrentCell = dgv["colProfile", 1];
+                    dgv.BeginEdit(false);
+                    var cmb = (ComboBox)dgv.EditingControl;
+                    cmb.SelectedIndex = cmb.FindStringExact("Pickup");
+                    var ids = dgv.Rows.Cast<DataGridViewRow>().Select(r => ((DgvItem)r.DataBoundItem).FirstPclID).ToArray();
+                    Assert.Equal(new[] { "Warning", "Information" }, Ui.Answering(() => Ui.Click(f, "btnSendEmails_Click")));
+                    Assert.Equal(new[] { "Delivery " + ids[0], "Pickup " + ids[1] }, mail.Received().Select(MailServers.Subject).OrderBy(x => x));
+                }
+                Assert.Equal(0, mdlMain.GetDBData("SELECT * FROM parcels WHERE emailsent IS NULL").Rows.Count);
+            }
+        }
+
+        [Fact] public void DeletingAProfile_LeavesTheFormUsable() => AppFolder.InProgram<EmailTests>(nameof(DeleteProfileBody));
+        public static void DeleteProfileBody()
+        {
+            using (new TestDb())
+            {
+                AppSettings.This.LoadDefaultSmtpSettings();
+                AppSettings.This.SendEmails.SmtpSettings.Add(new AppSettings.SmtpSettings_Type { ID = "Extra" });
+                using (var f = new FrmSendEmails())
+                {
+                    f.Show();
+                    var cmb = (ComboBox)f.Controls.Find("cmbProfiles", true)[0];
+                    cmb.SelectedIndex = 2;
+                    Assert.Single(Ui.Answering(() => Ui.Click(f, "btnRemoveProfile_Click")));
+                    Application.DoEvents();
+                    Assert.Equal(new[] { "Delivery", "Pickup" }, cmb.Items.Cast<AppSettings.SmtpSettings_Type>().Select(s => s.ID));
+                    cmb.SelectedIndex = 0;
+                    Assert.Equal("Delivery", ((AppSettings.SmtpSettings_Type)cmb.SelectedItem).ID);
+                }
             }
         }
     }

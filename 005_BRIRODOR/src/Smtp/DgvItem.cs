@@ -8,6 +8,12 @@ namespace BRIRODOR.Smtp
   {
     public bool Checked { get; set; }
     public AppSettings.SmtpSettings_Type Profile { get; set; }
+    /// <summary>
+    /// The key that the grid's profile column binds (the cell gives back text under Mono): the ID
+    /// of Profile; a new ID takes the profile of that ID from Profiles.
+    /// </summary>
+    public string ProfileID { get { return Profile == null ? null : Profile.ID; } set { Profile = Profiles.FirstOrDefault(p => p.ID == value); } }
+    public List<AppSettings.SmtpSettings_Type> Profiles { get; set; }
     public BRIRODOR.DataTypes.ParcelData ParcelData { get; set; }
 
     private string email;

@@ -624,7 +624,7 @@ namespace BRIRODOR.Smtp
             // 
             // colProfile
             // 
-            this.colProfile.DataPropertyName = "Profile";
+            this.colProfile.DataPropertyName = "ProfileID";
             resources.ApplyResources(this.colProfile, "colProfile");
             this.colProfile.Name = "colProfile";
             this.colProfile.Resizable = System.Windows.Forms.DataGridViewTriState.True;

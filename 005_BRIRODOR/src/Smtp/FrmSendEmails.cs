@@ -114,7 +114,7 @@ namespace BRIRODOR.Smtp
             colSettingsBS = new BindingSource(settings, null);
             colProfile.DataSource = colSettingsBS;
             colProfile.DisplayMember = "ID";
-            colProfile.ValueMember = "This";
+            colProfile.ValueMember = "ID";
             txtHost.AddDefaultBinding(settingsBS, "Host");
             numPort.AddDefaultBinding(settingsBS, "Port");
             chbSSL.AddDefaultBinding(settingsBS, "SSLReq");
@@ -195,6 +195,7 @@ namespace BRIRODOR.Smtp
             var pickupS = settings.FirstOrDefault(i => i.ID == "Pickup");
             items.SrcItems.ForEach(i =>
             {
+                i.Profiles = settings;
                 // Only profiles bound to a country or a sender take part. Profiles bound to both
                 // rank above profiles bound to one, and ties go to the lowest ID. For example,
                 // with "A" (country only) and "B" (country and sender) both matching, "B" wins.
@@ -266,7 +267,7 @@ namespace BRIRODOR.Smtp
             var profile = (AppSettings.SmtpSettings_Type)cmbProfiles.SelectedItem;
             if (MessageBox.Show(mdlMain.GetMsg("DeleteSettings") + " " + profile.ToString(), mdlMain.GetMsg("DeleteConf"), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) == DialogResult.Yes)
             {
-                settings.Remove(profile);
+                settingsBS.Remove(profile);
                 refreshComboItems();
                 showSaveWarning();
             }
