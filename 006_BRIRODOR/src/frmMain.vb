@@ -55,7 +55,7 @@ Public Class frmMain
 
     ''' <summary>
     ''' Joins the handlers that the designer does not: keys, resize and click of the form, network
-    ''' changes, scan-and-print messages and files for the automatic import.
+    ''' changes, scan-and-print messages, files for the automatic import and locked clients.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
@@ -67,6 +67,19 @@ Public Class frmMain
         AddHandler Net.NetworkInformation.NetworkChange.NetworkAvailabilityChanged, AddressOf networkAvailabilityChanged
         AddHandler GetPrintData.ErrorOccurred, AddressOf PS_ErrorMsg
         AddHandler FileSystemWatcher.Instance.FileAdded, AddressOf newFileToImport
+        AddHandler Clients.LockedClientsOccured, AddressOf clients_LockedClientsOccured
+    End Sub
+
+    ''' <summary>
+    ''' The client check (a worker thread) found client numbers that the service reports as no longer
+    ''' active: the user is told which.
+    ''' </summary>
+    Private Sub clients_LockedClientsOccured(lockedClients As List(Of String))
+        If InvokeRequired Then
+            BeginInvoke(New Clients.LockedClientsOccuredHandler(AddressOf clients_LockedClientsOccured), lockedClients)
+            Exit Sub
+        End If
+        MessageBox.Show(Me, GetMsg("LockedClients") & vbCrLf & String.Join(", ", lockedClients), GetMsg("WarningTitle"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
     ''' <summary>

@@ -81,7 +81,8 @@ Public Class frmServices
     ''' <summary>
     ''' What a checked service carries: a document number or value (SZL, DPV), the insured value with
     ''' the code of its range (INS, "code|value"), the drop-off point (PSD), the consignee's phone
-    ''' (CS1). False when it is not given.
+    ''' (CS1), the UN number of dangerous goods that the consignee's country allows (ADR). False when it
+    ''' is not given.
     ''' </summary>
     Private Function askInfo(sid As Integer, ByRef info As String) As Boolean
         Select Case sid
@@ -103,6 +104,14 @@ Public Class frmServices
                 If String.IsNullOrEmpty(create.ConsigAddress.Phone) Then create.showAddrChangeForm(True, False)
                 info = create.ConsigAddress.Phone
                 Return Not String.IsNullOrEmpty(info)
+            Case SvcID.ADR
+                info = GetInputVal(GetMsg("EnterUN"), Me)
+                If String.IsNullOrEmpty(info) Then Return False
+                Dim un As Integer
+                If Not Integer.TryParse(info, un) OrElse Not ADR.ADR.This.CheckUN(create.ToCtrCode, un) Then
+                    MessageBox.Show(Me, GetMsg("UNNotAllowed"), GetMsg("ErrorTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return False
+                End If
         End Select
         Return True
     End Function

@@ -95,7 +95,8 @@ def statuses(f):
     return '\n'.join(lines)
 
 
-# --- clients: clients.txt "clientnr|name|nat|icountries|b2c|pds"; a sender given a range is added
+# --- clients: clients.txt "clientnr|name|nat|icountries|b2c|pds"; a sender given a range is added;
+# a locked (nat 0) or unknown client answers "id:0"
 def clients():
     return {num(r[0]): r for r in rows('clients.txt')}
 
@@ -106,7 +107,7 @@ def check_clients(f):
     for cid in f.get('senderids', '').split('|'):
         c = known.get(num(cid))
         if num(cid):
-            out.append('%s:%s:%s' % (num(cid), c[2], c[3]) if c else '%s:0' % num(cid))
+            out.append('%s:%s:%s' % (num(cid), c[2], c[3]) if c and c[2] != '0' else '%s:0' % num(cid))
     return '|'.join(out)
 
 

@@ -28,6 +28,10 @@ namespace BRIRODOR.Tests
             return f;
         }
 
+        /// <summary>The box of service sid in the services window of f.</summary>
+        static CheckBox service(frmCreate f, int sid) =>
+            ((frmServices)typeof(frmCreate).GetField("REFServices", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f)).pnlServices.Controls.Cast<CheckBox>().Single(c => (int)c.Tag == sid);
+
         [Fact]
         public void Labels_TakeNumbersFromTheRange_StoreParcelsAndServices_AndPrint()
         {
@@ -42,8 +46,7 @@ namespace BRIRODOR.Tests
                 // COD and SMS notice (SM1, for the first parcel only).
                 DateTime since = DateTime.Now.AddSeconds(-1);
                 f.txtCod.Text = "1500";
-                var services = (frmServices)typeof(frmCreate).GetField("REFServices", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f);
-                services.pnlServices.Controls.Cast<CheckBox>().Single(c => (int)c.Tag == 18).Checked = true;
+                service(f, 18).Checked = true;
                 f.print.PerformClick();
                 string first = Pnr(1000000000);
                 Assert.Equal("1|1|Consignee Kft.|1500.00|HUF", Cell("SELECT CONCAT_WS('|', nr, pcount, to_name, cod, curr) FROM parcels WHERE parcelnr='" + first + "' AND firstpnr=parcelnr"));
@@ -61,6 +64,29 @@ namespace BRIRODOR.Tests
                 Assert.Equal(second + ":18", Cell("SELECT GROUP_CONCAT(CONCAT(parcelnr, ':', serviceid)) FROM services WHERE parcelnr<>'" + first + "'"));
                 Assert.Contains("3/3", PrintTests.WaitPdfText(since, Pnr(1000000003)));
                 Assert.Equal("0", Cell("SELECT COUNT(*) FROM parcels WHERE printed IS NULL"));
+            }
+        }
+
+        [Fact]
+        public void DangerousGoods_TakeOnlyAUNNumberThatTheConsigneesCountryAllows()
+        {
+            using (var s = new StandIn()) s.Run<CreateTests>(nameof(DangerousGoodsBody));
+        }
+
+        public static void DangerousGoodsBody()
+        {
+            using (new TestDb())
+            using (frmCreate f = open("6720"))
+            {
+                CheckBox adr = service(f, 36);
+                Func<string, List<string>> tick = un => Ui.Answering(() => adr.Checked = true, d => { if (d is frmInput i) { i.txtValue.Text = un; i.btnOK.PerformClick(); } });
+                // The stand-in's ADR list of HU has 1950, not 1951.
+                Assert.Contains("Error", tick("1951"));
+                Assert.False(adr.Checked);
+                Assert.DoesNotContain("Error", tick("1950"));
+                Assert.True(adr.Checked);
+                f.print.PerformClick();
+                Assert.Equal("1950", Cell("SELECT info FROM services WHERE serviceid=36"));
             }
         }
 

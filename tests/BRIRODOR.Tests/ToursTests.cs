@@ -1,7 +1,10 @@
+using System.Collections.ObjectModel;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using System.Windows.Forms;
 using BRIRODOR.Tours;
+using Microsoft.VisualBasic.ApplicationServices;
 using Xunit;
 
 namespace BRIRODOR.Tests
@@ -36,6 +39,24 @@ namespace BRIRODOR.Tests
                 Assert.Equal("102", GEORouting.GetRoutingData("HU", "1011", "Fo utca 13", "").Driver);
                 Assert.Equal("10A", GEORouting.GetRoutingData("HU", "1011", "Kossuth ter 12", "").Depo);
                 Assert.True(ToursUtil.This.IsDPVMandatory("HU", "6720"));
+            }
+        }
+
+        [Fact]
+        public void ToursDatabase_IsLoadedByTheStartUpWork()
+        {
+            using (var s = new StandIn())
+                s.Run<ToursTests>(nameof(StartBody));
+        }
+        public static void StartBody()
+        {
+            using (new TestDb("EN"))
+            {
+                // The program's start up to the login, which Answering cancels.
+                Ui.Answering(() => Ui.Call(new My.MyApplication(), "MyApplication_Startup", null, new StartupEventArgs(new ReadOnlyCollection<string>(new string[0]))));
+                // RoutingEnabled is set when the load in the background has ended.
+                for (int i = 0; i < 100 && !ToursUtil.This.RoutingEnabled; i++) Thread.Sleep(100);
+                Assert.True(ToursUtil.This.IsSDSAvailable("HU", "1011"));
             }
         }
     }

@@ -15,8 +15,11 @@ namespace BRIRODOR.Tests
         /// <summary>Runs a click handler of the form.</summary>
         public static void Click(Form f, string handler) => Call(f, handler, null, EventArgs.Empty);
 
-        /// <summary>Runs a, answering each message box with its default button and cancelling other dialogs; gives their titles.</summary>
-        public static List<string> Answering(Action a)
+        /// <summary>
+        /// Runs a, giving each dialog to answer (when given) first, then answering each message box left open with its
+        /// default button and cancelling other dialogs; gives their titles.
+        /// </summary>
+        public static List<string> Answering(Action a, Action<Form> answer = null)
         {
             var titles = new List<string>();
             using (var t = new Timer { Interval = 200 })
@@ -26,6 +29,8 @@ namespace BRIRODOR.Tests
                     foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
                     {
                         titles.Add(f.Text);
+                        answer?.Invoke(f);
+                        if (f.DialogResult != DialogResult.None) continue;
                         if (f.GetType().Name == "MessageBoxForm") f.AcceptButton.PerformClick(); else f.Close();
                     }
                 };

@@ -1,4 +1,6 @@
 using System.IO;
+using System.Reflection;
+using System.Threading;
 using System.Windows.Forms;
 using BRIRODOR.WSC;
 using Xunit;
@@ -75,6 +77,25 @@ namespace BRIRODOR.Tests
                 File.WriteAllText(Path.Combine(StandIn.BodyState, "clients.txt"), "360000001|Shop|1|DE;PL;SK|0|0\n");
                 Clients.CheckDataAndLock();
                 Assert.Equal("DE;SK", Cell("SELECT icountries FROM pnrange"));
+            }
+        }
+
+        [Fact] public void ClientCheck_TheMainWindowNamesTheLockedClients() => run(nameof(LockedClientsBody));
+        public static void LockedClientsBody()
+        {
+            using (new TestDb())
+            {
+                Printed();
+                File.WriteAllText(Path.Combine(StandIn.BodyState, "clients.txt"), "360000001|Shop|0||0|0\n");
+                var main = new frmMain();
+                main.Show();
+                string text = null;
+                Ui.Answering(() =>
+                {
+                    Ui.Click(main, "tmrCheckClient_Tick");
+                    for (int i = 0; i < 500 && text == null; i++) { Application.DoEvents(); Thread.Sleep(20); }
+                }, d => text = (string)d.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(d));
+                Assert.Equal("These client numbers are locked:\r\n360000001", text);
             }
         }
     }

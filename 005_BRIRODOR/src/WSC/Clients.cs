@@ -16,7 +16,7 @@ namespace BRIRODOR.WSC
         /// <summary>
         /// Asks the service, one request per country code, whether each distinct client number in
         /// pnrange is still active. Numbers reported with flag false are collected as nine-digit,
-        /// zero-padded strings.
+        /// zero-padded strings and handed to LockedClientsOccured.
         /// </summary>
         public static void CheckAndLock()
         {
@@ -30,7 +30,9 @@ namespace BRIRODOR.WSC
                     // Clients are grouped by the country code derived from their number, because
                     // CheckClients takes a single ctrcode per call. A null response (request or
                     // unzip failed) is skipped rather than aborting the other countries.
-                    dt.AsEnumerable().Select(i => new { CtrCode = mdlMain.CnrToCtrCode(Convert.ToString(i[0])), ClientNr = Convert.ToString(i[0]) }).GroupBy(i => i.CtrCode).Select(i => wsc.CheckClients(i.Key, i.Select(i2 => i2.ClientNr).ToArray())).Where(i => i != null).SelectMany(i => i).Where(i => !i.Value).Select(i => i.Key.ToString().PadLeft(9, '0')).ToList();
+                    var locked = dt.AsEnumerable().Select(i => new { CtrCode = mdlMain.CnrToCtrCode(Convert.ToString(i[0])), ClientNr = Convert.ToString(i[0]) }).GroupBy(i => i.CtrCode).Select(i => wsc.CheckClients(i.Key, i.Select(i2 => i2.ClientNr).ToArray())).Where(i => i != null).SelectMany(i => i).Where(i => !i.Value).Select(i => i.Key.ToString().PadLeft(9, '0')).ToList();
+                    if (locked.Count > 0)
+                        LockedClientsOccured?.Invoke(locked);
                 }
             }
         }

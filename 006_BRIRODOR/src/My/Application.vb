@@ -1,9 +1,10 @@
 Namespace My
 
     ''' <summary>
-    ''' The start: the splash (frmIntro) stays up through the start-up work, then the language is
-    ''' asked on the first run (no Settings/@Language in config.xml), the user logs in, and frmMain
-    ''' opens. A cancelled login ends the program.
+    ''' The start: the splash (frmIntro) stays up through the start-up work (whose last step starts the
+    ''' tours data loading in the background), then the language is asked on the first run (no
+    ''' Settings/@Language in config.xml), the user logs in, and frmMain opens. A cancelled login ends
+    ''' the program.
     ''' </summary>
     Partial Friend Class MyApplication
 
@@ -13,7 +14,8 @@ Namespace My
                 Sub() AppSettings.This.LoadSettings(),
                 AddressOf CheckDirectories,
                 AddressOf DeleteNotNecessaryFiles,
-                Sub() OpenDB().Close()}
+                Sub() OpenDB().Close(),
+                Sub() Tours.ToursUtil.This.UpdateToursDatabase_Async()}
             For i As Integer = 0 To steps.Length - 1
                 steps(i)()
                 If TypeOf SplashScreen Is frmIntro Then CType(SplashScreen, frmIntro).ShowProgress((i + 1) / steps.Length)
