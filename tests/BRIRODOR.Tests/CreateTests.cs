@@ -51,7 +51,8 @@ namespace BRIRODOR.Tests
                 string first = Pnr(1000000000);
                 Assert.Equal("1|1|Consignee Kft.|1500.00|HUF", Cell("SELECT CONCAT_WS('|', nr, pcount, to_name, cod, curr) FROM parcels WHERE parcelnr='" + first + "' AND firstpnr=parcelnr"));
                 Assert.Equal("1,18", Cell("SELECT GROUP_CONCAT(serviceid ORDER BY serviceid) FROM services WHERE parcelnr='" + first + "'"));
-                Assert.Contains("1500.00 HUF", PrintTests.WaitPdfText(since, first));
+                // Looked up by its COD: a label of another test with the same number may land in ~/PDF meanwhile.
+                Assert.Contains(first, PrintTests.WaitPdfText(since, "1500.00 HUF"));
 
                 // Three parcels in one shipment; the services stay, SM1 goes on the first parcel only.
                 since = DateTime.Now.AddSeconds(-1);
