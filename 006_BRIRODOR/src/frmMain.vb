@@ -292,6 +292,10 @@ Public Class frmMain
         '
         resources.ApplyResources(Me.mnuSendClientEmail, "mnuSendClientEmail")
         '
+        'mnuSendClientEmail2
+        '
+        resources.ApplyResources(Me.mnuSendClientEmail2, "mnuSendClientEmail2")
+        '
         'mnuSendClientSMS
         '
         resources.ApplyResources(Me.mnuSendClientSMS, "mnuSendClientSMS")
@@ -308,6 +312,26 @@ Public Class frmMain
         resources.ApplyResources(Me.mnuPickupReq, "mnuPickupReq")
         Me.mnuPickupReq.Visible = isVisible
         '
+        'mnuUpdateCOD
+        '
+        resources.ApplyResources(Me.mnuUpdateCOD, "mnuUpdateCOD")
+        '
+        'MenuItem2
+        '
+        resources.ApplyResources(Me.MenuItem2, "MenuItem2")
+        '
+        'MenuItem9
+        '
+        resources.ApplyResources(Me.MenuItem9, "MenuItem9")
+        '
+        'mnuPNRangeOrder
+        '
+        resources.ApplyResources(Me.mnuPNRangeOrder, "mnuPNRangeOrder")
+        '
+        'MenuItem10
+        '
+        resources.ApplyResources(Me.MenuItem10, "MenuItem10")
+        '
         'mnuHelpMenu
         '
         resources.ApplyResources(Me.mnuHelpMenu, "mnuHelpMenu")
@@ -319,6 +343,10 @@ Public Class frmMain
         'mnuVerInfo
         '
         resources.ApplyResources(Me.mnuVerInfo, "mnuVerInfo")
+        '
+        'mnuSearchForUpdate
+        '
+        resources.ApplyResources(Me.mnuSearchForUpdate, "mnuSearchForUpdate")
         '
         'SBar
         '

@@ -189,6 +189,7 @@ namespace BRIRODOR.Tests
                 Assert.Equal("HU", mdlXml.GetXmlAttr("Settings", "Language", "", ""));
                 Assert.Equal("hu", Thread.CurrentThread.CurrentUICulture.Name);
                 Assert.Equal("Nyelv...", main.setLangItem.Text);
+                Assert.Equal("Utánvét összegének módosítása...", main.mnuUpdateCOD.Text);
                 Assert.Equal("A két új jelszó nem egyezik.", mdlMain.GetMsg("PasswordsDiffer"));
                 Assert.True(main.Visible);
                 pump();
