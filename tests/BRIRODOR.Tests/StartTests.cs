@@ -174,18 +174,13 @@ namespace BRIRODOR.Tests
             {
                 var main = new frmMain();
                 main.Show();
-                var pick = new System.Windows.Forms.Timer { Interval = 200 };
-                pick.Tick += (s, e) =>
+                Assert.Equal("Language...", main.setLangItem.Text);
+                Ui.Answering(nameof(frmSelLang), f =>
                 {
-                    frmSelLang dlg = Application.OpenForms.OfType<frmSelLang>().FirstOrDefault();
-                    if (dlg == null || !dlg.Visible) return;
-                    pick.Stop();
+                    var dlg = (frmSelLang)f;
                     dlg.lstLang.SelectedIndex = Array.IndexOf(dlg.LangData, "HU");
                     dlg.btnOK.PerformClick();
-                };
-                pick.Start();
-                Assert.Equal("Language...", main.setLangItem.Text);
-                main.setLangItem.PerformClick();
+                }, main.setLangItem.PerformClick);
                 Assert.Equal("HU", mdlXml.GetXmlAttr("Settings", "Language", "", ""));
                 Assert.Equal("hu", Thread.CurrentThread.CurrentUICulture.Name);
                 Assert.Equal("Nyelv...", main.setLangItem.Text);
