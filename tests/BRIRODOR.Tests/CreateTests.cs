@@ -124,13 +124,19 @@ namespace BRIRODOR.Tests
             using (var f = new frmAddrChange { ClData = new mdlDataStructures.ClientData { Name = "", Zip = "6720", City = "Szeged", Address = "Kossuth utca 5", Country = "HU-Hungary" } })
             {
                 f.Show();
+                bool cityAtStart = true, cityAfter = false;
                 Ui.Answering("FrmSelectZC", z =>
                 {
+                    // The city box stays greyed till a county is chosen, here through the full-text search.
+                    cityAtStart = Ui.Find<ComboBox>(z, "cmbCity").Enabled;
                     var search = Ui.Find<ComboBox>(z, "cmbSearch");
                     search.SelectedIndex = search.Items.Cast<string>().ToList().FindIndex(i => i.Contains("Nádor utca"));
                     Ui.Call(z, "cmbs_KeyUp", search, new KeyEventArgs(Keys.Return));
+                    cityAfter = Ui.Find<ComboBox>(z, "cmbCity").Enabled;
                     Ui.Find<Button>(z, "btnOK").PerformClick();
                 }, f.btnSelectZipCode.PerformClick);
+                Assert.False(cityAtStart);
+                Assert.True(cityAfter);
                 Assert.Equal("1051 Budapest Nádor utca", f.txtZip.Text + " " + f.txtCity.Text + " " + f.txtAddress.Text);
                 f.btnOk.PerformClick();
                 Assert.Equal(Color.Red, f.txtName.BackColor);
