@@ -187,22 +187,23 @@ namespace BRIRODOR.Tests
                     main.txtSPValue.Text = "ORD-1";
                     Ui.Call(main, "processScan");
                     string pnr = (string)Query("SELECT parcelnr FROM parcels WHERE clientref='ORD-1'").Rows.Cast<DataRow>().Single()[0];
-                    Assert.Contains("Delta Kft.", Pdf(since, pnr));
+                    Assert.Contains(pnr, Pdf(since, "Delta Kft."));
                     Assert.Equal(pnr, Query("SELECT pclid FROM " + cust + ".orders").Rows[0][0]);
 
-                    // A missing city opens the check form; the street and house numbers corrected there are stored.
+                    // A missing city opens the check form; the street corrected there is stored, and with the
+                    // house numbers left empty it is split into street and number as an unchecked order's is.
                     main.txtSPValue.Text = "ORD-2";
                     since = DateTime.Now.AddSeconds(-1);
                     Ui.Answering("FrmCheckData", c =>
                     {
                         Ui.Find<TextBox>(c, "txtCCity").Text = "Szeged";
-                        Ui.Find<TextBox>(c, "txtCAddress").Text = "Kossuth utca";
-                        Ui.Find<TextBox>(c, "txtCHouseNumber").Text = "7";
-                        Ui.Find<TextBox>(c, "txtSHouseNumber").Text = "1";
+                        Ui.Find<TextBox>(c, "txtCAddress").Text = "Kossuth utca 7";
                         Ui.Find<Button>(c, "btnOK").PerformClick();
                         if (c.Visible) c.Close();
                     }, () => Ui.Call(main, "processScan"));
-                    Assert.Contains("Kossuth utca 7", Pdf(since, "Epsilon Bt."));
+                    string label = Pdf(since, "Epsilon Bt.");
+                    Assert.Contains("Kossuth utca 7", label);
+                    Assert.DoesNotContain("Kossuth utca 7 7", label);
                     Assert.Equal("Kossuth utca|7|1", TestDb.Cell("SELECT CONCAT_WS('|', to_address, to_housenumber, from_housenumber) FROM parcels WHERE clientref='ORD-2'"));
                 }
                 finally { mdlMain.dbExec("DROP DATABASE " + cust); }

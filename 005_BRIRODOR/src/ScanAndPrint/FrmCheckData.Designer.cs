@@ -318,7 +318,6 @@ namespace BRIRODOR.ScanAndPrint
             this.txtCHouseNumber.BackColor = System.Drawing.Color.FromArgb(255, 204, 0);
             this.txtCHouseNumber.BackColor_Error = System.Drawing.Color.Red;
             this.txtCHouseNumber.BackColor_Normal = System.Drawing.Color.FromArgb(255, 204, 0);
-            this.txtCHouseNumber.EmptyNotAllowed = true;
             this.txtCHouseNumber.ErrorProvider = this.epGeneral;
             this.txtCHouseNumber.FieldID = "TO_HOUSENUMBER";
             this.txtCHouseNumber.ForeColor = System.Drawing.Color.FromArgb(6, 26, 177);
@@ -543,7 +542,6 @@ namespace BRIRODOR.ScanAndPrint
             this.txtSHouseNumber.BackColor = System.Drawing.Color.FromArgb(255, 204, 0);
             this.txtSHouseNumber.BackColor_Error = System.Drawing.Color.Red;
             this.txtSHouseNumber.BackColor_Normal = System.Drawing.Color.FromArgb(255, 204, 0);
-            this.txtSHouseNumber.EmptyNotAllowed = true;
             this.txtSHouseNumber.ErrorProvider = this.epGeneral;
             this.txtSHouseNumber.FieldID = "FROM_HOUSENUMBER";
             this.txtSHouseNumber.ForeColor = System.Drawing.Color.FromArgb(6, 26, 177);
