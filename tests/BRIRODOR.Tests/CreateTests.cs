@@ -125,6 +125,7 @@ namespace BRIRODOR.Tests
             {
                 f.Show();
                 bool cityAtStart = true, cityAfter = false;
+                // cities_hu.xml also holds a village without streets, which must not keep the file from loading.
                 Ui.Answering("FrmSelectZC", z =>
                 {
                     // The city box stays greyed till a county is chosen, here through the full-text search.

@@ -117,11 +117,12 @@ namespace BRIRODOR.Cities
             }
 
             List<ZCR> DBTmp = SerializationUtility.DeSerialize<List<ZCR>>(fileName);
-            dataSource[ctrCode] = DBTmp.GroupBy(g1 => g1.County)
+            if (DBTmp != null)
+            dataSource[ctrCode] = DBTmp.GroupBy(g1 => g1.County ?? string.Empty)
                                        .ToDictionary(k1 => k1.Key,
-                                                     v1 => v1.GroupBy(g2 => g2.City)
+                                                     v1 => v1.GroupBy(g2 => g2.City ?? string.Empty)
                                                              .ToDictionary(k2 => k2.Key,
-                                                                           v2 => v2.GroupBy(g3 => g3.Street)
+                                                                           v2 => v2.GroupBy(g3 => g3.Street ?? string.Empty)
                                                                                    .ToDictionary(k3 => k3.Key,
                                                                                                  v3 => v3.ToArray())));
             // DBFull keeps the rows flat, in file order, alongside the grouped view.
