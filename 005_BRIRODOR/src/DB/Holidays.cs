@@ -4,6 +4,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 
 namespace BRIRODOR.DB
@@ -76,6 +77,7 @@ namespace BRIRODOR.DB
                 ctrCodes.ToList().ForEach(i => This.GetData(i));
         }
 
+        [MethodImpl(MethodImplOptions.Synchronized)]
         public Dictionary<DateTime, HolidayData> GetData(string ctrCode)
         {
             if (data == null)
@@ -105,7 +107,7 @@ namespace BRIRODOR.DB
             {
                 // Duplicate dates keep their first entry, so ToDictionary does not throw. Lookups
                 // use date.Date, so only entries stored without a time part match.
-                data[ctrCode] = holidays.HData.GroupBy(i => i.Date).ToDictionary(k => k.Key, v => v.First());
+                data[ctrCode] = (holidays.HData ?? new HolidayData[0]).GroupBy(i => i.Date).ToDictionary(k => k.Key, v => v.First());
                 lastUpdate[ctrCode] = DateTime.Now;
             }
             else
