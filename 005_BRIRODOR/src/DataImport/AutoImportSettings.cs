@@ -107,9 +107,15 @@ namespace BRIRODOR.DataImport
                 }
             }
 
-            // The flag is read without a lock, so a new run can start while another is finishing;
+            // The flag is claimed under the lock, so only one run is active at a time;
             // a run that just ended can also leave queued items until the next event arrives.
-            if (!processIsRunning)
+            bool start;
+            lock (fileList)
+            {
+                start = !processIsRunning;
+                processIsRunning = true;
+            }
+            if (start)
                 ThreadPool.QueueUserWorkItem(startProcess);
         }
 
