@@ -165,7 +165,7 @@ namespace BRIRODOR.DataSending
                                                                                                         string.Join(",",
                                                                                                             par.parcelnr)
                                                                                                         )
-                }).Select(q => mdlMain.ExecOnDB(q.qry, true, false, null) > 0).All(i => i);
+                }).Select(q => mdlMain.ExecOnDB(q.qry, true, false, null) > 0).ToList().All(i => i);
         }
 
         /// <summary>
@@ -192,7 +192,7 @@ namespace BRIRODOR.DataSending
                                                                                                             par.parcelnr)
                                                                                                         )
                 }).Select(q => mdlMain.ExecOnDB(q.qry, true, false, null) > 0)
-                .All(i => i)).All(i => i);
+                .ToList().All(i => i)).ToList().All(i => i);
         }
         #endregion
     }
