@@ -55,6 +55,8 @@ namespace BRIRODOR.DataSending
 															select new { Key = s.Key, Value = matchcode })
 						.ToSafeDictionary(k => k.Key, v => v.Value);
 					SafeDictionary<long, DTU.Service[]> svcData = this.getServiceData(idsData);
+					if (svcData == null)
+						return (Dictionary<string, Shipment[]>) null;
 					// Rows are grouped by firstpnr, so one shipment holds every parcel sharing it,
 					// and r is the row with the lowest parcelnr. A shipment is held back while
 					// fewer rows than pcount are present and it was printed 5 minutes ago or less.
