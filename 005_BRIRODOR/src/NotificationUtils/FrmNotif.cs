@@ -68,7 +68,12 @@ namespace BRIRODOR.NotificationUtils
         /// </summary>
         private void tmrShow_CallBack(object state) 
         {
-            Invoke(new tmrShow_CallBack_Safe_Del(tmrShow_CallBack_Safe));
+            try
+            {
+                Invoke(new tmrShow_CallBack_Safe_Del(tmrShow_CallBack_Safe));
+            }
+            catch
+            { }
         }
         private delegate void tmrShow_CallBack_Safe_Del();
         private void tmrShow_CallBack_Safe()
