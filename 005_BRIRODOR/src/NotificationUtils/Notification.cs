@@ -58,22 +58,26 @@ namespace BRIRODOR.NotificationUtils
             // Each ID is one above the highest open ID, so IDs are unique among open notifications
             // but may repeat after one closes.
             int Id = 0;
-            if (notifFormCollection.Count > 0)
+            NotifFormCollectionItem newItem;
+            lock (notifFormCollection)
             {
-                Id = notifFormCollection.Max(p => p.ID) + 1;
-            }
-            NotifFormCollectionItem newItem = new NotifFormCollectionItem()
-            {
-                Form = new FrmNotif(title, text, onClick, userToken, autoHide),
-                ID = Id
-            };
-            // Order matters here. The slot needs the form's size, the position needs the slot, and
-            // the item is added only after the search so it does not block its own slot.
-            newItem.Location = getFirstFreeColRow(newItem);
-            newItem.FormClosed += newItem_FormClosed;
-            newItem.Form.DestPosition = calculateDestPos(newItem);
+                if (notifFormCollection.Count > 0)
+                {
+                    Id = notifFormCollection.Max(p => p.ID) + 1;
+                }
+                newItem = new NotifFormCollectionItem()
+                {
+                    Form = new FrmNotif(title, text, onClick, userToken, autoHide),
+                    ID = Id
+                };
+                // Order matters here. The slot needs the form's size, the position needs the slot, and
+                // the item is added only after the search so it does not block its own slot.
+                newItem.Location = getFirstFreeColRow(newItem);
+                newItem.FormClosed += newItem_FormClosed;
+                newItem.Form.DestPosition = calculateDestPos(newItem);
 
-            notifFormCollection.Add(newItem);
+                notifFormCollection.Add(newItem);
+            }
 
             // Each notification gets its own thread and message loop, and Application.Run returns
             // when the form closes. These threads are foreground, so an open notification keeps
@@ -106,7 +110,10 @@ namespace BRIRODOR.NotificationUtils
         /// </summary>
         private void newItem_FormClosed(NotifFormCollectionItem sender)
         {
-            notifFormCollection.RemoveAll(p => p.ID == sender.ID);
+            lock (notifFormCollection)
+            {
+                notifFormCollection.RemoveAll(p => p.ID == sender.ID);
+            }
         }
 
         /// <summary>
