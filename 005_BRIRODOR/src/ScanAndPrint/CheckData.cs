@@ -32,9 +32,9 @@ namespace BRIRODOR.ScanAndPrint
         /// <returns>True - ha az impotálás sikeres.</returns>
         public bool Validate()
         {
-            // The flag is set before any check, so a failed or cancelled validation still stops
-            // GetCheckedParcelData from validating again.
-            isValidated = true;
+            // The flag is set only when validation succeeds, so a failed or cancelled validation
+            // makes GetCheckedParcelData validate again.
+            isValidated = false;
             // Every check runs even after one fails, so the correction form opens once with all
             // fields already normalised as far as possible.
             bool ret = true;
@@ -174,7 +174,8 @@ namespace BRIRODOR.ScanAndPrint
 
             // The form opens only when at least one check failed; cancelling it makes the whole
             // record fail.
-            return ret || showCheckingForm();
+            isValidated = ret || showCheckingForm();
+            return isValidated;
         }
 
         /// <summary>
@@ -333,8 +334,8 @@ namespace BRIRODOR.ScanAndPrint
         /// <returns>Ellenőrzött és javított ParcelData obj.</returns>
         public BRIRODOR.DataTypes.ParcelData GetCheckedParcelData()
         {
-            // Validate runs here only if it has not been called yet. A record that already failed
-            // validation still goes on to be built.
+            // Validate runs here only if it has not succeeded yet. A record that fails validation
+            // is not built.
             if ((!isValidated) && (!Validate()))
             {
                 return null;
