@@ -168,7 +168,8 @@ namespace BRIRODOR.Tests
                         { AppSettings.Fields.CLIENTNR, "'" + ClientNr + "'" }, { AppSettings.Fields.CLIENT_REF, "ref" }, { AppSettings.Fields.FROM_NAME, "'Webshop Kft.'" },
                         { AppSettings.Fields.FROM_ADDRESS, "'Fo ter 1'" }, { AppSettings.Fields.FROM_ZIP, "'1011'" }, { AppSettings.Fields.FROM_CITY, "'Budapest'" },
                         { AppSettings.Fields.FROM_COUNTRY, "'HU'" }, { AppSettings.Fields.TO_NAME, "name" }, { AppSettings.Fields.TO_ADDRESS, "street" },
-                        { AppSettings.Fields.TO_ZIP, "zip" }, { AppSettings.Fields.TO_CITY, "city" }, { AppSettings.Fields.TO_COUNTRY, "'HU'" } };
+                        { AppSettings.Fields.TO_ZIP, "zip" }, { AppSettings.Fields.TO_CITY, "city" }, { AppSettings.Fields.TO_COUNTRY, "'HU'" },
+                        { AppSettings.Fields.TO_CONTACT, "'Kiss Anna'" } };
                     foreach (AppSettings.FieldData fd in s.DataReadSettings.Printing.Fields)
                         if (src.ContainsKey(fd.ID)) fd.Source = src[fd.ID];
                     s.PrintingFeedBack[0].Enabled = true;
@@ -189,6 +190,7 @@ namespace BRIRODOR.Tests
                     string pnr = (string)Query("SELECT parcelnr FROM parcels WHERE clientref='ORD-1'").Rows.Cast<DataRow>().Single()[0];
                     Assert.Contains(pnr, Pdf(since, "Delta Kft."));
                     Assert.Equal(pnr, Query("SELECT pclid FROM " + cust + ".orders").Rows[0][0]);
+                    Assert.Equal("Kiss Anna", TestDb.Cell("SELECT to_contact FROM parcels WHERE clientref='ORD-1'"));
 
                     // A missing city opens the check form; the street corrected there is stored, and with the
                     // house numbers left empty it is split into street and number as an unchecked order's is.

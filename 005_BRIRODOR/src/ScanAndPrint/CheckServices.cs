@@ -64,9 +64,9 @@ namespace BRIRODOR.ScanAndPrint
             result = null;
             svcError = ServiceErrorType.None;
             errorInfo = null;
-            // The contact is always reset, so it ends up blank unless a service parameter sets it;
+            // The contact keeps its value (blank when missing) unless a service parameter sets it;
             // the caller writes it back only on success.
-            to_contact = "";
+            to_contact = to_contact ?? "";
 
             //Feladó ország a kliensszám alapján, ha nem található, akkor a feladó országa
             CountryRecord client_cr;
