@@ -13,6 +13,9 @@ namespace BRIRODOR.ScanAndPrint
     {
         private DataRow dataSource;
         private List<ErrTextBox> errTextBoxes = new List<ErrTextBox>();
+        private string calcDepo;
+        private string calcSortInfo;
+        private string calcDriver;
 
         public DataRow DataSource {
             get { return dataSource; }
@@ -95,6 +98,9 @@ namespace BRIRODOR.ScanAndPrint
         {
             if (this.validateAll())
             {
+                this.dataSource["DEPO"] = this.calcDepo;
+                this.dataSource["SORTINGINFO"] = this.calcSortInfo;
+                this.dataSource["DRIVER"] = this.calcDriver;
                 foreach (ErrTextBox errTxt in this.errTextBoxes)
                 {                    
                     // Each box has its own FieldID and writes that column; a FieldID the row
@@ -171,11 +177,11 @@ namespace BRIRODOR.ScanAndPrint
                         }
                         else { 
                             // Calculate depot
-                            this.dataSource["DEPO"] = depo;
-                            // These depot values go into the caller's row at once, even if other
-                            // fields fail or the dialog is later cancelled.
-                            this.dataSource["SORTINGINFO"] = sortInfo; 
-                            this.dataSource["DRIVER"] = driver;
+                            this.calcDepo = depo;
+                            // These depot values go into the caller's row only when OK is
+                            // accepted.
+                            this.calcSortInfo = sortInfo; 
+                            this.calcDriver = driver;
                         }
                     }
 
