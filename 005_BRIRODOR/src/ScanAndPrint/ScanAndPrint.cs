@@ -539,7 +539,7 @@ namespace BRIRODOR.ScanAndPrint
                 // Exactly one parcels row with this number must be changed, so the row has to
                 // exist before the update. Services are written only after the update succeeds.
                 if (mdlMain.ExecOnDB(sql.ToString()) == 1)
-                { result = storeServicesInDB(pd); }
+                { result = storeServicesInDB(pd) && result; }
                 else
                 { result = false; }
             }
