@@ -39,6 +39,15 @@ namespace BRIRODOR.Tests
                 Assert.Equal("102", GEORouting.GetRoutingData("HU", "1011", "Fo utca 13", "").Driver);
                 Assert.Equal("10A", GEORouting.GetRoutingData("HU", "1011", "Kossuth ter 12", "").Depo);
                 Assert.True(ToursUtil.This.IsDPVMandatory("HU", "6720"));
+
+                // A change of SK alone is stored in the HU file, and a later change of HU alone keeps it there.
+                string hu = Path.Combine(StandIn.BodyState, "locations_HU.json"), text = File.ReadAllText(hu);
+                File.WriteAllText(Path.Combine(StandIn.BodyState, "locations_SK.json"), text.Replace("\"HU\"", "\"SK\"").Replace("1795996800000", "1796000000000"));
+                ToursUtil.This.UpdateToursDatabase();
+                Assert.NotNull(ToursUtil.This.GetRecord("SK", "6720"));
+                File.WriteAllText(hu, text.Replace("1795996800000", "1796100000000"));
+                ToursUtil.This.UpdateToursDatabase();
+                Assert.Contains("SK", File.ReadAllText(Directory.GetFiles(Application.StartupPath, "tours_HU_*.xml").Single()));
             }
         }
 

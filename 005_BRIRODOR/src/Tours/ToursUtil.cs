@@ -242,7 +242,7 @@ namespace BRIRODOR.Tours {
 						})
 						.ToList()
 						.ForEach(i => {
-							i.toursData.Keys.ToList().ForEach(ctrCode => this.toursData[ctrCode] = i.toursData[ctrCode]);
+							replaceTables(i.toursData);
 							toursVersions[i.ctrCode] = i.lastupdate;
 						});
 				} else {
@@ -267,7 +267,7 @@ namespace BRIRODOR.Tours {
 						.Select(a => new { a, updateResult = ParseGEOLocations(a.a.geoResponse) })
 						.Select(a => new { a, updateResult_SK = a.a.a.a.a.ctrCode == "HU" ? ParseGEOLocations(a.a.geoResponse_SK) : null })
 						.Select(a => new { a, toursData = a.a.a.a.a.a.ctrCode == "HU"                                                                               // konverzia objektu pre zlozenie tabulky TOUR pre HU je trochu odlisna a je treba zlucit dohromady pCtrCode=SK a pCtrCode=HU
-							? (a.a.updateResult?.data ?? new ToursData[0]).Union(a.updateResult_SK?.data ?? new ToursData[0]).ToArray()
+							? (a.a.updateResult?.data ?? storedRecords("HU", a.a.a.a.a.a.version)).Union(a.updateResult_SK?.data ?? storedRecords("SK", a.a.a.a.a.a.version)).ToArray()
 							: a.a.updateResult?.data
 						})
 						// zvlastna konverzia zmien a aktualizacia pozostatkov starych tour tabuliek
@@ -275,7 +275,7 @@ namespace BRIRODOR.Tours {
 							? ( string.Compare(a.a.a.updateResult?.lastupdate, a.a.updateResult_SK?.lastupdate) > 0 ? a.a.a.updateResult?.lastupdate : a.a.updateResult_SK?.lastupdate )	// returns >0 if strA was greater, <0 if strB was greater, 0 if both strings were equal or both were null
 							: a.a.a.updateResult?.lastupdate
 						})
-						.Where(a => a.a.a.a.updateResult != null && storeToFile(a.a.a.a.a.a.a.a.ctrCode, a.a.toursData, a.lastUpdate))
+						.Where(a => (a.a.a.a.updateResult != null || a.a.a.updateResult_SK != null) && storeToFile(a.a.a.a.a.a.a.a.ctrCode, a.a.toursData, a.lastUpdate))
 						.Select(a => new {
 							ctrCode = a.a.a.a.a.a.a.a.ctrCode,
 							lastUpdate = a.lastUpdate,
@@ -285,7 +285,7 @@ namespace BRIRODOR.Tours {
 						.ForEach(i => {
 							// Keys come from each record's CountryCode, not from i.ctrCode, so the
 							// merged HU file fills both the "HU" and the "SK" tables.
-							i.toursData.Keys.ToList().ForEach(ctrCode => this.toursData[ctrCode] = i.toursData[ctrCode]);
+							replaceTables(i.toursData);
 							toursVersions[i.ctrCode] = i.lastUpdate;
 						});
 				}
@@ -361,9 +361,24 @@ namespace BRIRODOR.Tours {
 				return false;
 
 			var byCtrCode = formatToursData(tours.Tours);
-			byCtrCode.Keys.ToList().ForEach(i => toursData[i] = byCtrCode[i]);
+			replaceTables(byCtrCode);
 
 			return true;
+		}
+
+		private void replaceTables(Dictionary<string, Dictionary<string, ToursData>> byCtrCode) {
+			var updated = new Dictionary<string, Dictionary<string, ToursData>>(toursData);
+			byCtrCode.Keys.ToList().ForEach(ctrCode => updated[ctrCode] = byCtrCode[ctrCode]);
+			toursData = updated;
+		}
+
+		/// <summary>
+		/// A country the server reports unchanged keeps the records of the stored version; a request
+		/// from scratch (no version) has none.
+		/// </summary>
+		private ToursData[] storedRecords(string ctrCode, string version) {
+			Dictionary<string, ToursData> byCountry;
+			return version != "" && toursData.TryGetValue(ctrCode, out byCountry) ? byCountry.Values.ToArray() : new ToursData[0];
 		}
 
 		/// <summary>
