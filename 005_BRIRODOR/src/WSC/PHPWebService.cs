@@ -212,7 +212,7 @@ namespace BRIRODOR.WSC
             // Reply format: "id:flag|id:flag|...". Entries with a non-numeric id are skipped. The
             // flag is false only when it is exactly "0", so "123" alone or "123:x" counts as true.
             if (!String.IsNullOrEmpty(result))
-                return result.Split(new Char[] { '|' }, StringSplitOptions.RemoveEmptyEntries).Select(i => i.Split(new Char[] { ':' })).Where(i => Int32.TryParse(i[0], out Int32 intValue)).Select(i => new KeyValuePair<Int32, Boolean>(Convert.ToInt32(i[0]), i.Count() == 2 && i[1] == "0" ? false : true)).ToArray();
+                return result.Split(new Char[] { '|' }, StringSplitOptions.RemoveEmptyEntries).Select(i => i.Split(new Char[] { ':' })).Where(i => Int32.TryParse(i[0], out Int32 intValue)).Select(i => new KeyValuePair<Int32, Boolean>(Convert.ToInt32(i[0]), i.Count() > 1 && i[1] == "0" ? false : true)).ToArray();
 
             return null;
         }
@@ -318,7 +318,7 @@ namespace BRIRODOR.WSC
                 { "cod", COD.ToString().Replace(",", ".") }
             };
 
-            return this.sendData(URL_TEST, data, false);
+            return this.sendData(URL_UPDATECOD, data, false);
         }
 
         public Boolean SetNewslettersConf(String ctrCode, String emailAddress, Boolean hasAgreed, String senderIds)
