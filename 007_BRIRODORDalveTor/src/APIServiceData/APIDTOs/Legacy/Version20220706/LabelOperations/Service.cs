@@ -48,26 +48,26 @@ namespace BRIRODOR.DalveTor.APIServiceData.APIDTOs.Legacy.Version20220706.LabelO
     }
 
     /// <summary>
-    /// Each MapFromLatest is called even for null parameters, and those mappers read their argument
-    /// directly, so a null parameter in latestData throws here; Value is not copied either.
+    /// Each parameter is converted only when set; unset parameters stay null. Value is not copied
+    /// either.
     /// </summary>
     public static Service MapFromLatest(ServiceData.APIDTOs.LabelOperations.Service latestData) {
       return new Service {
-        ADRParameter = ServiceParameterADR.MapFromLatest(latestData.ADRParameter),
+        ADRParameter = latestData.ADRParameter == null ? null : ServiceParameterADR.MapFromLatest(latestData.ADRParameter),
         Code = latestData.Code,
-        AOSParameter = ServiceParameterString.MapFromLatest(latestData.AOSParameter),
-        CS1Parameter = ServiceParameterString.MapFromLatest(latestData.CS1Parameter),
-        DDSParameter = ServiceParameterDateTime.MapFromLatest(latestData.DDSParameter),
-        DPVParameter = ServiceParameterStringDecimal.MapFromLatest(latestData.DPVParameter),
-        FDSParameter = ServiceParameterString.MapFromLatest(latestData.FDSParameter),
-        FSSParameter = ServiceParameterString.MapFromLatest(latestData.FSSParameter),
-        INSParameter = ServiceParameterDecimal.MapFromLatest(latestData.INSParameter),
-        MMPParameter = ServiceParameterDecimal.MapFromLatest(latestData.MMPParameter),
-        PSDParameter = ServiceParameterStringInteger.MapFromLatest(latestData.PSDParameter),
-        SDSParameter = ServiceParameterTimeRange.MapFromLatest(latestData.SDSParameter),
-        SM1Parameter = ServiceParameterString.MapFromLatest(latestData.SM1Parameter),
-        SM2Parameter = ServiceParameterString.MapFromLatest(latestData.SM2Parameter),
-        SZLParameter = ServiceParameterString.MapFromLatest(latestData.SZLParameter)
+        AOSParameter = latestData.AOSParameter == null ? null : ServiceParameterString.MapFromLatest(latestData.AOSParameter),
+        CS1Parameter = latestData.CS1Parameter == null ? null : ServiceParameterString.MapFromLatest(latestData.CS1Parameter),
+        DDSParameter = latestData.DDSParameter == null ? null : ServiceParameterDateTime.MapFromLatest(latestData.DDSParameter),
+        DPVParameter = latestData.DPVParameter == null ? null : ServiceParameterStringDecimal.MapFromLatest(latestData.DPVParameter),
+        FDSParameter = latestData.FDSParameter == null ? null : ServiceParameterString.MapFromLatest(latestData.FDSParameter),
+        FSSParameter = latestData.FSSParameter == null ? null : ServiceParameterString.MapFromLatest(latestData.FSSParameter),
+        INSParameter = latestData.INSParameter == null ? null : ServiceParameterDecimal.MapFromLatest(latestData.INSParameter),
+        MMPParameter = latestData.MMPParameter == null ? null : ServiceParameterDecimal.MapFromLatest(latestData.MMPParameter),
+        PSDParameter = latestData.PSDParameter == null ? null : ServiceParameterStringInteger.MapFromLatest(latestData.PSDParameter),
+        SDSParameter = latestData.SDSParameter == null ? null : ServiceParameterTimeRange.MapFromLatest(latestData.SDSParameter),
+        SM1Parameter = latestData.SM1Parameter == null ? null : ServiceParameterString.MapFromLatest(latestData.SM1Parameter),
+        SM2Parameter = latestData.SM2Parameter == null ? null : ServiceParameterString.MapFromLatest(latestData.SM2Parameter),
+        SZLParameter = latestData.SZLParameter == null ? null : ServiceParameterString.MapFromLatest(latestData.SZLParameter)
       };
     }
   }
