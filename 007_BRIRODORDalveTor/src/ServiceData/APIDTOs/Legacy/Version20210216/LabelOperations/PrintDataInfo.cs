@@ -76,7 +76,8 @@ namespace BRIRODOR.DalveTor.ServiceData.APIDTOs.Legacy.Version20210216.LabelOper
                 Parcel = Parcel?.MapToLatest(),
                 ParcelId = ParcelId,
                 ParcelNumber = ParcelNumber,
-                ParcelNumberWithCheckdigit = ParcelNumberWithCheckdigit
+                ParcelNumberWithCheckdigit = ParcelNumberWithCheckdigit,
+                Sort = Sort
             };
         }
 
@@ -95,7 +96,8 @@ namespace BRIRODOR.DalveTor.ServiceData.APIDTOs.Legacy.Version20210216.LabelOper
                 Parcel = latestData.Parcel != null ? Parcel.MapFromLatest(latestData.Parcel) : null,
                 ParcelId = latestData.ParcelId,
                 ParcelNumber = latestData.ParcelNumber,
-                ParcelNumberWithCheckdigit = latestData.ParcelNumberWithCheckdigit
+                ParcelNumberWithCheckdigit = latestData.ParcelNumberWithCheckdigit,
+                Sort = latestData.Sort
             };
         }
     }
