@@ -16,9 +16,6 @@ namespace BRIRODOR.DalveTor.APIServiceData.APIDTOs.Legacy.Version20220706.LabelO
     public long ParcelNumberWithCheckdigit { get; set; }
     public string Sort { get; set; }
 
-    /// <summary>
-    /// Sort is not copied here, so it is lost when converting to the current type.
-    /// </summary>
     public ServiceData.APIDTOs.LabelOperations.PrintDataInfo MapToLatest() {
       return new ServiceData.APIDTOs.LabelOperations.PrintDataInfo {
         B2CChar = this.B2CChar,
@@ -29,7 +26,8 @@ namespace BRIRODOR.DalveTor.APIServiceData.APIDTOs.Legacy.Version20220706.LabelO
         Parcel = this.Parcel?.MapToLatest(),
         ParcelId = this.ParcelId,
         ParcelNumber = this.ParcelNumber,
-        ParcelNumberWithCheckdigit = this.ParcelNumberWithCheckdigit
+        ParcelNumberWithCheckdigit = this.ParcelNumberWithCheckdigit,
+        Sort = this.Sort
       };
     }
 
@@ -47,7 +45,8 @@ namespace BRIRODOR.DalveTor.APIServiceData.APIDTOs.Legacy.Version20220706.LabelO
         Parcel = latestData.Parcel != null ? Parcel.MapFromLatest(latestData.Parcel) : null,
         ParcelId = latestData.ParcelId,
         ParcelNumber = latestData.ParcelNumber,
-        ParcelNumberWithCheckdigit = latestData.ParcelNumberWithCheckdigit
+        ParcelNumberWithCheckdigit = latestData.ParcelNumberWithCheckdigit,
+        Sort = latestData.Sort
       };
     }
   }

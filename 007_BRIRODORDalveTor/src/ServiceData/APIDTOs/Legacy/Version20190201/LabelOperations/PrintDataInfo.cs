@@ -52,7 +52,8 @@ namespace BRIRODOR.DalveTor.ServiceData.APIDTOs.Legacy.Version20190201.LabelOper
                 Parcel = this.Parcel?.MapToLatest(),
                 ParcelId = this.ParcelId,
                 ParcelNumber = this.ParcelNumber,
-                ParcelNumberWithCheckdigit = this.ParcelNumberWithCheckdigit
+                ParcelNumberWithCheckdigit = this.ParcelNumberWithCheckdigit,
+                Sort = this.Sort
             };
         }
 
@@ -72,7 +73,8 @@ namespace BRIRODOR.DalveTor.ServiceData.APIDTOs.Legacy.Version20190201.LabelOper
                 Parcel = latestData.Parcel != null ? Parcel.MapFromLatest(latestData.Parcel) : null,
                 ParcelId = latestData.ParcelId,
                 ParcelNumber = latestData.ParcelNumber,
-                ParcelNumberWithCheckdigit = latestData.ParcelNumberWithCheckdigit
+                ParcelNumberWithCheckdigit = latestData.ParcelNumberWithCheckdigit,
+                Sort = latestData.Sort
             };
         }
     }
