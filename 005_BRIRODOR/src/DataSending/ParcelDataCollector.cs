@@ -39,7 +39,7 @@ namespace BRIRODOR.DataSending
 
 		public Dictionary<string, Shipment[]> GetData()
 		{
-			using (DataTable dtParcelData = mdlMain.GetDBData(this.getParcelDataSql(), true, (OdbcConnection) null, true, false))
+			using (DataTable dtParcelData = mdlMain.GetDBData(this.getParcelDataSql(), true, null, true, false))
 			{
 				if (dtParcelData != null && dtParcelData.Rows.Count > 0)
 				{
@@ -56,7 +56,7 @@ namespace BRIRODOR.DataSending
 						.ToSafeDictionary(k => k.Key, v => v.Value);
 					SafeDictionary<long, DTU.Service[]> svcData = this.getServiceData(idsData);
 					if (svcData == null)
-						return (Dictionary<string, Shipment[]>) null;
+						return null;
 					// Rows are grouped by firstpnr, so one shipment holds every parcel sharing it,
 					// and r is the row with the lowest parcelnr. A shipment is held back while
 					// fewer rows than pcount are present and it was printed 5 minutes ago or less.
@@ -135,12 +135,12 @@ namespace BRIRODOR.DataSending
 							   group shipment by dataDstCtrCode;
 					// This holds every parcelnr read, including those of shipments held back by
 					// the 5-minute rule above.
-					this.SelectedParcels = dtParcelData.AsEnumerable().Select<DataRow, long>((Func<DataRow, long>) (r => Convert.ToInt64(r[1]))).ToArray<long>();
-					return list.ToDictionary<IGrouping<string, Shipment>, string, Shipment[]>((Func<IGrouping<string, Shipment>, string>) (k => k.Key), (Func<IGrouping<string, Shipment>, Shipment[]>) (v => v.ToArray<Shipment>()));
+					this.SelectedParcels = dtParcelData.AsEnumerable().Select<DataRow, long>(r => Convert.ToInt64(r[1])).ToArray<long>();
+					return list.ToDictionary<IGrouping<string, Shipment>, string, Shipment[]>(k => k.Key, v => v.ToArray<Shipment>());
 				}
 			}
 			// Returned when the query fails or finds no rows.
-			return (Dictionary<string, Shipment[]>) null;
+			return null;
 		}
 
 		/// <summary>
@@ -151,8 +151,8 @@ namespace BRIRODOR.DataSending
 		/// </summary>
 		private string getDataDstCtrCode(bool hasCOD, bool hasPSS, int? clientNr, int? iClientNr, string toCtrCode)
 		{
-			string a = clientNr.HasValue ? mdlMain.CnrToCtrCode(clientNr.Value.ToString()) : (string) null;
-			string str = iClientNr.HasValue ? mdlMain.CnrToCtrCode(iClientNr.Value.ToString()) : (string) null;
+			string a = clientNr.HasValue ? mdlMain.CnrToCtrCode(clientNr.Value.ToString()) : null;
+			string str = iClientNr.HasValue ? mdlMain.CnrToCtrCode(iClientNr.Value.ToString()) : null;
 			if (!hasPSS && hasCOD && (str != null && str == toCtrCode))
 				return str;
 			return a;
@@ -160,7 +160,7 @@ namespace BRIRODOR.DataSending
 
 		public string getParcelDataSql()
 		{
-			return string.Format(ParcelDataCollector.BASE_COL_SQL, (object) string.Join(",", ParcelDataCollector.sqlFields), (object) this.whereSql);
+			return string.Format(ParcelDataCollector.BASE_COL_SQL, string.Join(",", ParcelDataCollector.sqlFields), this.whereSql);
 		}
 
 		private string whereSql
@@ -175,12 +175,12 @@ namespace BRIRODOR.DataSending
 					case CollectionType.Today:
 						// Matches on the date prefix of printed, in the same yyyy.MM.dd layout
 						// that is parsed in GetData.
-						return string.Format("substring(printed,1,10)='{0:yyyy.MM.dd}'", (object) DateTime.Now);
+						return string.Format("substring(printed,1,10)='{0:yyyy.MM.dd}'", DateTime.Now);
 					case CollectionType.Selected:
 						// Picks whole shipments: any selected parcel pulls in every parcel with
 						// the same firstpnr. Numbers are zero-padded to 11 digits and quoted, so
 						// 12345 becomes '00000012345'.
-						return string.Format("firstpnr IN (SELECT firstpnr FROM parcels WHERE parcelnr IN ({0}))", (object) string.Join(",", ((IEnumerable<long>) this.SelectedParcels).Select<long, string>((Func<long, string>) (i => string.Format("'{0:00000000000}'", (object) i))).ToArray<string>()));
+						return string.Format("firstpnr IN (SELECT firstpnr FROM parcels WHERE parcelnr IN ({0}))", string.Join(",", this.SelectedParcels.Select<long, string>(i => string.Format("'{0:00000000000}'", i)).ToArray<string>()));
 					default:
 						throw new NotSupportedException();
 				}
@@ -192,19 +192,19 @@ namespace BRIRODOR.DataSending
 			SafeDictionary<long, string> smsToSend = this.getSMSToSend();
 			// If the SMS query fails, service data is treated as unavailable, not merely empty.
 			if (smsToSend == null)
-				return (SafeDictionary<long, DTU.Service[]>) null;
+				return null;
 			// serviceid>1 keeps ids 0 and 1 out of the result. Rows whose service id is unknown or
 			// unmapped are dropped by getSvData returning null.
-			using (DataTable dtData = mdlMain.GetDBData(string.Format("SELECT parcelnr, serviceid, info FROM services WHERE parcelnr IN (SELECT parcelnr FROM parcels WHERE (deleted='' OR deleted IS NULL) AND {0}) AND serviceid>1", (object) this.whereSql), true, (OdbcConnection) null, true, false))
+			using (DataTable dtData = mdlMain.GetDBData(string.Format("SELECT parcelnr, serviceid, info FROM services WHERE parcelnr IN (SELECT parcelnr FROM parcels WHERE (deleted='' OR deleted IS NULL) AND {0}) AND serviceid>1", this.whereSql), true, null, true, false))
 			{
 				if (dtData == null)
-					return (SafeDictionary<long, DTU.Service[]>) null;
+					return null;
 				SafeDictionary<long, DTU.Service[]> result = (from r in dtData.AsEnumerable()
 															 let i = new { PclID = Convert.ToInt64(r[0]), SvID = Convert.ToInt32(r[1]), SvInfo = Convert.ToString(r[2]) }
 															 let svItem = this.getSvData(i.SvID, i.SvInfo, idsData[i.PclID], smsToSend[i.PclID])
 															 where svItem != null
 															 group svItem by i.PclID)
-						.ToSafeDictionary<IGrouping<long, DTU.Service>, long, DTU.Service[]>((Func<IGrouping<long, DTU.Service>, long>) (k => k.Key), (Func<IGrouping<long, DTU.Service>, DTU.Service[]>) (v => v.ToArray<DTU.Service>()));
+						.ToSafeDictionary<IGrouping<long, DTU.Service>, long, DTU.Service[]>(k => k.Key, v => v.ToArray<DTU.Service>());
                 // With no services, there is no SM1 entry to attach SMS texts to.
                 if (result.Count == 0)
 					return result;
@@ -215,7 +215,7 @@ namespace BRIRODOR.DataSending
                     Service[] servicesDatas = result[k.Key];
                     if (servicesDatas == null)
                         return;
-                    Service seviceByCode = servicesDatas.FirstOrDefault<Service>((Func<Service, bool>)(i => i.Code == "SM1"));
+                    Service seviceByCode = servicesDatas.FirstOrDefault<Service>(i => i.Code == "SM1");
                     if (seviceByCode == null)
                         return;
                     seviceByCode.Info = seviceByCode.Info.Union<ServiceInfo>( new[] { new ServiceInfo() { InfoType = ServiceInfoType.SMSText, InfoData = k.Value } }).ToArray<ServiceInfo>();
@@ -233,7 +233,7 @@ namespace BRIRODOR.DataSending
 		{
 			BRIRODOR.Services.servicesItem svc;
 			if (!BRIRODOR.Services.ServicesUtil.Instance.Data.Names_D.TryGetValue(svID, out svc))
-				return (Service)null;
+				return null;
 			// SMS with no text falls through and is passed on as plain code SMS.
 			if (svc.GLOID == "SMS" && !string.IsNullOrEmpty(smsText))
 				return this.getOneSvData(svc.GLOID, ServiceInfoType.ServiceCode, svInfo, new ServiceInfo[1]
@@ -263,9 +263,9 @@ namespace BRIRODOR.DataSending
 				string[] strArray = svInfo.Split('|');
 				if (strArray.Length == 2)
 					return this.getOneSvData(strArray[0], strArray[1]);
-				return this.getOneSvData(strArray[0], (string)null);
+				return this.getOneSvData(strArray[0], null);
 			}
-			return (Service)null;
+			return null;
 		}
 
 		private SafeDictionary<long, string> getSMSToSend()
@@ -273,17 +273,17 @@ namespace BRIRODOR.DataSending
 			string sSql;
 			// Today collects no SMS texts at all; it returns an empty map, not null.
 			if (this.currentCType == CollectionType.Regular)
-				sSql = string.Format("SELECT parcelnr, smstext FROM smsdata WHERE sendasap=1 AND parcelnr IN (SELECT parcelnr FROM parcels WHERE (deleted='' OR deleted IS NULL) AND {0})", (object) this.whereSql);
+				sSql = string.Format("SELECT parcelnr, smstext FROM smsdata WHERE sendasap=1 AND parcelnr IN (SELECT parcelnr FROM parcels WHERE (deleted='' OR deleted IS NULL) AND {0})", this.whereSql);
 			else if (this.currentCType == CollectionType.Selected)
-				sSql = string.Format("SELECT parcelnr, smstext FROM smsdata WHERE parcelnr IN ({0})", (object) string.Join(",", ((IEnumerable<long>) this.SelectedParcels).Select<long, string>((Func<long, string>) (i => string.Format("'{0:D11}'", (object) i))).ToArray<string>()));
+				sSql = string.Format("SELECT parcelnr, smstext FROM smsdata WHERE parcelnr IN ({0})", string.Join(",", this.SelectedParcels.Select<long, string>(i => string.Format("'{0:D11}'", i)).ToArray<string>()));
 			else
 				return new SafeDictionary<long, string>();
-            using (DataTable dtData = mdlMain.GetDBData(sSql, true, (OdbcConnection) null, true, false))
+            using (DataTable dtData = mdlMain.GetDBData(sSql, true, null, true, false))
 			{
 				// null signals a failed query and makes getServiceData return null too.
 				if (dtData == null)
-					return (SafeDictionary<long, string>) null;
-				return dtData.AsEnumerable().ToSafeDictionary<DataRow, long, string>((Func<DataRow, long>) (k => Convert.ToInt64(k[0])), (Func<DataRow, string>) (v => Convert.ToString(v[1])));
+					return null;
+				return dtData.AsEnumerable().ToSafeDictionary<DataRow, long, string>(k => Convert.ToInt64(k[0]), v => Convert.ToString(v[1]));
 			}
 		}
 
