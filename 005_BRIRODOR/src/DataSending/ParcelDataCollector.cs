@@ -215,10 +215,10 @@ namespace BRIRODOR.DataSending
                     Service[] servicesDatas = result[k.Key];
                     if (servicesDatas == null)
                         return;
-                    Service seviceByCode = servicesDatas.FirstOrDefault<Service>(i => i.Code == "SM1");
-                    if (seviceByCode == null)
+                    Service sm1Service = servicesDatas.FirstOrDefault<Service>(i => i.Code == "SM1");
+                    if (sm1Service == null)
                         return;
-                    seviceByCode.Info = seviceByCode.Info.Union<ServiceInfo>( new[] { new ServiceInfo() { InfoType = ServiceInfoType.SMSText, InfoData = k.Value } }).ToArray<ServiceInfo>();
+                    sm1Service.Info = sm1Service.Info.Union<ServiceInfo>( new[] { new ServiceInfo() { InfoType = ServiceInfoType.SMSText, InfoData = k.Value } }).ToArray<ServiceInfo>();
                 });
 					
 				return result;

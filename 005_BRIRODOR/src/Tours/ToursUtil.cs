@@ -390,9 +390,9 @@ namespace BRIRODOR.Tours {
 			return records
 				.Where(oneTour => oneTour.ZipCode != null && oneTour.CountryCode != null)
 				.GroupBy(oneTour => oneTour.CountryCode)
-				.Select(department => new KeyValuePair<string, Dictionary<string, ToursData>>(
-					department.Key,
-					department.GroupBy(userInDepartment => userInDepartment.ZipCode)
+				.Select(byCountry => new KeyValuePair<string, Dictionary<string, ToursData>>(
+					byCountry.Key,
+					byCountry.GroupBy(record => record.ZipCode)
 					.Select(zipGroup => new KeyValuePair<string, ToursData>(zipGroup.Key, zipGroup.First()))
 					.ToDictionary(key => key.Key, value => value.Value)
 				))
