@@ -128,13 +128,21 @@ namespace BRIRODOR.Tests
                 // cities_hu.xml also holds a village without streets, which must not keep the file from loading.
                 Ui.Answering("FrmSelectZC", z =>
                 {
-                    // The city box stays greyed till a county is chosen, here through the full-text search.
-                    cityAtStart = Ui.Find<ComboBox>(z, "cmbCity").Enabled;
-                    var search = Ui.Find<ComboBox>(z, "cmbSearch");
-                    search.SelectedIndex = search.Items.Cast<string>().ToList().FindIndex(i => i.Contains("Nádor utca"));
-                    Ui.Call(z, "cmbs_KeyUp", search, new KeyEventArgs(Keys.Return));
-                    cityAfter = Ui.Find<ComboBox>(z, "cmbCity").Enabled;
-                    Ui.Find<Button>(z, "btnOK").PerformClick();
+                    // Load pumps events between filling the search and the county list, so the answer waits for the counties.
+                    var loaded = new Timer { Interval = 100 };
+                    loaded.Tick += (s, e) =>
+                    {
+                        if (Ui.Find<ComboBox>(z, "cmbCounty").Items.Count == 0) return;
+                        loaded.Dispose();
+                        // The city box stays greyed till a county is chosen, here through the full-text search.
+                        cityAtStart = Ui.Find<ComboBox>(z, "cmbCity").Enabled;
+                        var search = Ui.Find<ComboBox>(z, "cmbSearch");
+                        search.SelectedIndex = search.Items.Cast<string>().ToList().FindIndex(i => i.Contains("Nádor utca"));
+                        Ui.Call(z, "cmbs_KeyUp", search, new KeyEventArgs(Keys.Return));
+                        cityAfter = Ui.Find<ComboBox>(z, "cmbCity").Enabled;
+                        Ui.Find<Button>(z, "btnOK").PerformClick();
+                    };
+                    loaded.Start();
                 }, f.btnSelectZipCode.PerformClick);
                 Assert.False(cityAtStart);
                 Assert.True(cityAfter);
