@@ -541,7 +541,7 @@ Partial Public Class FrmListForPrint2
         If expression.Length > 0 AndAlso expression <> searchInitText Then
             ' Lowercased and passed through RemoveDiacritics, the same way getFilterExpr builds
             ' filterexpr, so the two can match.
-            filterCond.Add(String.Format("filterexpr like '%{0}%'", RemoveDiacritics(expression.ToLower).Replace("'", "''")))
+            filterCond.Add(String.Format("filterexpr like '%{0}%'", escapeLikeValue(RemoveDiacritics(expression.ToLower)).Replace("'", "''")))
         End If
 
         ' Index 0 of cmbInvoicing means no invoicing filter.
@@ -554,6 +554,20 @@ Partial Public Class FrmListForPrint2
         Else
             Return Nothing
         End If
+    End Function
+
+    Private Function escapeLikeValue(value As String) As String
+        Dim sb As New System.Text.StringBuilder
+
+        For Each c As Char In value
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+
+        Return sb.ToString
     End Function
 
     Private Sub txtFilter_Leave(sender As Object, e As EventArgs) Handles txtFilter.Leave

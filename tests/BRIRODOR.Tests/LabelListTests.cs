@@ -52,6 +52,10 @@ namespace BRIRODOR.Tests
                 var f = main.OwnedForms.OfType<FrmListForPrint2>().Single();
                 Application.DoEvents();
                 Assert.Equal(2, f.dgvList.Rows.Count);
+                // A wildcard typed amid the search text is searched for as it is.
+                f.txtFilter.Text = "beta%bt";
+                Assert.Equal(0, f.dgvList.Rows.Count);
+                f.txtFilter.Text = "";
                 int row = f.dgvList.Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells[1].Value == "20200000022").Index;
                 f.dgvList.Rows[row].Cells[0].Value = 1;
                 Ui.Call(f, "dgvList_CellContentClick", null, new DataGridViewCellEventArgs(0, row));
