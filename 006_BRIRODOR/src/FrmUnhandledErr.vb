@@ -19,7 +19,7 @@ Public Class FrmUnhandledErr
             ' and the catch below reports that instead of letting it escape.
             Process.Start(String.Format("mailto:errorreport@vendor.example?subject={0}&body={1}", _
                                     Uri.EscapeUriString("BRIRODOR Connect - Unhandled exception"), _
-                                    Uri.EscapeUriString(generateBody())))
+                                    Uri.EscapeDataString(generateBody())))
         Catch ex As Exception
             MsgBox("Unable to initialize email sending: " & ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
