@@ -149,7 +149,7 @@ Public Class LoadData
                 ' The check uses the cleaned name, so a repeated header gets "_" and its position
                 ' appended. For example, a second "Name" in column 4 becomes "Name_4".
                 If datTab.Columns.Contains(removeSpecChars(headers(n))) Then
-                    headers(n) = headers(n) & "_" & n.ToString
+                    headers(n) = removeSpecChars(headers(n)) & "_" & n.ToString
                 End If
                 datTab.Columns.Add(removeSpecChars(headers(n)), System.Type.GetType("System.String"))
             Next
@@ -178,7 +178,7 @@ Public Class LoadData
 
             ' Strips one enclosing pair of quotes, then collapses doubled quotes. '"a""b"' becomes
             ' 'a"b'.
-            If str.StartsWith(specChar) AndAlso str.EndsWith(specChar) Then
+            If str.Length >= 2 AndAlso str.StartsWith(specChar) AndAlso str.EndsWith(specChar) Then
                 str = str.Substring(1, str.Length - 2)
             End If
 
@@ -193,7 +193,7 @@ Public Class LoadData
 
         If Not importSettings.General.Username = "" Then
             s = s & "User Id=" & importSettings.General.Username & ";" & _
-            "Password  admin;Password=" & importSettings.General.Password
+            "Password=" & importSettings.General.Password
         End If
 
         Return s

@@ -114,7 +114,8 @@ namespace BRIRODOR.Tests
             {
                 range();
                 string dir = AppFolder.NewTempDir(), file = Path.Combine(dir, "orders.csv"), name = "test " + Guid.NewGuid();
-                File.WriteAllText(file, Csv);
+                // An unmapped column whose one field is a lone quote.
+                File.WriteAllText(file, Csv.Replace("Count\n", "Count;Note\n").Replace(";R3;\n", ";R3;;\"\n"));
                 csvSettings(file, Path.Combine(dir, "done")).Save(settingsFile, name, "PDI");
                 try
                 {
