@@ -127,7 +127,7 @@ Public Class frmAddrChange
       Dim sms As SMSNumber = Nothing
       ' Rebuilds the full number from the area label, the operator and the local part before
       ' parsing.
-      Dim OK = Services.SMSNumber.TryParse(_CR.CtrCode, lblPhoneAreaNr.Text & cmbSMS.Text & txtSMS.Text, sms)
+      Dim OK = Not IsNothing(_CR) AndAlso Services.SMSNumber.TryParse(_CR.CtrCode, lblPhoneAreaNr.Text & cmbSMS.Text & txtSMS.Text, sms)
       SetErrColor(txtSMS, Not OK)
       If Not OK Then
         IsOK = False
