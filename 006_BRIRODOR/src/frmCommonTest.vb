@@ -133,7 +133,7 @@ Public Class frmCommonTest
         'errokezelés bekötése
         AddHandler phpSvc.ErrorOccured, AddressOf phpWebSvcErrHandler
 
-        If phpSvc.Test("HU") Then
+        If phpSvc.Test(CtrCodeID) Then
             ' Only a successful test writes HttpDataSending = 1; a failure leaves the stored
             ' setting as it was.
             SetXmlAttr("Settings", "HttpDataSending", CStr(1), "")
