@@ -889,12 +889,13 @@ Partial Public Class frmCreate
     End Sub
 
     Private Sub btnDB_Click(sender As Object, e As EventArgs) Handles btnDB.Click
-        Dim x As New frmSelectDB
-        If x.ShowDialog = Windows.Forms.DialogResult.OK Then
-            PopulateCMBs()
-            SelectCmbItemByClData(cmbSender, cmbSender.Tag, GetDefSender)
-            cmbConsig.Focus()
-        End If
+        Using x As New frmSelectDB
+            If x.ShowDialog = Windows.Forms.DialogResult.OK Then
+                PopulateCMBs()
+                SelectCmbItemByClData(cmbSender, cmbSender.Tag, GetDefSender)
+                cmbConsig.Focus()
+            End If
+        End Using
     End Sub
 
     Private Sub btnChange_Click(sender As Object, e As EventArgs) Handles btnChange.Click
@@ -1284,8 +1285,9 @@ Partial Public Class frmCreate
 
     Private Sub btnPNRangeOrder_Click(sender As Object, e As EventArgs) Handles btnPNRangeOrder.Click
         ' Zones above 2 are passed to the order form as a flag.
-        Dim frm = New frmPNRangeOrder(cmbParcelRange.SelectedValue, Zone > 2)
-        frm.ShowDialog(Me)
+        Using frm = New frmPNRangeOrder(cmbParcelRange.SelectedValue, Zone > 2)
+            frm.ShowDialog(Me)
+        End Using
         ' The handler is run again so that the parcel range reflects anything changed in the order
         ' form.
         cmbParcelRange_SelectedIndexChanged(Me, Nothing)
