@@ -116,7 +116,9 @@ Public Class frmCreateReport
                         ' Each known field is shown with its width in parentheses, which GetWidth
                         ' reads back. A measured width of 100 gives CInt(100 / 3.937 + 1) = 26,
                         ' shown as "Field (26)".
-                        varlist.Items(i) = varlist.Tag.items(i) & " (" & CInt(CreateGraphics.MeasureString(GetXmlAttr("Fields/" & varlist.Tag.items(i), "DefText", ProgMap, ""), lblFont.Tag).Width / 3.937F + 1) & ")"
+                        Using g As Graphics = CreateGraphics()
+                            varlist.Items(i) = varlist.Tag.items(i) & " (" & CInt(g.MeasureString(GetXmlAttr("Fields/" & varlist.Tag.items(i), "DefText", ProgMap, ""), lblFont.Tag).Width / 3.937F + 1) & ")"
+                        End Using
                     End If
                 Next
             End If
@@ -186,7 +188,9 @@ Public Class frmCreateReport
     End Function
 
     Private Sub frmLabelImport_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(88, 53, 255)), 0, 375, Me.ClientSize.Width, 375)
+        Using p As New Pen(Color.FromArgb(88, 53, 255))
+            e.Graphics.DrawLine(p, 0, 375, Me.ClientSize.Width, 375)
+        End Using
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -210,7 +214,9 @@ Public Class frmCreateReport
     End Sub
 
     Private Sub Panels_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlIntro.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(88, 53, 255)), 0, 0, sender.Width - 1, sender.Height - 1)
+        Using p As New Pen(Color.FromArgb(88, 53, 255))
+            e.Graphics.DrawRectangle(p, 0, 0, sender.Width - 1, sender.Height - 1)
+        End Using
     End Sub
 
     Private Sub txtName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtName.TextChanged
