@@ -70,7 +70,9 @@ Public Class frmDataCtrl
     End Sub
 
     Private Sub frmLabelImport_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(88, 53, 255)), 0, 375, Me.ClientSize.Width, 375)
+        Using aPen As New Pen(Color.FromArgb(88, 53, 255))
+            e.Graphics.DrawLine(aPen, 0, 375, Me.ClientSize.Width, 375)
+        End Using
     End Sub
 
     Private Sub vsbPreview_ValueChanged(sender As Object, e As EventArgs) Handles vsbPreview.ValueChanged
