@@ -1,10 +1,10 @@
 Public Class FrmDisableBck
-    Private Sub FrmDisableBck_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmDisableBck_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
         Using frm = New frmNoDataSent
             frm.Tag = Me.Tag
-            ' ShowDialog blocks Load until the notice closes; its result becomes this backdrop's
+            ' ShowDialog blocks Shown until the notice closes; its result becomes this backdrop's
             ' result.
-            Me.DialogResult = frm.ShowDialog(Me.Parent)
+            Me.DialogResult = frm.ShowDialog(Me)
         End Using
         Close()
     End Sub
