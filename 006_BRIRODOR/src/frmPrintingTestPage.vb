@@ -49,7 +49,9 @@ Partial Public Class frmPrintingTestPage
     End Sub
 
     Private Sub frmPrintingTestPage_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(88, 53, 255)), 0, Me.ClientSize.Height - 105, Me.ClientSize.Width, Me.ClientSize.Height - 105)
+        Using linePen As New Pen(Color.FromArgb(88, 53, 255))
+            e.Graphics.DrawLine(linePen, 0, Me.ClientSize.Height - 105, Me.ClientSize.Width, Me.ClientSize.Height - 105)
+        End Using
     End Sub
 
     Private Sub pctPreview_Paint(sender As Object, e As PaintEventArgs) Handles pctPreview.Paint
@@ -89,7 +91,9 @@ Partial Public Class frmPrintingTestPage
 
             e.Graphics.ScaleTransform(0.85, 0.85)
             ' The T format loads no preview image, so a white square stands in for the label area.
-            e.Graphics.FillRectangle(New SolidBrush(Color.White), 212.598F, 27.559F, 334.645F, 334.645F)
+            Using whiteBrush As New SolidBrush(Color.White)
+                e.Graphics.FillRectangle(whiteBrush, 212.598F, 27.559F, 334.645F, 334.645F)
+            End Using
         End If
 
         DrawTestPage(e.Graphics)
@@ -139,10 +143,14 @@ Partial Public Class frmPrintingTestPage
 
     Private Sub pctUp_Paint(sender As Object, e As PaintEventArgs) Handles pctUp.Paint
         If sender.Tag Then
-            e.Graphics.FillPolygon(New SolidBrush(Me.ForeColor), {New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height - 5), New PointF(sender.width / 2, 5)})
+            Using arrowBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.FillPolygon(arrowBrush, {New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height - 5), New PointF(sender.width / 2, 5)})
+            End Using
         End If
 
-        e.Graphics.DrawPolygon(New Pen(Me.ForeColor, 2), {New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height - 5), New PointF(sender.width / 2, 5)})
+        Using arrowPen As New Pen(Me.ForeColor, 2)
+            e.Graphics.DrawPolygon(arrowPen, {New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height - 5), New PointF(sender.width / 2, 5)})
+        End Using
     End Sub
     Private Sub pctDown_MouseUp(sender As Object, e As MouseEventArgs) Handles pctDown.MouseUp
         If LabelType = "L" Then
@@ -158,10 +166,14 @@ Partial Public Class frmPrintingTestPage
 
     Private Sub pctDown_Paint(sender As Object, e As PaintEventArgs) Handles pctDown.Paint
         If sender.Tag Then
-            e.Graphics.FillPolygon(New SolidBrush(Me.ForeColor), {New PointF(5, 5), New PointF(sender.width - 5, 5), New PointF(sender.width / 2, sender.height - 5)})
+            Using arrowBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.FillPolygon(arrowBrush, {New PointF(5, 5), New PointF(sender.width - 5, 5), New PointF(sender.width / 2, sender.height - 5)})
+            End Using
         End If
 
-        e.Graphics.DrawPolygon(New Pen(Me.ForeColor, 2), {New PointF(5, 5), New PointF(sender.width - 5, 5), New PointF(sender.width / 2, sender.height - 5)})
+        Using arrowPen As New Pen(Me.ForeColor, 2)
+            e.Graphics.DrawPolygon(arrowPen, {New PointF(5, 5), New PointF(sender.width - 5, 5), New PointF(sender.width / 2, sender.height - 5)})
+        End Using
     End Sub
 
     Private Sub pctLeft_MouseUp(sender As Object, e As MouseEventArgs) Handles pctLeft.MouseUp
@@ -178,10 +190,14 @@ Partial Public Class frmPrintingTestPage
 
     Private Sub pctLeft_Paint(sender As Object, e As PaintEventArgs) Handles pctLeft.Paint
         If sender.Tag Then
-            e.Graphics.FillPolygon(New SolidBrush(Me.ForeColor), {New PointF(sender.width - 5, 5), New PointF(sender.width - 5, sender.height - 5), New PointF(5, sender.height / 2)})
+            Using arrowBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.FillPolygon(arrowBrush, {New PointF(sender.width - 5, 5), New PointF(sender.width - 5, sender.height - 5), New PointF(5, sender.height / 2)})
+            End Using
         End If
 
-        e.Graphics.DrawPolygon(New Pen(Me.ForeColor, 2), {New PointF(sender.width - 5, 5), New PointF(sender.width - 5, sender.height - 5), New PointF(5, sender.height / 2)})
+        Using arrowPen As New Pen(Me.ForeColor, 2)
+            e.Graphics.DrawPolygon(arrowPen, {New PointF(sender.width - 5, 5), New PointF(sender.width - 5, sender.height - 5), New PointF(5, sender.height / 2)})
+        End Using
     End Sub
 
     Private Sub pctRight_MouseUp(sender As Object, e As MouseEventArgs) Handles pctRight.MouseUp
@@ -198,10 +214,14 @@ Partial Public Class frmPrintingTestPage
 
     Private Sub pctRight_Paint(sender As Object, e As PaintEventArgs) Handles pctRight.Paint
         If sender.Tag Then
-            e.Graphics.FillPolygon(New SolidBrush(Me.ForeColor), {New PointF(5, 5), New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height / 2)})
+            Using arrowBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.FillPolygon(arrowBrush, {New PointF(5, 5), New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height / 2)})
+            End Using
         End If
 
-        e.Graphics.DrawPolygon(New Pen(Me.ForeColor, 2), {New PointF(5, 5), New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height / 2)})
+        Using arrowPen As New Pen(Me.ForeColor, 2)
+            e.Graphics.DrawPolygon(arrowPen, {New PointF(5, 5), New PointF(5, sender.height - 5), New PointF(sender.width - 5, sender.height / 2)})
+        End Using
     End Sub
 
     Private Sub btnAgain_Click(sender As Object, e As EventArgs) Handles btnAgain.Click
