@@ -96,11 +96,11 @@ Public Class frmSMSNumberInput
             ' SMS Nummernkreis und mögliche Operatoren
             If "+" & smsCountryRec.AreaCode <> lblCountryCallNum.Text Then
                 lblCountryCallNum.Text = "+" & smsCountryRec.AreaCode
-                cmbSMS.Items.Clear()
-
-                ' The codes are separated by semicolons, so "150;151" gives two entries.
-                cmbSMS.Items.AddRange(smsCountryRec.OpCodes.Split(";"c))
             End If
+            cmbSMS.Items.Clear()
+
+            ' The codes are separated by semicolons, so "150;151" gives two entries.
+            cmbSMS.Items.AddRange(smsCountryRec.OpCodes.Split(";"c))
 
         Else
             ' Alle SMS Optionen deaktivieren
