@@ -23,6 +23,7 @@ Public Class frmServLabels
       imgPict = CType(ResMan.GetObject("ServLabel_" & LblLng & PictNrs(ICnt).ToString("00")), Image)
       If Not IsNothing(imgPict) Then
         e.Graphics.DrawImage(imgPict, (160 + 20) * ICnt, 5, 160, 112)
+        imgPict.Dispose()
       End If
     Next
   End Sub
