@@ -66,17 +66,19 @@ Module mdlDataTransfer
     ''' </summary>
     Public ReadOnly Property DataSendingTmpFolder() As String
         Get
-            ' The path is built and the folder created only on first access.
+            ' The path is kept once its folder exists. A folder that cannot be created is tried
+            ' again at the next access; meanwhile the path is returned, and the self-test reports it.
             If IsNothing(_dataSendingTmpFolder) Then
-                _dataSendingTmpFolder = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "BRIRODOR Connect"), "DataSendingTmp")
-                If Not Directory.Exists(_dataSendingTmpFolder) Then
+                Dim tmpFolder As String = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "BRIRODOR Connect"), "DataSendingTmp")
+                If Not Directory.Exists(tmpFolder) Then
                     Try
-                        Directory.CreateDirectory(_dataSendingTmpFolder)
+                        Directory.CreateDirectory(tmpFolder)
                     Catch ex As Exception
-                        MsgBox(String.Format("Unable to create temporary directory {0} for datansending!", _dataSendingTmpFolder), MsgBoxStyle.Critical, "Error")
-                        Return Nothing
+                        MsgBox(String.Format("Unable to create temporary directory {0} for datansending!", tmpFolder), MsgBoxStyle.Critical, "Error")
+                        Return tmpFolder
                     End Try
                 End If
+                _dataSendingTmpFolder = tmpFolder
             End If
             Return _dataSendingTmpFolder
         End Get
