@@ -407,8 +407,8 @@ Partial Module mdlMain
             GetFileFromDlg = ""
         Else
             GetFileFromDlg = MyDlg.FileName
-            MyDlg.Dispose()
         End If
+        MyDlg.Dispose()
     End Function
 
     Public Function GetFolderFromDlg(Optional FPath As String = "", Optional Info As String = "") As String
@@ -477,6 +477,7 @@ Partial Module mdlMain
             MyZipForm.ShowDialog()
         End If
         ShowZipForm = CStr(MyZipForm.Tag)
+        MyZipForm.Dispose()
         MyZipForm = Nothing
     End Function
 
@@ -556,7 +557,7 @@ Partial Module mdlMain
     ''' </summary>
     Public Function ModifyNotNum(Expression As String) As String
         If IsNumeric(Expression) Then
-            Return Trim(Str(Val(Expression)))
+            Return Trim(Str(Double.Parse(Expression)))
         Else
             Return "'" & Expression & "'"
         End If
@@ -692,14 +693,14 @@ Partial Module mdlMain
     End Function
 
     ''' <summary>
-    ''' Lists files whose Version in update.xml is greater than the installed one. Versions are
-    ''' compared as text, character by character, so "1.10" counts as less than "1.9".
+    ''' Lists files whose Version in update.xml is greater than the installed one. Dotted numeric
+    ''' versions are compared by component, so "1.10" counts as greater than "1.9"; others as text.
     ''' </summary>
     Public Function NeedToUpdate() As String()
         Dim ToUpdate As String = ""
         For Each MyFile As Xml.XmlNode In mdlXml.GetXmlNodeList("*", Application.StartupPath & "\update.xml")
             If MyFile.Attributes("Version").Value <> "" Then
-                If MyFile.Attributes("Version").Value > mdlXml.GetXmlAttr("Update/Files/" & MyFile.Name, "Version", "", "") Then ToUpdate &= "|" & MyFile.Name
+                If isNewerVersion(MyFile.Attributes("Version").Value, mdlXml.GetXmlAttr("Update/Files/" & MyFile.Name, "Version", "", "")) Then ToUpdate &= "|" & MyFile.Name
             End If
         Next
 
@@ -710,6 +711,13 @@ Partial Module mdlMain
         Else
             NeedToUpdate = Split(Mid(ToUpdate, 2), "|")
         End If
+    End Function
+
+    Private Function isNewerVersion(newVer As String, oldVer As String) As Boolean
+        Dim nv As Version = Nothing
+        Dim ov As Version = Nothing
+        If Version.TryParse(newVer, nv) AndAlso Version.TryParse(oldVer, ov) Then Return nv > ov
+        Return newVer > oldVer
     End Function
 
     ''' <summary>
@@ -1033,7 +1041,11 @@ Partial Module mdlMain
             PrintProcId = Shell("""" & PDFApp & """ /t """ & File & """", AppWinStyle.NormalFocus)
             Threading.Thread.Sleep(3000)
             Application.DoEvents()
-            PrintProc = Process.GetProcessById(PrintProcId)
+            Try
+                PrintProc = Process.GetProcessById(PrintProcId)
+            Catch ex As ArgumentException
+                PrintProc = Nothing
+            End Try
             If Not IsNothing(PrintProc) Then PrintProc.CloseMainWindow()
             Threading.Thread.Sleep(1000)
             Application.DoEvents()

@@ -81,7 +81,7 @@ namespace BRIRODOR.Tests
             using (var s = new StandIn())
             {
                 string live = Directory.CreateDirectory(Path.Combine(s.State, "update", "live")).FullName;
-                File.WriteAllText(Path.Combine(live, "update.xml"), "<Update Forced=\"Scheduled\"><Help.htm Version=\"2.0\"/><countries.xml Version=\"1.0\"/></Update>");
+                File.WriteAllText(Path.Combine(live, "update.xml"), "<Update Forced=\"Scheduled\"><Help.htm Version=\"1.10\"/><countries.xml Version=\"1.0\"/></Update>");
                 File.WriteAllText(Path.Combine(live, "Help.htm"), "new help");
                 string help = Path.Combine(s.Bin, "Help.htm"), oldHelp = File.ReadAllText(help);
 
@@ -97,14 +97,15 @@ namespace BRIRODOR.Tests
         {
             using (new TestDb())
             {
-                // countries.xml is installed in the version update.xml names: only Help.htm is newer.
+                // countries.xml is installed in the version update.xml names: only Help.htm is newer, 1.10 after 1.9.
                 mdlXml.SetXmlAttr("Update/Files/countries.xml", "Version", "1.0", "");
+                mdlXml.SetXmlAttr("Update/Files/Help.htm", "Version", "1.9", "");
                 Assert.True(check(out ForcedUpdateReason? reason));
                 Assert.Equal(ForcedUpdateReason.Scheduled, reason);
                 Assert.Equal("new help", File.ReadAllText(Path.Combine(appUpdate, "Help.htm")));
 
                 Updater.DoUpdate(false);
-                Assert.Equal("2.0", mdlXml.GetXmlAttr("Update/Files/Help.htm", "Version", "", ""));
+                Assert.Equal("1.10", mdlXml.GetXmlAttr("Update/Files/Help.htm", "Version", "", ""));
                 // update.exe waits for the program it was started for: this process, which runs the program's code.
                 Thread.Sleep(3000);
                 Assert.NotEqual("new help", File.ReadAllText(Path.Combine(Application.StartupPath, "Help.htm")));
