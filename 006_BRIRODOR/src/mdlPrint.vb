@@ -551,7 +551,7 @@ Partial Module mdlPrint
          Dim Arr() As String = Split(DrawString, " ")
          Select Case Arr.Length
             Case 2
-               MovePos = Arr(0).Length
+               MovePos = Arr(0).Length + 1
             Case Else
                ' The space nearest the midpoint is chosen, and on a tie the one after it wins. J1
                ' = 0 means there is no space after the midpoint.
@@ -654,7 +654,9 @@ Partial Module mdlPrint
             With MyGraphics
                .TranslateTransform(X1, Y1)
                .RotateTransform(nodeR)
-               .DrawImage(Image.FromFile(FName), 0, 0, W, H)
+               Using img As Image = Image.FromFile(FName)
+                  .DrawImage(img, 0, 0, W, H)
+               End Using
                .RotateTransform(-nodeR)
                .TranslateTransform(-X1, -Y1)
             End With
