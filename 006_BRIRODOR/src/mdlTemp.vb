@@ -19,7 +19,7 @@ Module mdlTemp
         For irow As Integer = 0 To MyData.Rows.Count - 1
             FileTxt = ""
             For icol As Integer = 0 To MyData.Columns.Count - 1
-                FileTxt &= """" & MyData.Rows(irow).Item(icol).ToString & """; "
+                FileTxt &= """" & MyData.Rows(irow).Item(icol).ToString.Replace("""", """""") & """; "
             Next
             IO.File.AppendAllText(FName, FileTxt & vbNewLine, Enc)
         Next
