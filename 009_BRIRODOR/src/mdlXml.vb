@@ -33,6 +33,7 @@ Public Module mdlXml
             ' file system path, so the document is saved over the file it came from.
             str = New Uri(xmlDoc.BaseURI).LocalPath
             xmlDoc.Save(str)
+            SaveXmlFile = True
         Catch ex As Exception
             MessageBox.Show($"Unable to save xml file to {str}, error: {ex.Message}", "Internal error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -44,6 +45,7 @@ Public Module mdlXml
                 Try
                     xmlDoc.Save(ConfigMaintenance.This.CommonConfigPath)
                 Catch ex As Exception
+                    SaveXmlFile = False
                     MessageBox.Show($"Unable to save xml file to {ConfigMaintenance.This.CommonConfigPath}, error: {ex.Message}", "Internal error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
@@ -115,7 +117,7 @@ Public Module mdlXml
         If IsNothing(xn) Then
             CreateNode(XmlDoc, NodeName)
             ' CreateNode does not return the new node, so it is looked up again here.
-            xn = XmlDoc.DocumentElement.SelectSingleNode(NodeName)
+            xn = XmlDoc.DocumentElement.SelectSingleNode(NodeName.Trim("/"c))
         End If
 
         Dim xa As XmlAttribute = xn.Attributes(AttrName)
