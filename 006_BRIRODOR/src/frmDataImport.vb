@@ -245,7 +245,9 @@ Partial Public Class frmDataImport
     End Sub
 
     Private Sub frmDataImport_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(88, 53, 255)), 0, btnNext.Top - 6, ClientSize.Width, btnNext.Top - 6)
+        Using aPen As New Pen(Color.FromArgb(88, 53, 255))
+            e.Graphics.DrawLine(aPen, 0, btnNext.Top - 6, ClientSize.Width, btnNext.Top - 6)
+        End Using
     End Sub
 
     ''' <summary>

@@ -617,7 +617,9 @@ Partial Module mdlPrint
                ' Any Fill value other than "0" gives a filled rectangle, and "0" gives an outline
                ' only.
                If WithFill <> "0" Then
-                  .FillRectangle(New SolidBrush(getFillColor(WithFill)), 0, 0, W, H)
+                  Using fillBrush As New SolidBrush(getFillColor(WithFill))
+                     .FillRectangle(fillBrush, 0, 0, W, H)
+                  End Using
                Else
                   .DrawRectangle(Pens.Black, 0, 0, W, H)
                End If
