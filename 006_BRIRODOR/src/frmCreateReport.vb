@@ -7,7 +7,7 @@ Public Class frmCreateReport
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Load, AddressOf frmLabelImport_Load
+        AddHandler Load, AddressOf frmCreateReport_Load
         AddHandler btnNext.Click, AddressOf btnNext_Click
         AddHandler lstForSelect.DoubleClick, AddressOf lsts_DoubleClick
         AddHandler lstSelected.DoubleClick, AddressOf lsts_DoubleClick
@@ -20,7 +20,7 @@ Public Class frmCreateReport
     ''' Both field lists offer every field of Reports\R_Config.xml; each list's Tag is a list of the
     ''' bare field names beside its shown texts. The widths are measured in lblFont.Tag.
     ''' </summary>
-    Private Sub frmLabelImport_Load(sender As Object, e As EventArgs)
+    Private Sub frmCreateReport_Load(sender As Object, e As EventArgs)
         lblFont.Tag = New Font("Arial", 8)
         Dim fields As XmlNodeList = GetXmlNodeList("Fields/*", OpenXmlFile(Application.StartupPath & "\Reports\R_Config.xml", True))
         For Each lst As ListBox In {lstForSelect, lstSelected, lstForSelect1, lstSelected1}
@@ -187,7 +187,7 @@ Public Class frmCreateReport
         Return filePath
     End Function
 
-    Private Sub frmLabelImport_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmCreateReport_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Using p As New Pen(Color.FromArgb(88, 53, 255))
             e.Graphics.DrawLine(p, 0, 375, Me.ClientSize.Width, 375)
         End Using

@@ -54,7 +54,7 @@ Public Class frmDataCtrl
         Next
     End Sub
 
-    Private Sub frmLabelImport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmDataCtrl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         vsbPreview.Maximum = ((pnlProcIn.Height - pnlProcess.Height) / 10) + 10
 
         Dim aTextBox As TextBox = FindFirstErrorTxt()
@@ -69,7 +69,7 @@ Public Class frmDataCtrl
 
     End Sub
 
-    Private Sub frmLabelImport_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmDataCtrl_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         Using aPen As New Pen(Color.FromArgb(88, 53, 255))
             e.Graphics.DrawLine(aPen, 0, 375, Me.ClientSize.Width, 375)
         End Using
