@@ -889,8 +889,8 @@ Partial Public Class frmCreate
     End Sub
 
     Private Sub btnDB_Click(sender As Object, e As EventArgs) Handles btnDB.Click
-        Using x As New frmSelectDB
-            If x.ShowDialog = Windows.Forms.DialogResult.OK Then
+        Using dlg As New frmSelectDB
+            If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 PopulateCMBs()
                 SelectCmbItemByClData(cmbSender, cmbSender.Tag, GetDefSender)
                 cmbConsig.Focus()
