@@ -1,5 +1,5 @@
 Public Class FrmDisableBck
-    Private Sub FrmDisableBck_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub FrmDisableBck_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Using frm = New frmNoDataSent
             frm.Tag = Me.Tag
             ' ShowDialog blocks Shown until the notice closes; its result becomes this backdrop's
