@@ -107,6 +107,8 @@ Public Class frmCreateReport
         ' When the config file cannot be opened, the lists keep their current text.
         If IsNothing(ProgMap) Then Exit Sub
 
+        ' One Graphics measures every field.
+        Dim g As Graphics = CreateGraphics()
         For Each varlist As ListBox In {lstForSelect, lstSelected, lstForSelect1, lstSelected1}
             If Not IsNothing(varlist.Tag) Then
                 ' Tag holds a list whose items run in parallel with the ListBox items. It keeps
@@ -116,13 +118,12 @@ Public Class frmCreateReport
                         ' Each known field is shown with its width in parentheses, which GetWidth
                         ' reads back. A measured width of 100 gives CInt(100 / 3.937 + 1) = 26,
                         ' shown as "Field (26)".
-                        Using g As Graphics = CreateGraphics()
-                            varlist.Items(i) = varlist.Tag.items(i) & " (" & CInt(g.MeasureString(GetXmlAttr("Fields/" & varlist.Tag.items(i), "DefText", ProgMap, ""), lblFont.Tag).Width / 3.937F + 1) & ")"
-                        End Using
+                        varlist.Items(i) = varlist.Tag.items(i) & " (" & CInt(g.MeasureString(GetXmlAttr("Fields/" & varlist.Tag.items(i), "DefText", ProgMap, ""), lblFont.Tag).Width / 3.937F + 1) & ")"
                     End If
                 Next
             End If
         Next
+        g.Dispose()
 
         ProgMap = Nothing
     End Sub
