@@ -91,9 +91,7 @@ Partial Public Class frmPrintingTestPage
 
             e.Graphics.ScaleTransform(0.85, 0.85)
             ' The T format loads no preview image, so a white square stands in for the label area.
-            Using whiteBrush As New SolidBrush(Color.White)
-                e.Graphics.FillRectangle(whiteBrush, 212.598F, 27.559F, 334.645F, 334.645F)
-            End Using
+            e.Graphics.FillRectangle(Brushes.White, 212.598F, 27.559F, 334.645F, 334.645F)
         End If
 
         DrawTestPage(e.Graphics)
