@@ -34,7 +34,21 @@ service pop3-login {
   }
 }
 CONF
-nohup /usr/bin/python3 -m aiosmtpd -n -l "127.0.0.1:$2" -c aiosmtpd.handlers.Mailbox "$dir/Maildir" >"$dir/smtp.log" 2>&1 &
+# STARTTLS with DIR/cert.pem (for localhost), and after it AUTH for the same user.
+openssl req -x509 -newkey rsa:2048 -nodes -keyout "$dir/key.pem" -out "$dir/cert.pem" -days 2 -subj /CN=localhost -addext subjectAltName=DNS:localhost 2>/dev/null
+nohup /usr/bin/python3 - "$dir" "$2" "$4" "$5" >"$dir/smtp.log" 2>&1 <<'PY' &
+import ssl, sys, time
+from aiosmtpd.controller import Controller
+from aiosmtpd.handlers import Mailbox
+from aiosmtpd.smtp import AuthResult
+d, port, login = sys.argv[1], int(sys.argv[2]), (sys.argv[3].encode(), sys.argv[4].encode())
+tls = ssl.create_default_context(ssl.Purpose.CLIENT_AUTH)
+tls.load_cert_chain(d + "/cert.pem", d + "/key.pem")
+Controller(Mailbox(d + "/Maildir"), hostname="127.0.0.1", port=port, tls_context=tls,
+           authenticator=lambda server, session, envelope, mechanism, data: AuthResult(success=(data.login, data.password) == login)).start()
+while True:
+    time.sleep(60)
+PY
 echo $! > "$dir/smtp.pid"
 dovecot -c "$dir/dovecot.conf" || exit 1
 for i in $(seq 1 20); do

@@ -28,6 +28,7 @@ namespace BRIRODOR.Tests
                     f.txtUserName.Text = MailServers.User;
                     f.txtPassword.Text = MailServers.Password;
                     f.txtFrom.Text = "shop@example.hu";
+                    f.txtBCC.Text = "archive@example.hu";
                     f.txtSubject.Text = "Your parcel is on its way";
                     Ui.Click(f, "btnSave_Click");
                 }
@@ -43,7 +44,21 @@ namespace BRIRODOR.Tests
                 }
                 string m = mail.Received().Single();
                 Assert.Equal("Your parcel is on its way", MailServers.Subject(m));
-                Assert.Contains("X-RcptTo: shop@example.hu", m);
+                Assert.Contains("X-RcptTo: shop@example.hu, archive@example.hu", m);
+                Assert.DoesNotMatch(@"(?m)^Bcc:", m);
+                Assert.Matches(@"(?m)^Date: \w{3}, \d{2} \w{3} \d{4} \d{2}:\d{2}:\d{2} \+0000\r?$", m);
+
+                // SSL with the SMTP login: STARTTLS, a new EHLO, then AUTH LOGIN.
+                mail.TrustCertificate();
+                mdlXml.SetXmlAttr("ClientEmail", "POP3Host", "");
+                using (var f = new frmSendClientEmail())
+                {
+                    f.Show();
+                    f.txtMailServer.Text = "localhost";
+                    f.chbUseSSL.Checked = true;
+                    Assert.Equal(new[] { "Information" }, Ui.Answering(() => Ui.Click(f, "btnSendTest_Click")));
+                }
+                Assert.Equal(2, mail.Received().Length);
             }
         }
 
@@ -165,6 +180,13 @@ namespace BRIRODOR.Tests
         public static string Subject(string mail) => decode(Regex.Match(mail, @"^Subject: (.*?)\r?$", RegexOptions.Multiline).Groups[1].Value);
 
         static string decode(string s) => Regex.Replace(s, @"=\?utf-8\?B\?(.*?)\?=", m => Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups[1].Value)), RegexOptions.IgnoreCase);
+
+        /// <summary>Lets Mono accept the SMTP server's certificate, in the trust store of this config folder.</summary>
+        public void TrustCertificate()
+        {
+            using (var p = Process.Start(new ProcessStartInfo("cert-sync", $"--quiet --user \"{Path.Combine(dir, "cert.pem")}\"") { UseShellExecute = false }))
+                p.WaitForExit();
+        }
 
         public void Dispose() => run("stop");
 

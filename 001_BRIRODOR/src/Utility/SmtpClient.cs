@@ -96,8 +96,14 @@ namespace BRIRODOR.Utility
 					throw new Exception( "Cannot authenticate SSL!", ex );
 				}
 
-				// Every later command goes through the TLS stream.
+				// Every later command goes through the TLS stream, starting with the new EHLO that
+				// the server expects after the handshake.
 				dataStream = sslStream;
+
+				response = sendAndReceive( "EHLO " + Environment.MachineName );
+
+				if ( !response.StartsWith( "250" ) )
+					throw new Exception( "Cannot connect to the server! " + response );
 			}
 
 			if ( !string.IsNullOrEmpty( username ) )
@@ -221,15 +227,14 @@ namespace BRIRODOR.Utility
 			if ( !string.IsNullOrEmpty( cc ) )
 				strB.AppendFormat( "Cc: {0}\r\n", cc );
 
-			if ( !string.IsNullOrEmpty( bcc ) )
-				strB.AppendFormat( "Bcc: {0}\r\n", bcc );
+			// Blind copies get only their RCPT TO in sendRcptData; no header names them.
 
 			if ( !string.IsNullOrEmpty( subject ) )
 				strB.AppendFormat( "Subject: =?UTF-8?B?{0}?=\r\n", Base64.Encode( subject ) );
 
 			CultureInfo ci = CultureInfo.InvariantCulture;
 			// Invariant culture keeps English day and month names.
-			strB.AppendFormat( "Date: {0}\r\n", DateTime.Now.ToString( "ddd, dd MMM yyyy HH:mm:ss", ci ) );
+			strB.AppendFormat( "Date: {0}\r\n", DateTime.UtcNow.ToString( "ddd, dd MMM yyyy HH:mm:ss '+0000'", ci ) );
 
 			strB.AppendFormat( "\r\n" );
 
