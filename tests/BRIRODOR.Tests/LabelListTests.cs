@@ -200,13 +200,17 @@ namespace BRIRODOR.Tests
                     // house numbers left empty it is split into street and number as an unchecked order's is.
                     main.txtSPValue.Text = "ORD-2";
                     since = DateTime.Now.AddSeconds(-1);
+                    string cityError = null;
                     Ui.Answering("FrmCheckData", c =>
                     {
-                        Ui.Find<TextBox>(c, "txtCCity").Text = "Szeged";
+                        var city = Ui.Find<ErrTextBox>(c, "txtCCity");
+                        cityError = city.ErrorProvider.GetError(city);
+                        city.Text = "Szeged";
                         Ui.Find<TextBox>(c, "txtCAddress").Text = "Kossuth utca 7";
                         Ui.Find<Button>(c, "btnOK").PerformClick();
                         if (c.Visible) c.Close();
                     }, () => Ui.Call(main, "processScan"));
+                    Assert.Equal(mdlMain.GetMsg("MustFill"), cityError);
                     string label = Pdf(since, "Epsilon Bt.");
                     Assert.Contains("Kossuth utca 7", label);
                     Assert.DoesNotContain("Kossuth utca 7 7", label);

@@ -125,13 +125,12 @@ namespace BRIRODOR.ScanAndPrint
             {
                 AfterValidation.Invoke(this, ref e);
             }
-            // The write-back order matters. IsValid is assigned while DisplayErrorMessage still
-            // holds its earlier value, so the ErrorProvider call inside the IsValid setter sees
-            // that earlier text.
+            // The write-back order matters. DisplayErrorMessage is assigned before IsValid, so the
+            // ErrorProvider call inside the IsValid setter gets this validation's text.
+            this.DisplayErrorMessage = e.ErrMsg;
             this.IsValid = e.IsValid;
             // Assigning Text here happens on every validation, even when no handler changed it.
             this.Text = e.Value;
-            this.DisplayErrorMessage = e.ErrMsg;
         }
 
         /// <summary>
