@@ -99,8 +99,8 @@ Partial Public Class frmPrintingTestPage
     End Sub
 
     Private Sub pctPreview_MouseMove(sender As Object, e As MouseEventArgs) Handles pctPreview.MouseMove
-        ' MouseX and MouseY are replaced, not added to, so a new drag discards any earlier drag or
-        ' nudges not yet saved.
+        ' MouseDown moved the drag's start by the delta not yet saved, so a new drag goes on from
+        ' any earlier drag or nudges.
         If e.Button = Windows.Forms.MouseButtons.Left Then
             MouseX = MouseXDown - e.Location.X
             MouseY = MouseYDown - e.Location.Y
@@ -109,8 +109,8 @@ Partial Public Class frmPrintingTestPage
     End Sub
 
     Private Sub pctPreview_MouseDown(sender As Object, e As MouseEventArgs) Handles pctPreview.MouseDown
-        MouseXDown = e.Location.X
-        MouseYDown = e.Location.Y
+        MouseXDown = e.Location.X + MouseX
+        MouseYDown = e.Location.Y + MouseY
     End Sub
 
     Private Sub pcts_MouseEnter(sender As Object, e As EventArgs) Handles pctUp.MouseEnter, pctRight.MouseEnter, pctLeft.MouseEnter, pctDown.MouseEnter

@@ -27,8 +27,10 @@ namespace BRIRODOR.Tests
                 f.Show();
                 Application.DoEvents();
                 DateTime since = DateTime.Now.AddSeconds(-1);
-                foreach (string handler in new[] { "pctRight_MouseUp", "pctDown_MouseUp", "btnAgain_Click" })
-                    typeof(frmPrintingTestPage).GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, null });
+                // A drag begun after the nudges, the pointer not yet moved, keeps them.
+                var still = new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0);
+                foreach (string handler in new[] { "pctRight_MouseUp", "pctDown_MouseUp", "pctPreview_MouseDown", "pctPreview_MouseMove", "btnAgain_Click" })
+                    typeof(frmPrintingTestPage).GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { null, handler.StartsWith("pctPreview") ? still : null });
 
                 Assert.Equal("-1", mdlXml.GetXmlAttr("CustPrinter", "X", "", ""));
                 Assert.Equal("-1", mdlXml.GetXmlAttr("CustPrinter", "Y", "", ""));
